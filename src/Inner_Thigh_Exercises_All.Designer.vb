@@ -1,0 +1,102 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Inner_Thigh_Exercises_All
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        MyBase.Dispose(disposing)
+    End Sub
+    Friend WithEvents chest_exercises As System.Windows.Forms.Panel
+    Friend WithEvents Button138 As System.Windows.Forms.Button
+    Friend WithEvents Label87 As System.Windows.Forms.Label
+    Friend WithEvents Label86 As System.Windows.Forms.Label
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    Private mainMenu1 As System.Windows.Forms.MainMenu
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Inner_Thigh_Exercises_All))
+        Me.chest_exercises = New System.Windows.Forms.Panel
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox
+        Me.Button138 = New System.Windows.Forms.Button
+        Me.Label87 = New System.Windows.Forms.Label
+        Me.Label86 = New System.Windows.Forms.Label
+        Me.mainMenu1 = New System.Windows.Forms.MainMenu
+        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.chest_exercises.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'chest_exercises
+        '
+        Me.chest_exercises.Controls.Add(Me.PictureBox1)
+        Me.chest_exercises.Controls.Add(Me.Button138)
+        Me.chest_exercises.Controls.Add(Me.Label87)
+        Me.chest_exercises.Controls.Add(Me.Label86)
+        Me.chest_exercises.Location = New System.Drawing.Point(0, 16)
+        Me.chest_exercises.Name = "chest_exercises"
+        Me.chest_exercises.Size = New System.Drawing.Size(232, 256)
+        '
+        'PictureBox1
+        '
+        Me.PictureBox1.Image = CType(resources.GetObject("PictureBox1.Image"), System.Drawing.Image)
+        Me.PictureBox1.Location = New System.Drawing.Point(184, 80)
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Size = New System.Drawing.Size(25, 22)
+        '
+        'Button138
+        '
+        Me.Button138.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.Button138.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.Button138.Location = New System.Drawing.Point(8, 80)
+        Me.Button138.Name = "Button138"
+        Me.Button138.Size = New System.Drawing.Size(168, 20)
+        Me.Button138.TabIndex = 1
+        Me.Button138.Text = "Cable Adductors"
+        '
+        'Label87
+        '
+        Me.Label87.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.Label87.Location = New System.Drawing.Point(8, 25)
+        Me.Label87.Name = "Label87"
+        Me.Label87.Size = New System.Drawing.Size(203, 47)
+        Me.Label87.Text = "Tap on any exercise to view a demonstration. Tap a worksheet to make a journal en" & _
+            "try."
+        '
+        'Label86
+        '
+        Me.Label86.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.Label86.ForeColor = System.Drawing.Color.Blue
+        Me.Label86.Location = New System.Drawing.Point(11, 0)
+        Me.Label86.Name = "Label86"
+        Me.Label86.Size = New System.Drawing.Size(192, 16)
+        Me.Label86.Text = "Inner Thigh Exercises"
+        Me.Label86.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'mainMenu1
+        '
+        Me.mainMenu1.MenuItems.Add(Me.MenuItem1)
+        '
+        'MenuItem1
+        '
+        Me.MenuItem1.Text = "Home"
+        '
+        'Inner_Thigh_Exercises_All
+        '
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Inherit
+        Me.BackColor = System.Drawing.Color.White
+        Me.ClientSize = New System.Drawing.Size(298, 444)
+        Me.Controls.Add(Me.chest_exercises)
+        Me.Menu = Me.mainMenu1
+        Me.Name = "Inner_Thigh_Exercises_All"
+        Me.Text = "Workout Wizard"
+        Me.chest_exercises.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+End Class

@@ -1,0 +1,160 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class shaping_fullbody
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Private mainMenu1 As System.Windows.Forms.MainMenu
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents Panel_shaping As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox29 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox30 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox31 As System.Windows.Forms.PictureBox
+    Friend WithEvents Button78 As System.Windows.Forms.Button
+    Friend WithEvents Button79 As System.Windows.Forms.Button
+    Friend WithEvents Button80 As System.Windows.Forms.Button
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(shaping_fullbody))
+        Me.mainMenu1 = New System.Windows.Forms.MainMenu
+        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.Panel_shaping = New System.Windows.Forms.Panel
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.PictureBox29 = New System.Windows.Forms.PictureBox
+        Me.PictureBox30 = New System.Windows.Forms.PictureBox
+        Me.PictureBox31 = New System.Windows.Forms.PictureBox
+        Me.Button78 = New System.Windows.Forms.Button
+        Me.Button79 = New System.Windows.Forms.Button
+        Me.Button80 = New System.Windows.Forms.Button
+        Me.Label52 = New System.Windows.Forms.Label
+        Me.Panel_shaping.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'mainMenu1
+        '
+        Me.mainMenu1.MenuItems.Add(Me.MenuItem1)
+        '
+        'MenuItem1
+        '
+        Me.MenuItem1.Text = "Home"
+        '
+        'Panel_shaping
+        '
+        Me.Panel_shaping.Controls.Add(Me.Label3)
+        Me.Panel_shaping.Controls.Add(Me.Label1)
+        Me.Panel_shaping.Controls.Add(Me.PictureBox29)
+        Me.Panel_shaping.Controls.Add(Me.PictureBox30)
+        Me.Panel_shaping.Controls.Add(Me.PictureBox31)
+        Me.Panel_shaping.Controls.Add(Me.Button78)
+        Me.Panel_shaping.Controls.Add(Me.Button79)
+        Me.Panel_shaping.Controls.Add(Me.Button80)
+        Me.Panel_shaping.Controls.Add(Me.Label52)
+        Me.Panel_shaping.Location = New System.Drawing.Point(0, 0)
+        Me.Panel_shaping.Name = "Panel_shaping"
+        Me.Panel_shaping.Size = New System.Drawing.Size(232, 256)
+        '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(11, 80)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(213, 42)
+        Me.Label3.Text = "Please select the number of days (per week) you will be weight training."
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(11, 24)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(213, 56)
+        Me.Label1.Text = "We offer different split routines depending on how often you wish to workout. "
+        '
+        'PictureBox29
+        '
+        Me.PictureBox29.Image = CType(resources.GetObject("PictureBox29.Image"), System.Drawing.Image)
+        Me.PictureBox29.Location = New System.Drawing.Point(171, 125)
+        Me.PictureBox29.Name = "PictureBox29"
+        Me.PictureBox29.Size = New System.Drawing.Size(40, 24)
+        Me.PictureBox29.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        '
+        'PictureBox30
+        '
+        Me.PictureBox30.Image = CType(resources.GetObject("PictureBox30.Image"), System.Drawing.Image)
+        Me.PictureBox30.Location = New System.Drawing.Point(96, 125)
+        Me.PictureBox30.Name = "PictureBox30"
+        Me.PictureBox30.Size = New System.Drawing.Size(40, 24)
+        Me.PictureBox30.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        '
+        'PictureBox31
+        '
+        Me.PictureBox31.Image = CType(resources.GetObject("PictureBox31.Image"), System.Drawing.Image)
+        Me.PictureBox31.Location = New System.Drawing.Point(20, 125)
+        Me.PictureBox31.Name = "PictureBox31"
+        Me.PictureBox31.Size = New System.Drawing.Size(40, 24)
+        Me.PictureBox31.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        '
+        'Button78
+        '
+        Me.Button78.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.Button78.Enabled = False
+        Me.Button78.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.Button78.Location = New System.Drawing.Point(155, 154)
+        Me.Button78.Name = "Button78"
+        Me.Button78.Size = New System.Drawing.Size(72, 30)
+        Me.Button78.TabIndex = 5
+        Me.Button78.Text = "5 Days"
+        '
+        'Button79
+        '
+        Me.Button79.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.Button79.Enabled = False
+        Me.Button79.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.Button79.Location = New System.Drawing.Point(80, 154)
+        Me.Button79.Name = "Button79"
+        Me.Button79.Size = New System.Drawing.Size(72, 30)
+        Me.Button79.TabIndex = 6
+        Me.Button79.Text = "4 Days"
+        '
+        'Button80
+        '
+        Me.Button80.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.Button80.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.Button80.Location = New System.Drawing.Point(4, 154)
+        Me.Button80.Name = "Button80"
+        Me.Button80.Size = New System.Drawing.Size(72, 30)
+        Me.Button80.TabIndex = 7
+        Me.Button80.Text = "3 Days"
+        '
+        'Label52
+        '
+        Me.Label52.ForeColor = System.Drawing.Color.Blue
+        Me.Label52.Location = New System.Drawing.Point(11, 0)
+        Me.Label52.Name = "Label52"
+        Me.Label52.Size = New System.Drawing.Size(168, 20)
+        Me.Label52.Text = "Shaping and Toning Routines"
+        '
+        'shaping_fullbody
+        '
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Inherit
+        Me.BackColor = System.Drawing.Color.White
+        Me.ClientSize = New System.Drawing.Size(354, 459)
+        Me.Controls.Add(Me.Panel_shaping)
+        Me.Menu = Me.mainMenu1
+        Me.Name = "shaping_fullbody"
+        Me.Text = "Workout Wizard"
+        Me.Panel_shaping.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class

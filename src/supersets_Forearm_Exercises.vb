@@ -1,0 +1,73 @@
+Public Class supersets_Forearm_Exercises
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call.
+    End Sub
+
+    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+        ' Home is rebuilt on every tap. Any existing instance is closed first, so only one home
+        ' form stays open and it always starts fresh.
+        If frmWorkoutWizard Is Nothing Then
+            frmWorkoutWizard = New WorkoutWizard
+        Else
+            frmWorkoutWizard.Close()
+            frmWorkoutWizard = New WorkoutWizard
+        End If
+        frmWorkoutWizard.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Each demonstration form is created on first tap, and the same instance is shown on every
+    ''' later tap, so its state carries over.
+    ''' </summary>
+    Private Sub Button138_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button138.Click
+        If frmWrist_Curls Is Nothing Then
+            frmWrist_Curls = New Wrist_Curls
+        End If
+        frmWrist_Curls.Show()
+    End Sub
+
+    Private Sub Button140_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button140.Click
+        If frmHammer_Curls Is Nothing Then
+            frmHammer_Curls = New Hammer_Curls
+        End If
+        frmHammer_Curls.Show()
+    End Sub
+
+    ''' <summary>
+    ''' The picture beside each exercise opens its printable sheet, which is likewise made once and
+    ''' reused.
+    ''' </summary>
+    Private Sub PictureBox2_Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
+        If frmBarbell_Wrist_Curls_Sheet Is Nothing Then
+            frmBarbell_Wrist_Curls_Sheet = New Barbell_Wrist_Curls_Sheet
+        End If
+        frmBarbell_Wrist_Curls_Sheet.Show()
+    End Sub
+
+    Private Sub PictureBox3_Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.Click
+        If frmHammer_Curls_Sheet Is Nothing Then
+            frmHammer_Curls_Sheet = New Hammer_Curls_Sheet
+        End If
+        frmHammer_Curls_Sheet.Show()
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If frmForearm_Exercises_All Is Nothing Then
+            frmForearm_Exercises_All = New Forearm_Exercises_All
+        End If
+        frmForearm_Exercises_All.Show()
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        If frmhelp_supersets Is Nothing Then
+            frmhelp_supersets = New help_supersets
+        End If
+        frmhelp_supersets.Show()
+    End Sub
+End Class
