@@ -19,7 +19,7 @@ Public Class Barbell_Extensions
         InitializeComponent()
         'Add any initialization after the InitializeComponent() call
         animCtl = New AnimateCtl
-        Me.animCtl.Bitmap = New Bitmap(strAppDir + "\barbell_extension_on_new_sb.gif")
+        Me.animCtl.Bitmap = New Bitmap(strAppDir + "/barbell_extension_on_new_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub 'New
 
@@ -55,12 +55,12 @@ Public Class Barbell_Extensions
         If (viewcounter = 0) Then
             ' Toggling the view swaps the bitmap and restarts playback at once. viewcounter only
             ' ever holds 0 or 1, so PLAY can pick the matching frame width.
-            animCtl.Bitmap = New Bitmap(strAppDir + "\barbell_extension_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/barbell_extension_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\barbell_extension_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/barbell_extension_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

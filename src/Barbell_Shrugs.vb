@@ -16,7 +16,7 @@ Public Class Barbell_Shrugs
         animCtl = New AnimateCtl
         ' This is the view that viewcounter = 0 refers to, which is why Load and PLAY start it
         ' with fw1.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\barbell_shrugs_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/barbell_shrugs_on_new_sb.gif")
         Controls.Add(animCtl)
 
     End Sub
@@ -81,13 +81,13 @@ Public Class Barbell_Shrugs
         ' between the two views. The bitmap is replaced before StartAnimation so the restart plays
         ' the new frames.
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\barbell_shrugs_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/barbell_shrugs_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter += 1
         Else
 
-            animCtl.Bitmap = New Bitmap(strAppDir & "\barbell_shrugs_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/barbell_shrugs_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
 
             animCtl.StartAnimation(fw1, 400, 30)

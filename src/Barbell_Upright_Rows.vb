@@ -34,7 +34,7 @@ Public Class Barbell_Upright_Rows
         animCtl = New AnimateCtl
 
         ' Set the Bitmap - needs to be a .gif with one or more frames
-        animCtl.Bitmap = New Bitmap(strAppDir & "\barbell_uprightrows_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/barbell_uprightrows_on_new_sb.gif")
 
         ' Add it to the Form's Control collection
         Controls.Add(animCtl)
@@ -70,12 +70,12 @@ Public Class Barbell_Upright_Rows
     ''' </summary>
     Public Sub menuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\barbell_uprightrows_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/barbell_uprightrows_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\barbell_uprightrows_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/barbell_uprightrows_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

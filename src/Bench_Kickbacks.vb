@@ -17,7 +17,7 @@ Public Class Bench_Kickbacks
 		'This call is required by the Windows Form Designer.
 		InitializeComponent()
 		animCtl = New AnimateCtl
-		animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\bench_kickbacks_on_sb.gif")
+		animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/bench_kickbacks_on_sb.gif")
 		Me.Controls.Add(animCtl)
 	End Sub
 
@@ -46,12 +46,12 @@ Public Class Bench_Kickbacks
 	''' </summary>
 	Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
 		If viewcounter = 0 Then
-			animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\bench_kickbacks_on2_sb.gif")
+			animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/bench_kickbacks_on2_sb.gif")
 			animCtl.Location = New Point(5, 15)
 			animCtl.StartAnimation(fw2, delay2, 30)
 			viewcounter = viewcounter + 1
 		Else
-			animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\bench_kickbacks_on_sb.gif")
+			animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/bench_kickbacks_on_sb.gif")
 			animCtl.Location = New Point(5, 15)
 			animCtl.StartAnimation(fw1, delay2, 30)
 			viewcounter = 0

@@ -29,7 +29,7 @@ Public Class Bent_Knee_Leg_Raises
         animCtl = New AnimateCtl()
         ' The gif is read from the folder of the executing assembly, not the working directory. If
         ' the file is missing there, the Bitmap constructor throws and the form cannot be created.
-        animCtl.Bitmap = New Bitmap(strAppDir + "\bent_knee_legraises_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/bent_knee_legraises_on_sb.gif")
 
         ' Add AnimateCtl to Form
         Me.Controls.Add(animCtl)
@@ -62,7 +62,7 @@ Public Class Bent_Knee_Leg_Raises
         'view (the view from the right)
         If viewcounter = 0 Then
             'Therefore, replace the first view (facing left)
-            animCtl.Bitmap = New Bitmap(strAppDir + "\bent_knee_legraises_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/bent_knee_legraises_on2_sb.gif")
 
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
@@ -71,7 +71,7 @@ Public Class Bent_Knee_Leg_Raises
             'Now the animation will start from the second view (facing left)
             ' Set AnimateCtl Bitmap property to view from the first view (facing 
             'right)
-            animCtl.Bitmap = New Bitmap(strAppDir + "\bent_knee_legraises_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/bent_knee_legraises_on_sb.gif")
             animCtl.Location = New Point(5, 15)
 
 

@@ -34,7 +34,7 @@ Public Class Bent_Knee_Side_Leg_Raises
         animCtl = New AnimateCtl()
         ' A missing file makes the Bitmap constructor throw, so the form cannot be created without
         ' this GIF.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\bent_knee_sidelegraises_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/bent_knee_sidelegraises_on_sb.gif")
         Controls.Add(animCtl)
 
         ' Add any initialization after the InitializeComponent() call
@@ -78,13 +78,13 @@ Public Class Bent_Knee_Side_Leg_Raises
 
         ' Swapping the bitmap restarts the animation at once, even if it was paused.
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\bent_knee_sidelegraises_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/bent_knee_sidelegraises_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
 
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\bent_knee_sidelegraises_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/bent_knee_sidelegraises_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

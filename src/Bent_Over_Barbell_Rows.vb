@@ -31,7 +31,7 @@ Public Class Bent_Over_Barbell_Rows
 
         animCtl = New AnimateCtl
         ' New Bitmap throws if the file is missing, so the form cannot be built without this GIF.
-        animCtl.Bitmap = New Bitmap(strAppDir + "\barbell_rowsB_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/barbell_rowsB_on_sb.gif")
         Controls.Add(animCtl)
     End Sub
 
@@ -62,13 +62,13 @@ Public Class Bent_Over_Barbell_Rows
         ' Swapping the bitmap restarts playback at once; the counter flips so the next click
         ' reverses it.
         If viewcounter = 0 Then ' 1st case, showing back view, click -> show front view
-            animCtl.Bitmap = New Bitmap(strAppDir + "\barbell_rowsB_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/barbell_rowsB_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter += 1
         Else ' 2nd case, showing front view, click -> show back  view
 
-            animCtl.Bitmap = New Bitmap(strAppDir + "\barbell_rowsB_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/barbell_rowsB_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

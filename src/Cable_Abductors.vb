@@ -25,7 +25,7 @@ Public Class Cable_Abductors
       'Add any initialization after the InitializeComponent() call
 
       AnimCtl = New AnimateCtl
-      AnimCtl.Bitmap = New Bitmap(strAppDir & "\cable_abductors_on_new_sb.gif")
+      AnimCtl.Bitmap = New Bitmap(strAppDir & "/cable_abductors_on_new_sb.gif")
       Me.Controls.Add(AnimCtl)
 
 
@@ -56,12 +56,12 @@ Public Class Cable_Abductors
    ''' </summary>
    Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
       If viewcounter = 0 Then
-         animCtl.Bitmap = New Bitmap(strAppDir + "\cable_abductors_on2_new_sb.gif")
+         animCtl.Bitmap = New Bitmap(strAppDir + "/cable_abductors_on2_new_sb.gif")
          animCtl.Location = New System.Drawing.Point(5, 15)
          animCtl.StartAnimation(fw2, delay2, 30)       ' coord, delay,position count.
          viewcounter = viewcounter + 1
       Else
-         animCtl.Bitmap = New Bitmap(strAppDir + "\cable_abductors_on_new_sb.gif")
+         animCtl.Bitmap = New Bitmap(strAppDir + "/cable_abductors_on_new_sb.gif")
          animCtl.Location = New System.Drawing.Point(5, 15)
          animCtl.StartAnimation(fw1, delay2, 30)       ' coord, delay,position count.
          viewcounter = 0

@@ -22,14 +22,14 @@ Partial Public Class Cable_Adductors
     ''' Bitmap paths below are resolved against the folder of the running module, so the GIFs must
     ''' ship beside it.
     ''' </summary>
-    Private strAppDir As String = Path.GetDirectoryName([Assembly].GetExecutingAssembly.GetModules(0).FullyQualifiedName)
+    Private strAppDir As String = Path.GetDirectoryName([Assembly].GetExecutingAssembly.GetModules()(0).FullyQualifiedName)
 
     Public Sub New()
         MyBase.New()
         InitializeComponent()
 
         animCtl = New AnimateCtl
-        animCtl.Bitmap = New Bitmap(strAppDir & "\cable_adductors_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/cable_adductors_on_new_sb.gif")
 
 
 
@@ -68,12 +68,12 @@ Partial Public Class Cable_Adductors
     ''' </summary>
     Sub menuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\cable_adductors_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/cable_adductors_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\cable_adductors_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/cable_adductors_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

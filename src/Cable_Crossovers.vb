@@ -13,7 +13,7 @@ Partial Public Class Cable_Crossovers
         animCtl = New AnimateCtl()
         ' strAppDir is a field initializer, so it is already set here; the gif must sit beside the
         ' assembly's first module.
-        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "\" + "cable_crossovers_on_sb.gif")
+        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "/" + "cable_crossovers_on_sb.gif")
 
         Me.Controls.Add(animCtl)
 
@@ -65,12 +65,12 @@ Partial Public Class Cable_Crossovers
 
         If viewcounter = 0 Then
 
-            Me.animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "\" + "cable_crossovers_on2_sb.gif")
+            Me.animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "/" + "cable_crossovers_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            Me.animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "\" + "cable_crossovers_on_sb.gif")
+            Me.animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "/" + "cable_crossovers_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

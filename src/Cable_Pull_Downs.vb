@@ -22,7 +22,7 @@ Public Class Cable_Pull_Downs
         Me.animCtl = New AnimateCtl()
         ' The GIF files are loaded from the folder of the executing module. If a file is missing,
         ' the Bitmap constructor throws and the form cannot be built.
-        Me.animCtl.Bitmap = New Bitmap(strAppDir + "\reversegrip_pulldowns_new_sb.gif")
+        Me.animCtl.Bitmap = New Bitmap(strAppDir + "/reversegrip_pulldowns_new_sb.gif")
         Controls.Add(Me.animCtl)
 
     End Sub
@@ -53,13 +53,13 @@ Public Class Cable_Pull_Downs
         ' view plays with fw2. Each click swaps the bitmap and restarts the animation, so PLAY
         ' reads viewcounter to use the matching frame width.
         If Me.viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\reversegrip_pulldowns_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/reversegrip_pulldowns_new2_sb.gif")
 
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 350, 30)
             Me.viewcounter = Me.viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\reversegrip_pulldowns_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/reversegrip_pulldowns_new_sb.gif")
 
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 350, 30)

@@ -35,7 +35,7 @@ Public Class Chest_Dips
         Me.InitializeComponent()
         ' Created after InitializeComponent, so it is added after all the designer controls.
         animCtl = New AnimateCtl()
-        animCtl.Bitmap = New Bitmap(Me.strAppDir & "\chest_dips_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(Me.strAppDir & "/chest_dips_on_new_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -68,13 +68,13 @@ Public Class Chest_Dips
     ''' </summary>
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(Me.strAppDir & "\chest_dips_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(Me.strAppDir & "/chest_dips_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, delay2, 30)
             viewcounter = viewcounter + 1
 
         Else
-            animCtl.Bitmap = New Bitmap(Me.strAppDir & "\chest_dips_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(Me.strAppDir & "/chest_dips_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, delay2, 30)
             viewcounter = 0

@@ -10,7 +10,7 @@ Partial Public Class Chins
         animCtl = New AnimateCtl()
 
     ' Set the animation control's Bitmap property to our GIF file.
-    animCtl.Bitmap = New Bitmap(strAppDir + "\chins_on_new_sb.gif")
+    animCtl.Bitmap = New Bitmap(strAppDir + "/chins_on_new_sb.gif")
 
     ' Add the animation control to the form.
     Me.Controls.Add(animCtl)
@@ -58,12 +58,12 @@ Partial Public Class Chins
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
 
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\chins_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/chins_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\chins_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/chins_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

@@ -28,7 +28,7 @@ Public Class Deadlifts
         animCtl = New AnimateCtl
         ' The GIF is read from the folder holding this assembly's first module, so it must ship
         ' beside the executable or the form cannot be built.
-        animCtl.Bitmap = New Bitmap(strAppDir + "\real_deadlifts_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/real_deadlifts_on_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -63,13 +63,13 @@ Public Class Deadlifts
     ''' </summary>
     Sub menuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\real_deadlifts_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/real_deadlifts_on2_sb.gif")
 
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 350, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\real_deadlifts_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/real_deadlifts_on_sb.gif")
 
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 350, 30)

@@ -15,7 +15,7 @@ Partial Public Class Dumbbell_Bench_Press
         animCtl = New AnimateCtl
         ' View 0's animation loads from the application folder, so the form cannot be built if
         ' this file is absent.
-        animCtl.Bitmap = New Bitmap(strAppDir + "\dumbbell_bench_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/dumbbell_bench_on_new_sb.gif")
         Me.Controls.Add(animCtl)
 
     End Sub
@@ -59,12 +59,12 @@ Partial Public Class Dumbbell_Bench_Press
     ''' </summary>
     Sub menuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\dumbbell_bench_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/dumbbell_bench_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, delay2, 30)
             viewcounter += 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\dumbbell_bench_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/dumbbell_bench_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, delay2, 30)
             viewcounter = 0

@@ -13,7 +13,7 @@ Partial Public Class Dumbbell_Concentration_Curls
         animCtl = New AnimateCtl
         ' Field initializers run before this line in the constructor, so strAppDir is already set
         ' when the first view's bitmap loads.
-        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\dumbbell_concentration_curls_on_sb.gif")
+        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/dumbbell_concentration_curls_on_sb.gif")
         Me.Controls.Add(animCtl)
 
     End Sub
@@ -52,12 +52,12 @@ Partial Public Class Dumbbell_Concentration_Curls
     ''' </summary>
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\dumbbell_concentration_curls_on2_sb.gif")
+            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/dumbbell_concentration_curls_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\dumbbell_concentration_curls_on_sb.gif")
+            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/dumbbell_concentration_curls_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

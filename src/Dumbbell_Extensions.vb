@@ -28,7 +28,7 @@ Partial Public Class Dumbbell_Extensions : Inherits System.Windows.Forms.Form
         Me.animCtl = New AnimateCtl()
         ' The gif is read from the executable's folder. The Bitmap constructor throws if the file
         ' is absent, so the form fails to construct.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\dumbbell_extensions_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/dumbbell_extensions_on_new_sb.gif")
         Me.Controls.Add(animCtl)
 
     End Sub
@@ -58,12 +58,12 @@ Partial Public Class Dumbbell_Extensions : Inherits System.Windows.Forms.Form
         ' viewcounter only toggles between 0 and 1. Each click swaps the bitmap and restarts with
         ' that view's width, so PLAY later replays the same view.
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\dumbbell_extensions_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/dumbbell_extensions_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\dumbbell_extensions_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/dumbbell_extensions_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

@@ -25,7 +25,7 @@ Public Class Dumbbell_Leg_Curls
         animCtl = New AnimateCtl
         ' The GIF is read from the program's folder; if it is missing, the Bitmap constructor
         ' throws and the form cannot be built.
-        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\dumbbell_legcurls_on_new_sb.gif")
+        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/dumbbell_legcurls_on_new_sb.gif")
         ' Added after InitializeComponent, so it sits last in Controls and behind the designer
         ' controls in z-order.
         Me.Controls.Add(animCtl)
@@ -57,12 +57,12 @@ Public Class Dumbbell_Leg_Curls
         ' Swaps the GIF, restarts the animation on the other view, and flips viewcounter so PLAY
         ' keeps using the matching view.
         If (viewcounter = 0) Then
-            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\dumbbell_legcurls_on_new2_sb.gif")
+            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/dumbbell_legcurls_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(Me.fw2, 400, 30)
             viewcounter += 1
         Else
-            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\dumbbell_legcurls_on_new_sb.gif")
+            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/dumbbell_legcurls_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

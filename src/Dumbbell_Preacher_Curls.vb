@@ -29,7 +29,7 @@ Partial Public Class Dumbbell_Preacher_Curls
         animCtl = New AnimateCtl
         ' The GIFs are read from the executable's folder, not from resources, so they must be
         ' deployed beside it.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\Dumbbell_Preacher_Curls_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/Dumbbell_Preacher_Curls_on_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -59,12 +59,12 @@ Partial Public Class Dumbbell_Preacher_Curls
     ''' </summary>
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\dumbbell_preacher_curls_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/dumbbell_preacher_curls_on2_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\dumbbell_preacher_curls_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/dumbbell_preacher_curls_on_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

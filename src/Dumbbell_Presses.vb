@@ -30,7 +30,7 @@ System.Reflection.Assembly.GetExecutingAssembly.GetModules()(0) _
         animCtl = New AnimateCtl()
         ' The gif must sit beside the executable; a missing file throws here, so the form is never
         ' built.
-        animCtl.Bitmap = New Bitmap(strAppDir + "\dumbbell_press_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/dumbbell_press_on_new_sb.gif")
         Controls.Add(animCtl)
 
     End Sub
@@ -73,13 +73,13 @@ System.Reflection.Assembly.GetExecutingAssembly.GetModules()(0) _
     Public Sub menuItem5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles menuItem5a.Click
 
         If (viewcounter = 0) Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\dumbbell_press_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/dumbbell_press_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15) 'sets up in/from where to play animation
             animCtl.StartAnimation(Me.fw2, 300, 30)
             viewcounter = viewcounter + 1
 
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\dumbbell_press_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/dumbbell_press_on_new_sb.gif")
             animCtl.Location = New Point(5, 15) 'sets up in/from where to play animation
             animCtl.StartAnimation(Me.fw1, 300, 30)
             viewcounter = 0

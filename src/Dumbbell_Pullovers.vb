@@ -20,7 +20,7 @@ Public Class Dumbbell_Pullovers
 
         ' The path is resolved beside the assembly's first module, and the Bitmap constructor
         ' throws if the file is missing.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\" & "dumbbell_pullovers_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/" & "dumbbell_pullovers_on_sb.gif")
 
         ' It is added after InitializeComponent, so it sits behind the designer controls wherever
         ' they overlap.
@@ -58,12 +58,12 @@ Public Class Dumbbell_Pullovers
         ' viewcounter only toggles between 0 and 1. Each press swaps the bitmap and restarts it
         ' with the value paired with that view: fw2 for the second file, fw1 for the first.
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\" & "dumbbell_pullovers_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/" & "dumbbell_pullovers_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 450, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\" & "dumbbell_pullovers_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/" & "dumbbell_pullovers_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 450, 30)
             viewcounter = 0

@@ -25,7 +25,7 @@ Partial Public Class Dumbbell_Shrugs
   ' and add it to the form.
   Me.animCtl = New AnimateCtl()
   ' A missing gif beside the assembly makes the Bitmap constructor throw.
-  animCtl.Bitmap = New Bitmap(strAppDir + "\dumbbell_shrugs_on_new_sb.gif")
+  animCtl.Bitmap = New Bitmap(strAppDir + "/dumbbell_shrugs_on_new_sb.gif")
 
   Me.Controls.Add(Me.animCtl)
 
@@ -55,12 +55,12 @@ Partial Public Class Dumbbell_Shrugs
     ''' </summary>
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            Me.animCtl.Bitmap = New Bitmap(strAppDir + "\dumbbell_shrugs_on_new2_sb.gif")
+            Me.animCtl.Bitmap = New Bitmap(strAppDir + "/dumbbell_shrugs_on_new2_sb.gif")
             Me.animCtl.Location = New Point(5, 15)
             Me.animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            Me.animCtl.Bitmap = New Bitmap(strAppDir + "\dumbbell_shrugs_on_new_sb.gif")
+            Me.animCtl.Bitmap = New Bitmap(strAppDir + "/dumbbell_shrugs_on_new_sb.gif")
             Me.animCtl.Location = New Point(5, 15)
             Me.animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

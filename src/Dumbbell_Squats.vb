@@ -25,7 +25,7 @@ Partial Public Class Dumbbell_Squats
         'The animate control allows you to display a gif or bmp that is
         'transparent
         animCtl = New AnimateCtl
-        animCtl.Bitmap = New Bitmap(strAppDir + "\dumbbell_squats_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/dumbbell_squats_on_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -50,12 +50,12 @@ Partial Public Class Dumbbell_Squats
         If viewcounter = 0 Then
 
             ' The bitmap is swapped before StartAnimation so the restart plays the new view.
-            animCtl.Bitmap = New Bitmap(strAppDir + "\dumbbell_squats_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/dumbbell_squats_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\dumbbell_squats_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/dumbbell_squats_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             ' Resetting rather than incrementing keeps viewcounter at 0 or 1, which PLAY relies

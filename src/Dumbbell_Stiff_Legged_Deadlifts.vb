@@ -24,7 +24,7 @@ Public Class Dumbbell_Stiff_Legged_Deadlifts
         MyBase.New()
         InitializeComponent()
         Me.animCtl = New AnimateCtl()
-        Me.animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\dumbbell_deadlifts_on_new_sb.gif")
+        Me.animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/dumbbell_deadlifts_on_new_sb.gif")
         Controls.Add(Me.animCtl)
     End Sub
 
@@ -54,12 +54,12 @@ Public Class Dumbbell_Stiff_Legged_Deadlifts
     ''' </summary>
     Public Sub menuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            Me.animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\dumbbell_deadlifts_on_new2_sb.gif")
+            Me.animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/dumbbell_deadlifts_on_new2_sb.gif")
             Me.animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
         Else
-            Me.animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\dumbbell_deadlifts_on_new_sb.gif")
+            Me.animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/dumbbell_deadlifts_on_new_sb.gif")
             Me.animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

@@ -21,7 +21,7 @@ Partial Public Class Dumbbell_Upright_Rows
         animCtl = New AnimateCtl
         ' The gif must sit beside the executable. If it is missing, the Bitmap constructor throws
         ' and the form cannot be built.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\dumbell_upright_rows_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/dumbell_upright_rows_on_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub 'New
 
@@ -51,12 +51,12 @@ Partial Public Class Dumbbell_Upright_Rows
     ''' </summary>
     Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\dumbbell_upright_rows_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/dumbbell_upright_rows_on2_sb.gif")
             animCtl.Location = New Point(58, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\dumbell_upright_rows_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/dumbell_upright_rows_on_sb.gif")
             animCtl.Location = New Point(58, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

@@ -12,7 +12,7 @@ Partial Public Class Dumbbell_Wrist_Curls
         animCtl = New AnimateCtl
         ' strAppDir is set by a field initializer, which VB runs right after MyBase.New, so it
         ' already holds the program's folder here.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\dumbbell_wristcurls_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/dumbbell_wristcurls_on_new_sb.gif")
         'One Control contains another Control
         'means one Control is the parent of the other Control
         'that is in containment
@@ -53,13 +53,13 @@ Partial Public Class Dumbbell_Wrist_Curls
     ''' </summary>
     Public Sub menuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\dumbbell_wristcurls_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/dumbbell_wristcurls_on_new2_sb.gif")
 
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\dumbbell_wristcurls_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/dumbbell_wristcurls_on_new_sb.gif")
 
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)

@@ -24,7 +24,7 @@ Public Class Floor_Crunches
         InitializeComponent()
         animCtl = New AnimateCtl()
         animCtl.Bitmap = New Bitmap(strAppDir & _
-           "\floor_crunches_on_new_sb.gif")
+           "/floor_crunches_on_new_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -67,7 +67,7 @@ Public Class Floor_Crunches
             ' Swap the GIF first, then restart it and flip viewcounter, so the view and the
             ' counter stay paired.
             animCtl.Bitmap = New Bitmap(strAppDir & _
-               "\floor_crunches_on_new2_sb.gif")
+               "/floor_crunches_on_new2_sb.gif")
 
             'Once open display the animation in the middle of the screen
             animCtl.Location = New Point(5, 15)
@@ -78,7 +78,7 @@ Public Class Floor_Crunches
 
 
             animCtl.Bitmap = New Bitmap(strAppDir & _
-             "\floor_crunches_on_new_sb.gif")
+             "/floor_crunches_on_new_sb.gif")
 
             'Once open display the animation in the middle of the screen
             animCtl.Location = New Point(5, 15)

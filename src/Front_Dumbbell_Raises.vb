@@ -31,7 +31,7 @@ Public Class Front_Dumbbell_Raises
         ' New Bitmap throws if this file is missing from the program folder, so the form cannot be
         ' created without it.
         animCtl.Bitmap = _
-                New Bitmap(strAppDir & "\front_dumbell_raises_on_sb.gif")
+                New Bitmap(strAppDir & "/front_dumbell_raises_on_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -62,13 +62,13 @@ Public Class Front_Dumbbell_Raises
     Public Sub menuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
             animCtl.Bitmap = _
-            New Bitmap(strAppDir & "\front_dumbell_raises_on2_sb.gif")
+            New Bitmap(strAppDir & "/front_dumbell_raises_on2_sb.gif")
             animCtl.Location = New Point(58, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = (viewcounter + 1)
         Else
             animCtl.Bitmap = _
-                    New Bitmap(strAppDir & "\front_dumbell_raises_on_sb.gif")
+                    New Bitmap(strAppDir & "/front_dumbell_raises_on_sb.gif")
             animCtl.Location = New Point(58, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

@@ -29,7 +29,7 @@ Public Class Front_Squats
 
         'Add any initialization after the InitializeComponent() call
         Me.animCtl = New AnimateCtl()
-        Me.animCtl.Bitmap = new Bitmap(strAppDir + "\front_squats_on_sb.gif")
+        Me.animCtl.Bitmap = new Bitmap(strAppDir + "/front_squats_on_sb.gif")
         Me.Controls.Add(animCtl)
 
     End Sub
@@ -63,7 +63,7 @@ Public Class Front_Squats
         If Me.viewcounter = 0 Then
             ' The bitmap is swapped before StartAnimation so that the restart plays the other
             ' camera view.
-            Me.animCtl.Bitmap = New Bitmap(strAppDir + "\front_squats_on2_sb.gif")
+            Me.animCtl.Bitmap = New Bitmap(strAppDir + "/front_squats_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             Me.animCtl.StartAnimation(fw2, 300, 30)
             ' viewcounter only ever holds 0 or 1. PLAY reads it to restart with the fw value that
@@ -71,7 +71,7 @@ Public Class Front_Squats
             Me.viewcounter += 1
             Exit Sub
         Else
-            Me.animCtl.Bitmap = New Bitmap(strAppDir + "\front_squats_on_sb.gif")
+            Me.animCtl.Bitmap = New Bitmap(strAppDir + "/front_squats_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             Me.animCtl.StartAnimation(fw1, 300, 30)
             Me.viewcounter = 0

@@ -33,7 +33,7 @@ Public Class Good_Mornings
             'Add any initialization after the InitializeComponent() call
 
             animCtl = New AnimateCtl
-            animCtl.Bitmap = New Bitmap(strAppDir + "\good_mornings_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/good_mornings_on_sb.gif")
             Controls.Add(animCtl)
 
     End Sub
@@ -69,13 +69,13 @@ Public Class Good_Mornings
     Public Sub menuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
 
         If (viewcounter = 0) Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\good_mornings_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/good_mornings_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
         Else
 
-            animCtl.Bitmap = New Bitmap(strAppDir + "\good_mornings_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/good_mornings_on_sb.gif")
 
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)

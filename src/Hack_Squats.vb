@@ -28,7 +28,7 @@ Public Class Hack_Squats
         InitializeComponent()
         animCtl = New AnimateCtl()
         ' Throws while the form is constructed if the gif is missing.
-        animCtl.Bitmap = New Bitmap(strAppDir + "\hack_squat_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/hack_squat_on_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -58,12 +58,12 @@ Public Class Hack_Squats
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
 
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\hack_squat_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/hack_squat_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\hack_squat_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/hack_squat_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

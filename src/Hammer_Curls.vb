@@ -23,7 +23,7 @@ Public Class Hammer_Curls
         '// create control animCtl for animation
         '//---------------------------------------
         animCtl = New AnimateCtl
-        animCtl.Bitmap = New Bitmap(strAppDir & "\dumbell_hammercurls_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/dumbell_hammercurls_on_new_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -61,12 +61,12 @@ Public Class Hammer_Curls
         ' restarts playback with the frame width of the newly loaded view.
         If viewcounter = 0 Then
 
-            animCtl.Bitmap = New Bitmap(strAppDir & "\dumbell_hammercurls_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/dumbell_hammercurls_on_new2_sb.gif")
             animCtl.Location = New Point(58, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\dumbell_hammercurls_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/dumbell_hammercurls_on_new_sb.gif")
             animCtl.Location = New Point(58, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

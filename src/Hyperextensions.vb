@@ -19,7 +19,7 @@ Public Class Hyperextensions
         InitializeComponent()
 
         animCtl = New AnimateCtl
-        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\hyperextensions_on_sb.gif")
+        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/hyperextensions_on_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -56,12 +56,12 @@ Public Class Hyperextensions
         ' Toggles viewcounter between 0 and 1, loading the other view's gif and restarting it with
         ' its matching fw value.
         If viewcounter = 0 Then
-            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\hyperextensions_on2_sb.gif")
+            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/hyperextensions_on2_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\hyperextensions_on_sb.gif")
+            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/hyperextensions_on_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

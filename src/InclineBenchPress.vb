@@ -30,7 +30,7 @@ Partial Public Class InclineBenchPress
 
         animCtl = New AnimateCtl
         ' A missing GIF makes the form's constructor throw.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\incline_benchpress_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/incline_benchpress_on_sb.gif")
         Me.Controls.Add(animCtl)
 
     End Sub
@@ -66,12 +66,12 @@ Partial Public Class InclineBenchPress
         If viewcounter = 0 Then 'checks the value of the currently executing counter ...(counter default = 0)
 
 
-            animCtl.Bitmap = New Bitmap(strAppDir & "\incline_benchpress_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/incline_benchpress_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30) 'Returns the user to second-way animation
             viewcounter += 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\incline_benchpress_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/incline_benchpress_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30) 'returns the user to the first-way animation
             viewcounter = 0 'sets the counter back to 0

@@ -21,7 +21,7 @@ Partial Class Incline_Dumbbell_Bench_Press
 
         animCtl = New AnimateCtl()
         ' Bitmap throws here if the file is missing, so the form cannot be built without this GIF.
-        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\incline_dbench_on_new_sb.gif")
+        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/incline_dbench_on_new_sb.gif")
         Me.Controls.Add(animCtl)
 
         'Add any initialization after the InitializeComponent() call
@@ -57,13 +57,13 @@ Partial Class Incline_Dumbbell_Bench_Press
     ''' </summary>
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\incline_dbench_on_new2_sb.gif")
+            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/incline_dbench_on_new2_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
 
         Else
-            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\incline_dbench_on_new_sb.gif")
+            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/incline_dbench_on_new_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
 

@@ -28,7 +28,7 @@ Partial Public Class Leg_Curls
         'Add other initialization code here
 
         animCtl = New AnimateCtl
-        animCtl.Bitmap = New Bitmap(strAppDir & "\leg_curls_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/leg_curls_on_new_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -61,12 +61,12 @@ Partial Public Class Leg_Curls
     ''' </summary>
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\leg_curls_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/leg_curls_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\leg_curls_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/leg_curls_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

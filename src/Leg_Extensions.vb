@@ -10,7 +10,7 @@ Public Class Leg_Extensions
         InitializeComponent()
 
         animCtl = New AnimateCtl
-        animCtl.Bitmap = New Bitmap(strAppDir & "\" & "leg_extensions_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/" & "leg_extensions_on_new_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -64,12 +64,12 @@ Public Class Leg_Extensions
     ''' </summary>
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\" & "leg_extensions_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/" & "leg_extensions_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter += 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\" & "leg_extensions_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/" & "leg_extensions_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

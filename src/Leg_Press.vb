@@ -32,7 +32,7 @@ Public Class Leg_Press
         animCtl = New AnimateCtl()
         ' The gif is read from the folder of the executing assembly's first module, so the file
         ' must sit beside the executable. The bitmap is set here so Load has something to animate.
-        animCtl.Bitmap = New Bitmap(strAppDir + "\leg_press_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/leg_press_on_new_sb.gif")
         Controls.Add(animCtl)
 
     End Sub
@@ -69,13 +69,13 @@ Public Class Leg_Press
     ''' </summary>
     Sub menuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\leg_press_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/leg_press_on_new2_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)  ' Start the side view animation with a fw2 width, delay of 300, defaultSpeed of 30.
             ' viewcounter only ever holds 0 or 1, because the other branch resets it to 0.
             viewcounter += 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\leg_press_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/leg_press_on_new_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)  ' Start the front view animation with a fw1 width, delay of 300, defaultSpeed of 30.
             viewcounter = 0

@@ -17,7 +17,7 @@ Public Class Leg_Raises
         InitializeComponent()
         'Instantiate the animated image control.
         animCtl = New AnimateCtl
-        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "\leg_raises_on_sb.gif")
+        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "/leg_raises_on_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -52,7 +52,7 @@ Public Class Leg_Raises
     Sub menuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
 
-            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "\leg_raises_on2_sb.gif")
+            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "/leg_raises_on2_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw2, 500, 30)
 
@@ -60,7 +60,7 @@ Public Class Leg_Raises
 
         Else
 
-            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "\leg_raises_on_sb.gif")
+            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "/leg_raises_on_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw1, 500, 30)
 

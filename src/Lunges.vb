@@ -28,7 +28,7 @@ Public Class Lunges
         '
         InitializeComponent()
         animCtl = New AnimateCtl()
-        animCtl.Bitmap = New Bitmap(strAppDir + "\barbell_lunges_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/barbell_lunges_on_new_sb.gif")
 
         Me.Controls.Add(animCtl)
 
@@ -70,12 +70,12 @@ Public Class Lunges
     ''' </summary>
     Sub menuItem5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\barbell_lunges_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/barbell_lunges_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\barbell_lunges_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/barbell_lunges_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

@@ -24,7 +24,7 @@ Public Class Lying_Dumbbell_Curls
         animCtl = New AnimateCtl()
         ' The gif must sit in the executable's folder; a missing file makes the Bitmap constructor
         ' throw and the form cannot be created.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\lying_dumbbell_curls_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/lying_dumbbell_curls_on_sb.gif")
         Me.Controls.Add(animCtl)
         ' Add any initialization after the InitializeComponent() call.
 
@@ -60,12 +60,12 @@ Public Class Lying_Dumbbell_Curls
         ' viewcounter only toggles between 0 and 1. Each switch loads the other gif and restarts
         ' it with its matching width field: fw2 for the second view, fw1 for the first.
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\lying_dumbbell_curls_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/lying_dumbbell_curls_on2_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter += 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\lying_dumbbell_curls_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/lying_dumbbell_curls_on_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

@@ -9,7 +9,7 @@ Partial Public Class Lying_Side_Lateral_Raises
 
         animCtl = New AnimateCtl
         animCtl.Bitmap = _
-            New Bitmap(strAppDir + "\lying_side_lateral_raise_on_sb.gif")
+            New Bitmap(strAppDir + "/lying_side_lateral_raise_on_sb.gif")
         Me.Controls.Add(CType(animCtl, control))
 
     End Sub
@@ -60,14 +60,14 @@ Partial Public Class Lying_Side_Lateral_Raises
         ' the animation.
         If viewcounter = 0 Then
 
-            animCtl.Bitmap = New Bitmap(strAppDir + "\lying_side_lateral_raise_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/lying_side_lateral_raise_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter += 1
 
         Else
             animCtl.Bitmap = _
-            New Bitmap(strAppDir + "\lying_side_lateral_raise_on_sb.gif")
+            New Bitmap(strAppDir + "/lying_side_lateral_raise_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

@@ -9,7 +9,7 @@ Public Class Machine_Pullovers
         animCtl = New AnimateCtl
         ' strAppDir is already set here because field initializers run right after MyBase.New(),
         ' before the rest of this constructor.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\pullovers_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/pullovers_on_new_sb.gif")
 
         Me.Controls.Add(animCtl)
 
@@ -56,7 +56,7 @@ Public Class Machine_Pullovers
         ' 1.
         If viewcounter = 0 Then
 
-            animCtl.Bitmap = New Bitmap(strAppDir & "\pullovers_on2_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/pullovers_on2_new2_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
 
 
@@ -65,7 +65,7 @@ Public Class Machine_Pullovers
             animCtl.StartAnimation(fw2, delay2, 30)
             viewcounter += 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\pullovers_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/pullovers_on_new_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw1, delay2, 30)
             viewcounter = 0

@@ -20,7 +20,7 @@ Public Class One_Arm_Dumbbell_Rows
         animCtl = New AnimateCtl()
         ' The GIF is read from the executable's directory; the Bitmap constructor throws if the
         ' file is missing, so the form cannot be created without it.
-        animCtl.Bitmap = New Bitmap(strAppDir + "\bentover_dumbbell_rows_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/bentover_dumbbell_rows_on_sb.gif")
 
         Me.Controls.Add(animCtl)
     End Sub
@@ -57,12 +57,12 @@ Public Class One_Arm_Dumbbell_Rows
     ''' </summary>
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\bentover_dumbbell_rows_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/bentover_dumbbell_rows_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\bentover_dumbbell_rows_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/bentover_dumbbell_rows_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

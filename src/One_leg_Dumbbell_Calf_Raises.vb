@@ -31,7 +31,7 @@ Public Class One_leg_Dumbbell_Calf_Raises
         InitializeComponent()
 
         animCtl = New AnimateCtl()
-        animCtl.Bitmap = New Bitmap(strAppDir & "\one_leg_d_calfraise_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/one_leg_d_calfraise_on_sb.gif")
         Me.Controls.Add(animCtl)
 
     End Sub 'New
@@ -64,14 +64,14 @@ Public Class One_leg_Dumbbell_Calf_Raises
         ' Each press swaps between the two GIFs and restarts at once, so the new view plays
         ' without pressing PLAY.
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\one_leg_d_calfraise_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/one_leg_d_calfraise_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter += 1
 
         Else
 
-            animCtl.Bitmap = New Bitmap(strAppDir & "\one_leg_d_calfraise_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/one_leg_d_calfraise_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

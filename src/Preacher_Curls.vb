@@ -18,7 +18,7 @@ Public Class Preacher_Curls
 		animCtl = New AnimateCtl
 		' The view-1 GIF matches viewcounter starting at 0. New Bitmap throws if this file is
 		' missing from the assembly's folder.
-		animCtl.Bitmap = New Bitmap(strAppDir & "\preacher_curls_on_sb.gif")
+		animCtl.Bitmap = New Bitmap(strAppDir & "/preacher_curls_on_sb.gif")
 		Me.Controls.Add(animCtl)
 	End Sub
 
@@ -45,12 +45,12 @@ Public Class Preacher_Curls
 		If (viewcounter = 0) Then
 			' Each call loads the other view's GIF and flips viewcounter, so viewcounter only
 			' ever holds 0 or 1.
-			animCtl.Bitmap = New Bitmap(strAppDir & "\preacher_curls_on2_sb.gif")
+			animCtl.Bitmap = New Bitmap(strAppDir & "/preacher_curls_on2_sb.gif")
 			animCtl.Location = New Point(5, 15)
 			animCtl.StartAnimation(fw2, 300, 30)
 			viewcounter = viewcounter + 1
 		Else
-			animCtl.Bitmap = New Bitmap(strAppDir & "\preacher_curls_on_sb.gif")
+			animCtl.Bitmap = New Bitmap(strAppDir & "/preacher_curls_on_sb.gif")
 			animCtl.Location = New Point(5, 15)
 			animCtl.StartAnimation(fw1, 300, 30)
 			viewcounter = 0

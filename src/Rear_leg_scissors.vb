@@ -25,7 +25,7 @@ Public Class Rear_Leg_Scissors
 
         ' Init
         animCtl = New AnimateCtl()
-        animCtl.Bitmap = New Bitmap(strAppDir + "\rear_leg_scissors_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/rear_leg_scissors_on_sb.gif")
         Controls.Add(animCtl)
     End Sub
 
@@ -58,13 +58,13 @@ Public Class Rear_Leg_Scissors
     ''' </summary>
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\rear_leg_scissors_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/rear_leg_scissors_on2_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
 
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\rear_leg_scissors_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/rear_leg_scissors_on_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
 

@@ -7,7 +7,7 @@ Public Class Reverse_Dumbbell_Lateral_Raises
         InitializeComponent()
         animCtl = New AnimateCtl()
         ' strAppDir is already set here, because field initializers run right after MyBase.New().
-        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "\reverse_overhead_dumbbell_laterals_on_sb.gif")
+        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "/reverse_overhead_dumbbell_laterals_on_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -57,12 +57,12 @@ Public Class Reverse_Dumbbell_Lateral_Raises
         ' viewcounter only takes 0 or 1; each click swaps to the other GIF and restarts it with
         ' that view's frame width.
         If viewcounter = 0 Then
-            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "\reverse_overhead_dumbbell_laterals_on2_sb.gif")
+            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "/reverse_overhead_dumbbell_laterals_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "\reverse_overhead_dumbbell_laterals_on_sb.gif")
+            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "/reverse_overhead_dumbbell_laterals_on_sb.gif")
 
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)

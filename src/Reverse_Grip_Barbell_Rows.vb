@@ -37,7 +37,7 @@ System.Reflection.Assembly.GetExecutingAssembly().GetModules()(0).FullyQualified
         animCtl = New AnimateCtl
         ' The gif is read from the executable's folder, so a missing file makes the constructor
         ' throw.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\reversegrip_barbell_rows_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/reversegrip_barbell_rows_new_sb.gif")
         Me.Controls.Add(animCtl)
 
     End Sub
@@ -66,12 +66,12 @@ System.Reflection.Assembly.GetExecutingAssembly().GetModules()(0).FullyQualified
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         ' Swap the bitmap and restart, then flip viewcounter so PLAY replays the view now shown.
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\reversegrip_barbell_rows_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/reversegrip_barbell_rows_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\reversegrip_barbell_rows_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/reversegrip_barbell_rows_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

@@ -11,7 +11,7 @@ Public Class Reverse_Preacher_Curls
 
         'Add any initialization after the InitializeComponent() call
         animCtl = New AnimateCtl()
-        animCtl.Bitmap = New Bitmap(strAppDir & "\reverse_preachercurls_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/reverse_preachercurls_on_sb.gif")
         Controls.Add(animCtl)
     End Sub
 
@@ -55,12 +55,12 @@ Public Class Reverse_Preacher_Curls
     ''' </summary>
     Sub menuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\reverse_preachercurls_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/reverse_preachercurls_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\reverse_preachercurls_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/reverse_preachercurls_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

@@ -22,7 +22,7 @@ Public Class Rope_Crunches
         animCtl = New AnimateCtl
         ' Field initializers run right after MyBase.New, so strAppDir is already set when this
         ' path is built.
-        animCtl.Bitmap = New Bitmap(strAppDir + "\ropecrunches_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/ropecrunches_on_new_sb.gif")
         Me.Controls.Add(animCtl)
 
     End Sub
@@ -67,14 +67,14 @@ System.Reflection.Assembly.GetExecutingAssembly.GetModules()(0).FullyQualifiedNa
     ''' </summary>
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\ropecrunches_on2_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/ropecrunches_on2_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
 
             viewcounter = viewcounter + 1
 
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\ropecrunches_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/ropecrunches_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

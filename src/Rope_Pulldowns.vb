@@ -22,7 +22,7 @@ System.Reflection.Assembly.GetExecutingAssembly().GetModules()(0).FullyQualified
         Me.InitializeComponent()
         animCtl = New AnimateCtl()
         ' The constructor throws if this file is missing from strAppDir.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\rope_pulldowns_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/rope_pulldowns_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -62,12 +62,12 @@ System.Reflection.Assembly.GetExecutingAssembly().GetModules()(0).FullyQualified
         ' is loaded, and 1 means the second (rope_pulldowns2_sb.gif with fw2). Each click swaps
         ' the bitmap and flips the counter.
         If (viewcounter = 0) Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\rope_pulldowns2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/rope_pulldowns2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\rope_pulldowns_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/rope_pulldowns_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

@@ -25,7 +25,7 @@ Public Class Seated_Cable_Rows
         InitializeComponent()
 
         animCtl = New AnimateCtl
-        animCtl.Bitmap = New Bitmap(strAppDir + "\seated_cablerows_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/seated_cablerows_on_new_sb.gif")
         Me.Controls.Add(animCtl)
 
     End Sub
@@ -54,12 +54,12 @@ Public Class Seated_Cable_Rows
     ''' </summary>
     Public Sub menuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\seated_cablerows_on2_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/seated_cablerows_on2_new_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter += 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\seated_cablerows_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/seated_cablerows_on_new_sb.gif")
             animCtl.Location = New System.Drawing.Point(58, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

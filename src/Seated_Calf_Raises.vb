@@ -30,7 +30,7 @@ Public Class Seated_Calf_Raises
         ' The gif is read from the folder holding the executable. A missing file makes the
         ' Bitmap constructor throw, so the form cannot be built.
         animCtl.Bitmap = New Bitmap(strAppDir + _
-            "\seated_calfraises_on_sb.gif")
+            "/seated_calfraises_on_sb.gif")
 
         Me.Controls.Add(Me.animCtl)
     End Sub 'New
@@ -60,12 +60,12 @@ Public Class Seated_Calf_Raises
     ''' </summary>
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If (viewcounter = 0) Then
-            Me.animCtl.Bitmap = New Bitmap(strAppDir + "\seated_calfraises_on2_sb.gif")
+            Me.animCtl.Bitmap = New Bitmap(strAppDir + "/seated_calfraises_on2_sb.gif")
             Me.animCtl.Location = New Point(5, 15)
             Me.animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            Me.animCtl.Bitmap = New Bitmap(strAppDir + "\seated_calfraises_on_sb.gif")
+            Me.animCtl.Bitmap = New Bitmap(strAppDir + "/seated_calfraises_on_sb.gif")
             Me.animCtl.Location = New Point(5, 15)
             Me.animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

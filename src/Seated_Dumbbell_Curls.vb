@@ -21,7 +21,7 @@ Public Class Seated_Dumbbell_Curls
         animCtl = New AnimateCtl()
         ' The GIF is read from the folder of the executing assembly's first module, so a missing
         ' file makes the Bitmap constructor throw and the form cannot be created.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\dumbbell_curls_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/dumbbell_curls_on_new_sb.gif")
         Me.Controls.Add(animCtl)
 
     End Sub
@@ -53,12 +53,12 @@ Public Class Seated_Dumbbell_Curls
     ''' </summary>
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If (viewcounter = 0) Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\dumbbell_curls_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/dumbbell_curls_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter += 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\dumbbell_curls_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/dumbbell_curls_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

@@ -20,7 +20,7 @@ Partial Public Class Seated_Leg_Tucks
         animCtl = New AnimateCtl
 
         'set the bitmap to be animated 
-        animCtl.Bitmap = New Bitmap(strAppDir & "\seated_leg_tucks_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/seated_leg_tucks_on_sb.gif")
 
         ' Add any initialization after the InitializeComponent() call
 
@@ -71,12 +71,12 @@ Partial Public Class Seated_Leg_Tucks
         ' Swaps the bitmap and its matching width together, then flips the counter so PLAY picks
         ' the same pair.
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\seated_leg_tucks_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/seated_leg_tucks_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, delay2, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\seated_leg_tucks_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/seated_leg_tucks_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, delay2, 30)
             viewcounter = 0

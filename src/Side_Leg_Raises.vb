@@ -25,7 +25,7 @@ Public Class Side_Leg_Raises
     Public Sub New()
         InitializeComponent()
         animCtl = New AnimateCtl
-        animCtl.Bitmap = New Bitmap(strAppDir + "\side_leg_raises_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/side_leg_raises_on_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -56,12 +56,12 @@ Public Class Side_Leg_Raises
         If viewcounter = 0 Then
             ' Each branch swaps the bitmap, restarts at once with the matching fw value, then
             ' flips viewcounter, so repeated clicks alternate between the two GIFs.
-            animCtl.Bitmap = New Bitmap(strAppDir + "\side_leg_raises_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/side_leg_raises_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\side_leg_raises_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/side_leg_raises_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

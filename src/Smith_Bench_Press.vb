@@ -25,7 +25,7 @@ Public Class Smith_Bench_Press
         animCtl = New AnimateCtl()
         ' The gif files are loaded from the assembly's directory, so they must sit beside the
         ' program.
-        animCtl.Bitmap = New Bitmap(strAppDir + "\smith_bench_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/smith_bench_on_sb.gif")
 
         ' Add the control to the form's controls collection.
         Me.Controls.Add(animCtl)
@@ -57,12 +57,12 @@ Public Class Smith_Bench_Press
         ' animation. fw1 always goes with smith_bench_on_sb.gif and fw2 with
         ' smith_bench_on2_sb.gif.
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\smith_bench_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/smith_bench_on2_sb.gif")
             animCtl.Location = New Point(5, 15) 'changes location for this file 
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\smith_bench_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/smith_bench_on_sb.gif")
             animCtl.Location = New Point(5, 15) 'changes location for this file 
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

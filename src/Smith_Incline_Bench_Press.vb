@@ -20,7 +20,7 @@ Public Class Smith_Incline_Bench_Press
         animCtl = New AnimateCtl
         ' strAppDir is a field initializer, so it is already set here; the GIF must sit beside the
         ' executable or the constructor throws.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\smith_ibench_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/smith_ibench_on_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -64,12 +64,12 @@ Public Class Smith_Incline_Bench_Press
     ''' </summary>
     Sub menuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\smith_ibench_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/smith_ibench_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\smith_ibench_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/smith_ibench_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

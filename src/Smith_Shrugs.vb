@@ -7,7 +7,7 @@ Public Class Smith_Shrugs
         animCtl = New AnimateCtl()
         ' The field initializer for strAppDir has already run after MyBase.New, so the path is set
         ' before this first bitmap loads.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\smith_shrugs_on_new_sb.gif")  ' Create the bitmap with full-screen as default
+        animCtl.Bitmap = New Bitmap(strAppDir & "/smith_shrugs_on_new_sb.gif")  ' Create the bitmap with full-screen as default
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -52,12 +52,12 @@ Public Class Smith_Shrugs
     Public Sub menuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If (viewcounter = 0) Then
             ' The bitmap is swapped before StartAnimation so the restart uses the new view.
-            animCtl.Bitmap = New Bitmap(strAppDir & "\smith_shrugs_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/smith_shrugs_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\smith_shrugs_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/smith_shrugs_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

@@ -13,7 +13,7 @@ Partial Public Class Smith_Squats
     Public Sub New()
         InitializeComponent()
         animCtl = New AnimateCtl()
-        animCtl.Bitmap = New Bitmap(strAppDir + "\smith_squats_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/smith_squats_on_new_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -43,13 +43,13 @@ Partial Public Class Smith_Squats
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
 
-            animCtl.Bitmap = New Bitmap(strAppDir + "\smith_squats_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/smith_squats_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter += 1
         Else
 
-            animCtl.Bitmap = New Bitmap(strAppDir + "\smith_squats_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/smith_squats_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

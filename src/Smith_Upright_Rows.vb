@@ -45,7 +45,7 @@ Public Class Smith_Upright_Rows
 
         ' Set the Bitmap for the control.
         ' Passing in a horizontal strip of images.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\smith_uprightrows_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/smith_uprightrows_on_new_sb.gif")
 
         ' Add the AnimateCtl control to the form's 
         ' Controls collection.
@@ -95,7 +95,7 @@ Private Sub menuItem1_Click(ByVal sender As System.Object, ByVal e As System.Eve
 
         If viewcounter = 0 Then
             'change the bitmap
-            animCtl.Bitmap = New Bitmap(strAppDir & "\smith_uprightrows_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/smith_uprightrows_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             'initiate animation
             animCtl.StartAnimation(fw2, 400, 30)
@@ -107,7 +107,7 @@ Private Sub menuItem1_Click(ByVal sender As System.Object, ByVal e As System.Eve
 
  
             'change the bitmap
-            animCtl.Bitmap = New Bitmap(strAppDir & "\smith_uprightrows_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/smith_uprightrows_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             'initiate animation
             animCtl.StartAnimation(fw1, 400, 30)

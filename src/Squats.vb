@@ -25,7 +25,7 @@ Public Class Squats
         'Add any initialization after the InitializeComponent() call
         Me.animCtl = New AnimateCtl
 
-        Me.animCtl.Bitmap = New Bitmap(strAppDir & "\squats_on_new_sb.gif")
+        Me.animCtl.Bitmap = New Bitmap(strAppDir & "/squats_on_new_sb.gif")
 
         Me.Controls.Add(Me.animCtl)
     End Sub
@@ -62,14 +62,14 @@ Public Class Squats
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
 
         If viewcounter = 0 Then
-            Me.animCtl.Bitmap = New Bitmap(strAppDir & "\squats_on_new2_sb.gif")
+            Me.animCtl.Bitmap = New Bitmap(strAppDir & "/squats_on_new2_sb.gif")
             Me.animCtl.Location = New Point(5, 15)
             Me.animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
 
 
         Else
-            Me.animCtl.Bitmap = New Bitmap(strAppDir & "\squats_on_new_sb.gif")
+            Me.animCtl.Bitmap = New Bitmap(strAppDir & "/squats_on_new_sb.gif")
             Me.animCtl.Location = New Point(5, 15)
             Me.animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

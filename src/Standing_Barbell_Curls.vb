@@ -7,7 +7,7 @@ Inherits System.Windows.Forms.Form
         InitializeComponent()
 
         animCtl = New AnimateCtl()
-        animCtl.Bitmap = New Bitmap(strAppDir & "\barbell_curls_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/barbell_curls_on_new_sb.gif")
         Me.Controls.Add(animCtl)
 
     End Sub
@@ -61,13 +61,13 @@ Inherits System.Windows.Forms.Form
         If viewcounter = 0 Then 'go from view done on lefthand side to view done on righthand side
             ' Load the new image before restarting it, then flip viewcounter so PLAY uses the
             ' matching width.
-            animCtl.Bitmap = New Bitmap(strAppDir & "\barbell_curls_on2_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/barbell_curls_on2_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
 
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\barbell_curls_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/barbell_curls_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

@@ -28,7 +28,7 @@ Public Class Standing_Calf_Raises
         animCtl = New AnimateCtl
         ' strAppDir is a field initializer, so it is already set when this runs. The gif must sit
         ' beside the executable, or New Bitmap throws and the form cannot be built.
-        animCtl.Bitmap = New Bitmap(strAppDir + "\standing_calfraises_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/standing_calfraises_on_new_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -53,12 +53,12 @@ Public Class Standing_Calf_Raises
     Public Sub menuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         ' Swaps the gif, then restarts at the same spot so the new view plays at once.
         If (viewcounter = 0) Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\standing_calfraises_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/standing_calfraises_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, delay2, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\standing_calfraises_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/standing_calfraises_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, delay2, 30)
             viewcounter = 0

@@ -9,14 +9,14 @@ Public Class Standing_Leg_Curls
   ''' <summary>
   ''' The GIFs are loaded from the folder of this assembly's module.
   ''' </summary>
-  Dim strAppDir As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetModules(0).FullyQualifiedName)
+  Dim strAppDir As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetModules()(0).FullyQualifiedName)
 
     Public Sub New()
         MyBase.New()
         InitializeComponent()
 
         animCtl = New AnimateCtl
-        animCtl.Bitmap = New Bitmap(strAppDir + "\standing_legcurls_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/standing_legcurls_on_new_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
   Private Sub menuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem3a.Click
@@ -44,12 +44,12 @@ Public Class Standing_Leg_Curls
   ''' </summary>
   Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
     If viewcounter = 0 Then
-      animCtl.Bitmap = New Bitmap(strAppDir + "\standing_legcurls_on_new2_sb.gif")
+      animCtl.Bitmap = New Bitmap(strAppDir + "/standing_legcurls_on_new2_sb.gif")
       animCtl.Location = New Point(5, 15)
       animCtl.StartAnimation(fw2, 400, 30)
       viewcounter += 1
     Else
-      animCtl.Bitmap = New Bitmap(strAppDir + "\standing_legcurls_on_new_sb.gif")
+      animCtl.Bitmap = New Bitmap(strAppDir + "/standing_legcurls_on_new_sb.gif")
       animCtl.Location = New Point(5, 15)
       animCtl.StartAnimation(fw1, 400, 30)
       viewcounter = 0

@@ -25,7 +25,7 @@ Public Class Stiff_Legged_Deadlifts
         InitializeComponent()
         animCtl = New AnimateCtl
         ' A missing file throws here, so the form cannot be created.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\barbell_deadlifts_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/barbell_deadlifts_on_new_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -53,12 +53,12 @@ Public Class Stiff_Legged_Deadlifts
         ' Switching loads the other GIF and restarts at once, so changing view also resumes a
         ' paused animation.
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\barbell_deadlifts_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/barbell_deadlifts_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 400, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\barbell_deadlifts_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/barbell_deadlifts_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

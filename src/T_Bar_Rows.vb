@@ -19,13 +19,13 @@ Public Class T_Bar_Rows
     ''' <summary>
     ''' The .gif files must sit in the folder of the running module.
     ''' </summary>
-    Dim strAppDir As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetModules(0).FullyQualifiedName)
+    Dim strAppDir As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetModules()(0).FullyQualifiedName)
 
     Public Sub New()
         InitializeComponent()
         ' Create the animation control and add it to the form
         animCtl = New AnimateCtl()
-        animCtl.Bitmap = New Bitmap(strAppDir & "\t_bar_rows_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/t_bar_rows_on_sb.gif")
 
 
         Me.Controls.Add(animCtl)
@@ -57,13 +57,13 @@ Public Class T_Bar_Rows
         If viewcounter = 0 Then
             ' Swapping the bitmap and restarting plays the new view from the start, and fw2 goes
             ' with this second view.
-            animCtl.Bitmap = New Bitmap(strAppDir & "\t_bar_rows_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/t_bar_rows_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter += 1 ' sbh
 
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\t_bar_rows_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/t_bar_rows_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0 ' sbv

@@ -26,7 +26,7 @@ Public Class Tricep_bench_dips
     Public Sub New()
         InitializeComponent()
         animCtl = New AnimateCtl
-        animCtl.Bitmap = New Bitmap(strAppDir + "\tricep_dips_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/tricep_dips_on_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -60,12 +60,12 @@ Public Class Tricep_bench_dips
     ''' </summary>
     Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\tricep_dips_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/tricep_dips_on2_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\tricep_dips_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/tricep_dips_on_sb.gif")
             animCtl.Location = New System.Drawing.Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

@@ -24,7 +24,7 @@ Partial Public Class Twisting_Floor_Crunches
         animCtl = New AnimateCtl
         ' New Bitmap throws if the GIF is missing from the program folder, so the form cannot be
         ' created.
-        animCtl.Bitmap = New Bitmap(strAppDir + "\twisting_crunches_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/twisting_crunches_on_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub ' Initializes a AnimateCtl control on the form
 
@@ -54,12 +54,12 @@ Partial Public Class Twisting_Floor_Crunches
         ' viewcounter toggles between 0 (first view, fw1) and 1 (second view, fw2). The bitmap is
         ' swapped before StartAnimation so the new view's frames are the ones animated.
         If viewcounter = 0 Then
-            Me.animCtl.Bitmap = New Bitmap(strAppDir + "\twisting_crunches_on2_sb.gif")
+            Me.animCtl.Bitmap = New Bitmap(strAppDir + "/twisting_crunches_on2_sb.gif")
             Me.animCtl.Location = New Point(5, 15)
             Me.animCtl.StartAnimation(fw2, 400, 30)
             viewcounter += 1
         Else
-            Me.animCtl.Bitmap = New Bitmap(strAppDir + "\twisting_crunches_on_sb.gif")
+            Me.animCtl.Bitmap = New Bitmap(strAppDir + "/twisting_crunches_on_sb.gif")
             Me.animCtl.Location = New Point(5, 15)
             Me.animCtl.StartAnimation(fw1, 400, 30)
             viewcounter = 0

@@ -18,7 +18,7 @@ Public Class Wide_Grip_Chins
 
         animCtl = New AnimateCtl
         ' A missing or unreadable gif makes the constructor throw, so the form cannot open.
-        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "\wide_grip_chins_on_sb.gif")
+        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir & "/wide_grip_chins_on_sb.gif")
         Controls.Add(animCtl)
     End Sub
 
@@ -51,12 +51,12 @@ Public Class Wide_Grip_Chins
     ''' </summary>
     Public Sub menuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\wide_grip_chins_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/wide_grip_chins_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter += 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\wide_grip_chins_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/wide_grip_chins_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

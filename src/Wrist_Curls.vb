@@ -10,7 +10,7 @@ Public Class Wrist_Curls
         Me.animCtl = New AnimateCtl
         ' Field initializers run right after MyBase.New(), so strAppDir is already set here. The
         ' GIFs must sit in the same folder as the assembly.
-        Me.animCtl.Bitmap = New Bitmap(strAppDir + "\barbell_wrist_curls_on_new_sb.gif")
+        Me.animCtl.Bitmap = New Bitmap(strAppDir + "/barbell_wrist_curls_on_new_sb.gif")
         Me.Controls.Add(Me.animCtl)
     End Sub
 
@@ -55,12 +55,12 @@ Public Class Wrist_Curls
     Public Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
             ' The bitmap is replaced before StartAnimation so that the restart plays the new view.
-            animCtl.Bitmap = New Bitmap(strAppDir + "\barbell_wrist_curls_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/barbell_wrist_curls_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\barbell_wrist_curls_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/barbell_wrist_curls_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

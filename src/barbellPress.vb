@@ -21,7 +21,7 @@ Public Class barbellPress
         ' Create a new instance of the AnimationControl User Control
         animCtl = New AnimateCtl
         ' Set the Bitmap property from a file in the strAppDir folder
-        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "\barbell_press_on_new_sb.gif")
+        animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "/barbell_press_on_new_sb.gif")
         ' Add the Animation Control to the Form Controls
         Me.Controls.Add(animCtl)
     End Sub
@@ -61,12 +61,12 @@ Public Class barbellPress
         ' location, and the three must be changed together here, in menuItem1_Click and in the
         ' Load handler.
         If viewcounter = 0 Then
-            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "\barbell_press_on2_sb.gif")
+            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "/barbell_press_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter += 1
         Else
-            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "\barbell_press_on_new_sb.gif")
+            animCtl.Bitmap = New System.Drawing.Bitmap(strAppDir + "/barbell_press_on_new_sb.gif")
             animCtl.Location = New Point(58, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

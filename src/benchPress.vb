@@ -13,7 +13,7 @@ Public Class benchPress
         animCtl = New AnimateCtl()
         ' Field initializers such as strAppDir run right after MyBase.New and before this line, so
         ' the path is already set here.
-        animCtl.Bitmap = New Bitmap(strAppDir + "\benchon_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/benchon_sb.gif")
         Me.Controls.Add(animCtl)
         'Add any initialization after the InitializeComponent() call.
 
@@ -53,12 +53,12 @@ Public Class benchPress
         ' viewcounter only alternates between 0 and 1. 0 means benchon_sb.gif with fw1, and 1
         ' means benchon2_sb.gif with fw2. Keep each file paired with its width.
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\benchon2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/benchon2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\benchon_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/benchon_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

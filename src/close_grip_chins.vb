@@ -21,7 +21,7 @@ Public Class Close_Grip_Chins
         animCtl = New AnimateCtl
         ' Starts on the first view to match viewcounter = 0. The Bitmap constructor throws if the
         ' file is missing.
-        animCtl.Bitmap = New Bitmap(strAppDir + "\close_grip_chins_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/close_grip_chins_on_sb.gif")
         Me.Controls.Add(animCtl)
 
     End Sub
@@ -52,12 +52,12 @@ Public Class Close_Grip_Chins
         ' GIF, position and fw change together and viewcounter flips, so PLAY restarts whichever
         ' view shows. Both views center near x = 120: 5 + 235/2 ≈ 122, 58 + 125/2 ≈ 120.
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\close_grip_chins_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/close_grip_chins_on2_sb.gif")
             animCtl.Location = New Point(58, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\close_grip_chins_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/close_grip_chins_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

@@ -27,7 +27,7 @@ Public Class declineBenchPress
         animCtl = New AnimateCtl
         ' The GIF is read from the executable's folder. New Bitmap throws if the file is absent,
         ' so the form cannot be built without it.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\decline_bench_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/decline_bench_on_sb.gif")
         Me.Controls.Add(animCtl)
 
     End Sub
@@ -61,12 +61,12 @@ Public Class declineBenchPress
     ''' </summary>
     Sub menuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItem5a.Click
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\decline_bench_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/decline_bench_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\decline_bench_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/decline_bench_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

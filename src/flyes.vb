@@ -19,7 +19,7 @@ Public Class flyes
   animCtl = New AnimateCtl
   ' If this GIF is missing beside the executable, the Bitmap constructor throws and the form
   ' cannot be created.
-  animCtl.Bitmap = new Bitmap(strAppDir + "\flyes_on_sb.gif")
+  animCtl.Bitmap = new Bitmap(strAppDir + "/flyes_on_sb.gif")
   Controls.Add(animCtl)
 End Sub
 
@@ -68,13 +68,13 @@ End Sub
 	   If viewcounter = 0 Then
 	
 	           	
-        animCtl.Bitmap = new Bitmap(strAppDir + "\flyes_on2_sb.gif")
+        animCtl.Bitmap = new Bitmap(strAppDir + "/flyes_on2_sb.gif")
 		 animCtl.Location = New Point(5, 15)
 		 animCtl.StartAnimation(fw2,400,30)
       
        viewcounter = viewcounter + 1
        Else
-      animCtl.Bitmap = new Bitmap(strAppDir + "\flyes_on_sb.gif")
+      animCtl.Bitmap = new Bitmap(strAppDir + "/flyes_on_sb.gif")
        animCtl.Location = New Point(5, 15)
          animCtl.StartAnimation(fw1,400,30)
           viewcounter = 0

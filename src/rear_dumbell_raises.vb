@@ -16,7 +16,7 @@ Public Class rear_dumbell_raises
         animCtl = New AnimateCtl
         ' The GIF must sit beside the executable; a missing file makes the Bitmap constructor
         ' throw and the form fails to build.
-        animCtl.Bitmap = New Bitmap(strAppDir + "\rear_dumbell_raises_on_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/rear_dumbell_raises_on_sb.gif")
         Me.Controls.Add(animCtl)
 
     End Sub
@@ -48,12 +48,12 @@ Public Class rear_dumbell_raises
         ' viewcounter only ever holds 0 or 1, toggling between the two GIF views.
         If viewcounter = 0 Then
             ' The bitmap is swapped before StartAnimation so the restart plays the new view.
-            animCtl.Bitmap = New Bitmap(strAppDir + "\rear_dumbell_raises_on2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/rear_dumbell_raises_on2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter += 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\rear_dumbell_raises_on_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/rear_dumbell_raises_on_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

@@ -28,7 +28,7 @@ Public Class side_lat_raises
         animCtl = New AnimateCtl
         ' A missing GIF in the application directory makes the Bitmap constructor throw, so the
         ' form cannot be created.
-        animCtl.Bitmap = New Bitmap(strAppDir + "\side_lat_raises_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir + "/side_lat_raises_new_sb.gif")
         Me.Controls.Add(animCtl)
     End Sub
 
@@ -62,12 +62,12 @@ Public Class side_lat_raises
     Public Sub menuItem5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles menuItem5a.Click
 
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir + "\side_lat_raises_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/side_lat_raises_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir + "\side_lat_raises_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir + "/side_lat_raises_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

@@ -22,7 +22,7 @@ Partial Public Class Vertical_Leg_Raises
         InitializeComponent()
         animCtl = New AnimateCtl()
         ' Throws if the GIF is missing from that folder, so the form cannot be created without it.
-        animCtl.Bitmap = New Bitmap(strAppDir & "\leg_raises_on_new_sb.gif")
+        animCtl.Bitmap = New Bitmap(strAppDir & "/leg_raises_on_new_sb.gif")
         Controls.Add(animCtl)
 
     End Sub
@@ -54,12 +54,12 @@ Partial Public Class Vertical_Leg_Raises
         ' Swaps the bitmap before restarting, then flips viewcounter so the next click goes back
         ' to the other view.
         If viewcounter = 0 Then
-            animCtl.Bitmap = New Bitmap(strAppDir & "\leg_raises_on_new2_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/leg_raises_on_new2_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw2, 300, 30)
             viewcounter = viewcounter + 1
         Else
-            animCtl.Bitmap = New Bitmap(strAppDir & "\leg_raises_on_new_sb.gif")
+            animCtl.Bitmap = New Bitmap(strAppDir & "/leg_raises_on_new_sb.gif")
             animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
             viewcounter = 0

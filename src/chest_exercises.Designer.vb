@@ -1,0 +1,221 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class chest_exercises
+    Inherits System.Windows.Forms.Form
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.mainMenu1 = New System.Windows.Forms.MainMenu
+        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.Button1 = New System.Windows.Forms.Button
+        Me.PictureBox5 = New System.Windows.Forms.PictureBox
+        Me.PictureBox2 = New System.Windows.Forms.PictureBox
+        Me.Label97 = New System.Windows.Forms.Label
+        Me.Label95 = New System.Windows.Forms.Label
+        Me.Label93 = New System.Windows.Forms.Label
+        Me.Label91 = New System.Windows.Forms.Label
+        Me.Label90 = New System.Windows.Forms.Label
+        Me.Label89 = New System.Windows.Forms.Label
+        Me.Button142 = New System.Windows.Forms.Button
+        Me.Button138 = New System.Windows.Forms.Button
+        Me.Label88 = New System.Windows.Forms.Label
+        Me.Label87 = New System.Windows.Forms.Label
+        Me.Label86 = New System.Windows.Forms.Label
+        Me.Panel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'mainMenu1
+        '
+        Me.mainMenu1.MenuItems.Add(Me.MenuItem1)
+        '
+        'MenuItem1
+        '
+        Me.MenuItem1.Text = "Home"
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.Label4)
+        Me.Panel1.Controls.Add(Me.Button1)
+        Me.Panel1.Controls.Add(Me.PictureBox5)
+        Me.Panel1.Controls.Add(Me.PictureBox2)
+        Me.Panel1.Controls.Add(Me.Label97)
+        Me.Panel1.Controls.Add(Me.Label95)
+        Me.Panel1.Controls.Add(Me.Label93)
+        Me.Panel1.Controls.Add(Me.Label91)
+        Me.Panel1.Controls.Add(Me.Label90)
+        Me.Panel1.Controls.Add(Me.Label89)
+        Me.Panel1.Controls.Add(Me.Button142)
+        Me.Panel1.Controls.Add(Me.Button138)
+        Me.Panel1.Controls.Add(Me.Label88)
+        Me.Panel1.Controls.Add(Me.Label87)
+        Me.Panel1.Controls.Add(Me.Label86)
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(232, 256)
+        '
+        'Label4
+        '
+        Me.Label4.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.Label4.ForeColor = System.Drawing.Color.Blue
+        Me.Label4.Location = New System.Drawing.Point(3, 16)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(157, 20)
+        Me.Label4.Text = "(Basic Routine) "
+        '
+        'Button1
+        '
+        Me.Button1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.Button1.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.Button1.Location = New System.Drawing.Point(4, 208)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(156, 22)
+        Me.Button1.TabIndex = 2
+        Me.Button1.Text = "Show All Chest Exercises"
+        '
+        'PictureBox5
+        '
+        Me.PictureBox5.Location = New System.Drawing.Point(139, 145)
+        Me.PictureBox5.Name = "PictureBox5"
+        Me.PictureBox5.Size = New System.Drawing.Size(25, 22)
+        '
+        'PictureBox2
+        '
+        Me.PictureBox2.Location = New System.Drawing.Point(139, 111)
+        Me.PictureBox2.Name = "PictureBox2"
+        Me.PictureBox2.Size = New System.Drawing.Size(25, 22)
+        '
+        'Label97
+        '
+        Me.Label97.Location = New System.Drawing.Point(186, 147)
+        Me.Label97.Name = "Label97"
+        Me.Label97.Size = New System.Drawing.Size(40, 20)
+        Me.Label97.Text = "12-15"
+        Me.Label97.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'Label95
+        '
+        Me.Label95.Location = New System.Drawing.Point(186, 115)
+        Me.Label95.Name = "Label95"
+        Me.Label95.Size = New System.Drawing.Size(40, 20)
+        Me.Label95.Text = "12-15"
+        Me.Label95.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'Label93
+        '
+        Me.Label93.Location = New System.Drawing.Point(168, 147)
+        Me.Label93.Name = "Label93"
+        Me.Label93.Size = New System.Drawing.Size(16, 20)
+        Me.Label93.Text = "3"
+        Me.Label93.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'Label91
+        '
+        Me.Label91.Location = New System.Drawing.Point(168, 115)
+        Me.Label91.Name = "Label91"
+        Me.Label91.Size = New System.Drawing.Size(16, 20)
+        Me.Label91.Text = "3"
+        Me.Label91.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'Label90
+        '
+        Me.Label90.Location = New System.Drawing.Point(196, 91)
+        Me.Label90.Name = "Label90"
+        Me.Label90.Size = New System.Drawing.Size(32, 20)
+        Me.Label90.Text = "Reps"
+        '
+        'Label89
+        '
+        Me.Label89.Location = New System.Drawing.Point(164, 91)
+        Me.Label89.Name = "Label89"
+        Me.Label89.Size = New System.Drawing.Size(32, 20)
+        Me.Label89.Text = "Sets"
+        '
+        'Button142
+        '
+        Me.Button142.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.Button142.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.Button142.Location = New System.Drawing.Point(4, 145)
+        Me.Button142.Name = "Button142"
+        Me.Button142.Size = New System.Drawing.Size(127, 20)
+        Me.Button142.TabIndex = 11
+        Me.Button142.Text = "Dumbbell Flyes"
+        '
+        'Button138
+        '
+        Me.Button138.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.Button138.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.Button138.Location = New System.Drawing.Point(4, 111)
+        Me.Button138.Name = "Button138"
+        Me.Button138.Size = New System.Drawing.Size(127, 20)
+        Me.Button138.TabIndex = 12
+        Me.Button138.Text = "Bench Press"
+        '
+        'Label88
+        '
+        Me.Label88.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.Label88.Location = New System.Drawing.Point(4, 91)
+        Me.Label88.Name = "Label88"
+        Me.Label88.Size = New System.Drawing.Size(117, 20)
+        Me.Label88.Text = "Exercises for: Chest"
+        '
+        'Label87
+        '
+        Me.Label87.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.Label87.Location = New System.Drawing.Point(4, 36)
+        Me.Label87.Name = "Label87"
+        Me.Label87.Size = New System.Drawing.Size(213, 47)
+        Me.Label87.Text = "Tap on any exercise to view a demonstration. Tap a worksheet to make a journal en" & _
+            "try."
+        '
+        'Label86
+        '
+        Me.Label86.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.Label86.ForeColor = System.Drawing.Color.Blue
+        Me.Label86.Location = New System.Drawing.Point(4, 0)
+        Me.Label86.Name = "Label86"
+        Me.Label86.Size = New System.Drawing.Size(188, 16)
+        Me.Label86.Text = "Muscle Gain - Chest Exercises"
+        '
+        'chest_exercises
+        '
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Inherit
+        Me.BackColor = System.Drawing.Color.White
+        Me.ClientSize = New System.Drawing.Size(282, 677)
+        Me.Controls.Add(Me.Panel1)
+        Me.Menu = Me.mainMenu1
+        Me.Name = "chest_exercises"
+        Me.Text = "Workout Wizard"
+        Me.Panel1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Private mainMenu1 As System.Windows.Forms.MainMenu
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label97 As System.Windows.Forms.Label
+    Friend WithEvents Label95 As System.Windows.Forms.Label
+    Friend WithEvents Label93 As System.Windows.Forms.Label
+    Friend WithEvents Label91 As System.Windows.Forms.Label
+    Friend WithEvents Label90 As System.Windows.Forms.Label
+    Friend WithEvents Label89 As System.Windows.Forms.Label
+    Friend WithEvents Button142 As System.Windows.Forms.Button
+    Friend WithEvents Button138 As System.Windows.Forms.Button
+    Friend WithEvents Label88 As System.Windows.Forms.Label
+    Friend WithEvents Label87 As System.Windows.Forms.Label
+    Friend WithEvents Label86 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,92 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class help_gmv
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+    Private mainMenu1 As System.Windows.Forms.MainMenu
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.mainMenu1 = New System.Windows.Forms.MainMenu
+        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.TextBox1 = New System.Windows.Forms.TextBox
+        Me.SuspendLayout()
+        '
+        'mainMenu1
+        '
+        Me.mainMenu1.MenuItems.Add(Me.MenuItem1)
+        '
+        'MenuItem1
+        '
+        Me.MenuItem1.Text = "Home"
+        '
+        'Label1
+        '
+        Me.Label1.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.Label1.ForeColor = System.Drawing.Color.Blue
+        Me.Label1.Location = New System.Drawing.Point(8, 8)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(224, 32)
+        Me.Label1.Text = "German Volume Training"
+        '
+        'TextBox1
+        '
+        Me.TextBox1.BackColor = System.Drawing.Color.White
+        Me.TextBox1.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.TextBox1.Location = New System.Drawing.Point(8, 44)
+        Me.TextBox1.Multiline = True
+        Me.TextBox1.Name = "TextBox1"
+        Me.TextBox1.ReadOnly = True
+        Me.TextBox1.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.TextBox1.Size = New System.Drawing.Size(224, 216)
+        Me.TextBox1.TabIndex = 0
+        Me.TextBox1.TabStop = False
+        Me.TextBox1.Text = "German Volume Training is one of the Muscle Gain routines. Choose it in the " & _
+            "routine list (--Change Routine--) of a 3, 4 or 5 day split page." & vbCrLf & vbCrLf & _
+            "Muscle groups of each day:" & vbCrLf & _
+            "3 days: Day 1 Chest, Shoulders, Calves. Day 2 Quadriceps, Hamstrings, Abs. Day " & _
+            "3 Back, Biceps, Triceps." & vbCrLf & _
+            "4 days: Day 1 Quads, Abs. Day 2 Chest, Shoulders, Calves. Day 3 Back, " & _
+            "Hamstrings, Abs. Day 4 Biceps, Triceps, Calves." & vbCrLf & _
+            "5 days: Day 1 Quads, Abs. Day 2 Chest, Calves. Day 3 Back, Shoulders, Abs. Day " & _
+            "4 Hamstrings, Calves. Day 5 Biceps, Triceps, Forearms." & vbCrLf & vbCrLf & _
+            "Each muscle group page names two exercises: the first for 10 sets of 10 reps, " & _
+            "the second for 3 sets of 12-15 reps. Chest, for example: Bench Press 10 x 10, " & _
+            "Dumbbell Flyes 3 x 12-15." & vbCrLf & vbCrLf & _
+            "Tap an exercise to see its demonstration, or its worksheet to record your sets. " & _
+            "Show All lists every exercise for the muscle group. Routine Overview, on the " & _
+            "split page, opens the overview."
+        '
+        'help_gmv
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
+        Me.BackColor = System.Drawing.Color.White
+        Me.ClientSize = New System.Drawing.Size(240, 268)
+        Me.Controls.Add(Me.TextBox1)
+        Me.Controls.Add(Me.Label1)
+        Me.Menu = Me.mainMenu1
+        Me.MinimizeBox = False
+        Me.Name = "help_gmv"
+        Me.Text = "Workout Wizard"
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,97 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class help_navigation
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+    Private mainMenu1 As System.Windows.Forms.MainMenu
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.mainMenu1 = New System.Windows.Forms.MainMenu
+        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.TextBox1 = New System.Windows.Forms.TextBox
+        Me.SuspendLayout()
+        '
+        'mainMenu1
+        '
+        Me.mainMenu1.MenuItems.Add(Me.MenuItem1)
+        '
+        'MenuItem1
+        '
+        Me.MenuItem1.Text = "Home"
+        '
+        'Label1
+        '
+        Me.Label1.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.Label1.ForeColor = System.Drawing.Color.Blue
+        Me.Label1.Location = New System.Drawing.Point(8, 8)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(224, 32)
+        Me.Label1.Text = "Moving Around The Program"
+        '
+        'TextBox1
+        '
+        Me.TextBox1.BackColor = System.Drawing.Color.White
+        Me.TextBox1.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.TextBox1.Location = New System.Drawing.Point(8, 44)
+        Me.TextBox1.Multiline = True
+        Me.TextBox1.Name = "TextBox1"
+        Me.TextBox1.ReadOnly = True
+        Me.TextBox1.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.TextBox1.Size = New System.Drawing.Size(224, 216)
+        Me.TextBox1.TabIndex = 0
+        Me.TextBox1.TabStop = False
+        Me.TextBox1.Text = "The start screen asks ""What would you like to do today?"". Its four pictures " & _
+            "open the same sections as its Options menu: Muscle Gain (top left), Shaping and " & _
+            "Toning (top right), Anatomy Chart (bottom left) and Training Journal (bottom " & _
+            "right). The Help menu holds these help pages, and Disclaimer is the last menu." & vbCrLf & vbCrLf & _
+            "Muscle Gain: tap 3 Days, 4 Days or 5 Days. The split page shows the muscle " & _
+            "groups of each day; tap a muscle group to see its exercises. The routine list " & _
+            "on a split page changes the routine (Basic Routine, German Volume Training, " & _
+            "Supersets), and Routine Overview opens the overview." & vbCrLf & vbCrLf & _
+            "Shaping and Toning: tap Full Body, Lower Body or Lower Body and Abs. Full Body " & _
+            "then asks for 3, 4 or 5 days." & vbCrLf & vbCrLf & _
+            "Anatomy Chart: tap a muscle to see its exercises." & vbCrLf & vbCrLf & _
+            "A page marked ""(page 1 of 2)"" has a picture beside that mark that turns to page " & _
+            "2, and page 2 has one that turns back." & vbCrLf & vbCrLf & _
+            "On an exercise page, tap an exercise to see its demonstration, or tap the " & _
+            "worksheet beside it to record your sets. The Show All buttons list every " & _
+            "exercise for that muscle group." & vbCrLf & vbCrLf & _
+            "A demonstration has the menus PLAY, CONTROLS (PAUSE, SLOWER, CHANGE VIEW) and " & _
+            "ABOUT EXERCISE (Purpose, Equipment Variations, Starting position, Performance). " & _
+            "The picture at its top right goes back." & vbCrLf & vbCrLf & _
+            "Home, in the menu of most screens, brings back the start screen."
+        '
+        'help_navigation
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
+        Me.BackColor = System.Drawing.Color.White
+        Me.ClientSize = New System.Drawing.Size(240, 268)
+        Me.Controls.Add(Me.TextBox1)
+        Me.Controls.Add(Me.Label1)
+        Me.Menu = Me.mainMenu1
+        Me.MinimizeBox = False
+        Me.Name = "help_navigation"
+        Me.Text = "Workout Wizard"
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+End Class
