@@ -158,7 +158,7 @@ Public Class aerobic_journal_erase_entry
         ' Only Yes erases; No, Cancel and closing the box all leave both databases untouched.
         If mbrest = MsgBoxResult.Yes Then
 
-            ' The workouts and the notes live in two separate database files, each deleted on its
+            ' The workouts and the notes are each deleted on their
             ' own connection with no shared transaction; if the notes delete fails, the workout
             ' rows are already gone.
             Dim myConn As New SqlCeConnection("Data Source=\My Documents\pww_cardio_dbase.sdf")
@@ -175,9 +175,9 @@ Public Class aerobic_journal_erase_entry
             myRdr.Close()
             myConn.Close()
 
-            myConn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
+            myConn = New SqlCeConnection("Data Source=\My Documents\pww_cardio_dbase.sdf")
             myConn.Open()
-            sqlstring = "DELETE FROM notes WHERE "
+            sqlstring = "DELETE FROM aerobic_notes WHERE "
             sqlstring = sqlstring & "(date = @date"
             sqlstring = sqlstring & ") "
             mycmd = New SqlCeCommand(sqlstring, myConn)

@@ -385,7 +385,7 @@ Public Class journal_edit_entries
     Private textbox9Value As Integer
     ''' <summary>
     ''' 1 after a clear press has emptied one box; the next clear press then empties all nine. Any
-    ''' digit press, or focus moving to TextBox2 to TextBox9, resets it to 0.
+    ''' digit press, or focus moving to another box, resets it to 0.
     ''' </summary>
     Private clrcounter As Integer = 0
     Private savecounter As Integer = 0
@@ -1490,7 +1490,7 @@ Public Class journal_edit_entries
             clrcounter = 1
         End If
     End Sub
-    Private Sub TextBox1_focused(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1a.GotFocus
+    Private Sub TextBox1_focused(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.GotFocus
         clrcounter = 0
     End Sub
     ''' <summary>
