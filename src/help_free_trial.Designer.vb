@@ -58,7 +58,8 @@ Partial Class help_free_trial
         Me.TextBox1.Text = "The start screen shows ""(TRIAL VERSION)"" under its title. The label marks this " & _
             "copy of the Workout Wizard as the free trial version." & vbCrLf & vbCrLf & _
             "The program does not count days of use, show an end date or ask for a " & _
-            "registration key."
+            "registration key. Some buttons of its routine and exercise pages are shown " & _
+            "greyed out and cannot be tapped in this version."
         '
         'help_free_trial
         '
