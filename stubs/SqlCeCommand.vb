@@ -54,8 +54,6 @@ Public Class SqlCeCommand
             Using reader As Mono.Data.Sqlite.SqliteDataReader = sqlite.ExecuteReader()
                 Return New SqlCeDataReader(reader)
             End Using
-        Catch ex As SqlCeException
-            Throw
         Catch ex As Exception
             Throw New SqlCeException(ex.Message, ex)
         Finally

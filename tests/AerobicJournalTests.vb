@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class AerobicJournalTests
     Private Const Cardio As String = "pww_cardio_dbase.sdf"
 
@@ -124,9 +122,7 @@ Public Class AerobicJournalTests
 
     ''' <summary>Starts afresh and opens Options > Training Journal > Aerobic Training Journal.</summary>
     Private Function OpenPick() As AerobicJournalPick
-        For Each f As FieldInfo In GetType(formTracker).GetFields(BindingFlags.NonPublic Or BindingFlags.Static)
-            If f.Name.Contains("erobic") OrElse f.Name = "frm_PickJournal" Then f.SetValue(Nothing, Nothing)
-        Next
+        Forget()
         FreshStart().MenuItem8.PerformClick()
         Click(formTracker.frm_PickJournal.PictureBox2)
         Return formTracker.frm_AerobicJournalPick
@@ -154,23 +150,11 @@ Public Class AerobicJournalTests
         Return formTracker.frm_AerobicJournalRead
     End Function
 
-    Private Sub Run(ByVal file As String, ByVal sql As String, ByVal ParamArray values() As Object)
-        Dim conn As New SqlCeConnection("Data Source=\My Documents\" & file)
-        Dim cmd As New SqlCeCommand(sql, conn)
-        For i As Integer = 0 To values.Length - 1
-            cmd.Parameters.Add(New SqlCeParameter("p" & i, values(i)))
-        Next
-        conn.Open()
-        cmd.ExecuteNonQuery()
-        conn.Close()
-    End Sub
-
     ''' <summary>Focuses the box and presses the keypad: PictureBox1 to 9, 10 for 0, 14 for the point.</summary>
     Private Sub Keys(ByVal form As Form, ByVal box As TextBox, ByVal typed As String)
         box.Focus()
         For Each k As Char In typed
-            Dim pad As String = "PictureBox" & If(k = "."c, "14", If(k = "0"c, "10", k))
-            Click(form.GetType().GetProperty(pad, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form))
+            Click(Key(form, If(k = "."c, 14, If(k = "0"c, 10, AscW(k) - AscW("0"c)))))
         Next
     End Sub
 End Class

@@ -4,15 +4,6 @@ Imports System.Reflection
 ''' Jobs 8 and 9: the exercise list pages, and the exercise demonstrations they open.
 ''' </summary>
 Public Class ExercisePagesTests
-    Private Shared ReadOnly Fields As FieldInfo() = GetType(formTracker).GetFields(BindingFlags.Static Or BindingFlags.NonPublic)
-
-    ''' <summary>Empties every formTracker field, so the next click creates its screen afresh.</summary>
-    Friend Shared Sub Forget()
-        For Each f As FieldInfo In Fields
-            f.SetValue(Nothing, Nothing)
-        Next
-    End Sub
-
     ''' <summary>
     ''' Clicks a button or picture (a button disabled by the trial through its handler) and gives the
     ''' one screen that the click stored in formTracker, after checking that it is shown.
@@ -20,7 +11,7 @@ Public Class ExercisePagesTests
     Private Shared Function Opens(ByVal target As Control) As Form
         Forget()
         If TypeOf target Is Button AndAlso target.Enabled Then DirectCast(target, Button).PerformClick() Else Click(target)
-        Dim opened As List(Of Object) = Fields.Select(Function(f) f.GetValue(Nothing)).Where(Function(v) v IsNot Nothing).ToList()
+        Dim opened As List(Of Object) = TrackerFields.Select(Function(f) f.GetValue(Nothing)).Where(Function(v) v IsNot Nothing).ToList()
         Assert.True(opened.Count = 1 AndAlso opened(0).Visible, target.FindForm().Name & "." & target.Name & " opened " & opened.Count)
         Return opened(0)
     End Function
@@ -41,13 +32,6 @@ Public Class ExercisePagesTests
     Private Shared Function IsDemonstration(ByVal t As Type) As Boolean
         Return t.GetFields(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Any(Function(f) f.FieldType Is GetType(AnimateCtl))
     End Function
-
-    Private Shared Sub CloseAll()
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Close()
-        Next
-        Forget()
-    End Sub
 
     Private Shared Function FrameChangeAfter(ByVal anim As AnimateCtl, ByVal limit As Integer) As Long
         Dim watch As Stopwatch = Stopwatch.StartNew()

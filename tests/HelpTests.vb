@@ -4,7 +4,7 @@
 Public Class HelpTests
     <Fact>
     Public Sub Each_Help_menu_item_and_Disclaimer_opens_its_page()
-        ExercisePagesTests.Forget()
+        Forget()
         Dim home As WorkoutWizard = Start()
         Dim pages As New Dictionary(Of MenuItem, Func(Of Form)) From {
             {home.MenuItem9, Function() frmhelp_navigation}, {home.MenuItem10, Function() frm_help_saving_weight_workouts},
@@ -25,7 +25,7 @@ Public Class HelpTests
 
     <Fact>
     Public Sub Question_mark_on_the_GVT_and_Supersets_chest_pages_opens_their_help()
-        ExercisePagesTests.Forget()
+        Forget()
         Dim home As WorkoutWizard = Start()
         home.MenuItem5.PerformClick()
         frmmusclegain.Button1.PerformClick()
@@ -39,9 +39,6 @@ Public Class HelpTests
         frmsupersets_chest_exercises.Button2.PerformClick()
         Assert.True(frmhelp_supersets.Visible)
 
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Close()
-        Next
-        ExercisePagesTests.Forget()
+        CloseAll()
     End Sub
 End Class

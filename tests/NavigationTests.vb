@@ -17,9 +17,7 @@ Public Class NavigationTests
 
     ''' <summary>Each test begins with every formTracker field empty, so that its pages are made afresh.</summary>
     Public Sub New()
-        For Each field In GetType(formTracker).GetFields(Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic)
-            field.SetValue(Nothing, Nothing)
-        Next
+        Forget()
     End Sub
 
     <Fact>

@@ -47,16 +47,46 @@ Module Screens
         Return seen
     End Function
 
-    ''' <summary>Runs one statement through the stand-in, as the screens do; gives the value named n that it reads.</summary>
-    Public Function Scalar(ByVal file As String, ByVal query As String) As Object
+    ''' <summary>Runs one statement through the stand-in, as the screens do, its values as ? parameters.</summary>
+    Public Function Run(ByVal file As String, ByVal query As String, ByVal ParamArray values() As Object) As SqlCeDataReader
         Dim conn As New SqlCeConnection("Data Source=\My Documents\" & file)
+        Dim cmd As New SqlCeCommand(query, conn)
+        For i As Integer = 0 To values.Length - 1
+            cmd.Parameters.Add(New SqlCeParameter("p" & i, values(i)))
+        Next
         conn.Open()
         Try
-            Dim reader As SqlCeDataReader = New SqlCeCommand(query, conn).ExecuteReader()
-            Return If(reader.Read(), reader("n"), Nothing)
+            Return cmd.ExecuteReader()
         Finally
             conn.Close()
         End Try
+    End Function
+
+    ''' <summary>Gives the value named n that the statement reads.</summary>
+    Public Function Scalar(ByVal file As String, ByVal query As String) As Object
+        Dim reader As SqlCeDataReader = Run(file, query)
+        Return If(reader.Read(), reader("n"), Nothing)
+    End Function
+
+    Public ReadOnly TrackerFields As Reflection.FieldInfo() = GetType(formTracker).GetFields(Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic)
+
+    ''' <summary>Empties every formTracker field, so the next click creates its screen afresh.</summary>
+    Public Sub Forget()
+        For Each f As Reflection.FieldInfo In TrackerFields
+            f.SetValue(Nothing, Nothing)
+        Next
+    End Sub
+
+    Public Sub CloseAll()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Close()
+        Next
+        Forget()
+    End Sub
+
+    ''' <summary>A worksheet's keypad key: PictureBox1 to 9, 10 for 0, and the sheet's other keys.</summary>
+    Public Function Key(ByVal sheet As Form, ByVal n As Integer) As Object
+        Return sheet.GetType().GetProperty("PictureBox" & n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(sheet)
     End Function
 
     Public Sub Click(ByVal target As Object)

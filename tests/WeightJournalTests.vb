@@ -13,10 +13,6 @@ Public Class WeightJournalTests
         Next
     End Sub
 
-    Private Shared Function Key(ByVal sheet As Form, ByVal n As Integer) As Object
-        Return sheet.GetType().GetProperty("PictureBox" & n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(sheet)
-    End Function
-
     Private Shared Function Texts(ByVal ParamArray boxes() As TextBox) As String
         Return String.Join(",", boxes.Select(Function(b) b.Text))
     End Function
@@ -31,10 +27,7 @@ Public Class WeightJournalTests
 
     ' Options > Training Journal > Weight Training Journal, on a fresh start.
     Private Shared Function WeightJournal() As WeightJournalPick
-        formTracker.frm_PickJournal = Nothing : formTracker.frmWeightJournalPick = Nothing
-        formTracker.frm_WeightTrainingSheet = Nothing : formTracker.frmjournal_addnotes = Nothing : formTracker.frmwts = Nothing
-        formTracker.frmjournal_dates = Nothing : formTracker.frmjournal_exercises = Nothing : formTracker.frmjournal_viewnotes = Nothing
-        formTracker.frmjournal_edit_entries = Nothing : formTracker.frmjournal_erase_exercise = Nothing : formTracker.frmjournal_erase_entry = Nothing
+        Forget()
         FreshStart().MenuItem8.PerformClick()
         Click(formTracker.frm_PickJournal.PictureBox1)
         Return formTracker.frmWeightJournalPick
@@ -49,19 +42,6 @@ Public Class WeightJournalTests
             sheet.TextBox1.Text = "1" : sheet.TextBox2.Text = saved(1) : sheet.TextBox3.Text = saved(2)
             Messages(Sub() Click(sheet.PictureBox13))
         Next
-    End Sub
-
-    ' No screen saves under another day than today: the earlier day is written as the screens
-    ' write it, its values as parameters.
-    Private Shared Sub Insert(ByVal query As String, ByVal ParamArray values() As Object)
-        Dim conn As New SqlCeConnection("Data Source=\My Documents\" & Journal)
-        conn.Open()
-        Dim cmd As New SqlCeCommand(query, conn)
-        For i As Integer = 0 To values.Length - 1
-            cmd.Parameters.Add(New SqlCeParameter("p" & i, values(i)))
-        Next
-        cmd.ExecuteNonQuery()
-        conn.Close()
     End Sub
 
     <Fact>
@@ -121,8 +101,10 @@ Public Class WeightJournalTests
         Dim pick As WeightJournalPick = WeightJournal()
         SaveToday(pick, {"Bench Press", "100", "10"}, {"Squats", "150", "8"})
         Dim earlier As Date = Date.Today.AddDays(-7)
-        Insert("INSERT INTO workout_ppc (user_name, date, exercise, set_number, weight, reps) VALUES (?, ?, ?, ?, ?, ?)", "xxx", earlier, "Bench Press", 1, 90, 12)
-        Insert("INSERT INTO notes (user_name, date, words) VALUES (?, ?, ?)", "xxx", earlier, "Light day")
+        ' No screen saves under another day than today: the earlier day is written as the screens
+        ' write it, its values as parameters.
+        Run(Journal, "INSERT INTO workout_ppc (user_name, date, exercise, set_number, weight, reps) VALUES (?, ?, ?, ?, ?, ?)", "xxx", earlier, "Bench Press", 1, 90, 12)
+        Run(Journal, "INSERT INTO notes (user_name, date, words) VALUES (?, ?, ?)", "xxx", earlier, "Light day")
         Click(pick.PictureBox2)
         Dim book As wts = formTracker.frmwts
 
