@@ -97,6 +97,7 @@ Public Class anatomy
         If frmanatomyB Is Nothing Then
             frmanatomyB = New anatomyB()
         End If
+        Me.Hide()
         frmanatomyB.Show()
     End Sub
 

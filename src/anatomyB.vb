@@ -89,6 +89,7 @@ Public Class anatomyB
         If frmanatomy Is Nothing Then
             frmanatomy = New anatomy()
         End If
+        Me.Hide()
         frmanatomy.Show()
     End Sub
 

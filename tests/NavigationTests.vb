@@ -71,19 +71,25 @@ Public Class NavigationTests
 
     <Fact>
     Public Sub Anatomy_Chart_front_and_back_open_each_muscle_exercise_list()
+        Dim openLists = Sub(view As Form)
+                            For Each b In All(view).OfType(Of Button)().Where(Function(x) Not x.Text.EndsWith("View")).ToList()
+                                Dim list = Tap(b)
+                                Assert.True(list IsNot Nothing, b.Text & " opens nothing")
+                                Assert.Equal(Stems(b.Text) & "exercisesall", Norm(list))
+                                list.Hide()
+                            Next
+                        End Sub
         Dim front = Go(Start(), "Anatomy Chart")
         Assert.Same(frmanatomy, front)
+        openLists(front)
         Dim back = Go(front, "Back View")
         Assert.Same(frmanatomyB, back)
-        For Each b In {front, back}.SelectMany(AddressOf All).OfType(Of Button)().Where(Function(x) Not x.Text.EndsWith("View")).ToList()
-            Dim list = Tap(b)
-            Assert.True(list IsNot Nothing, b.Text & " opens nothing")
-            Assert.Equal(Stems(b.Text) & "exercisesall", Norm(list))
-            list.Hide()
-        Next
-        frmanatomy = Nothing ' the front view stays open behind the back; Front View then makes it anew
-        front = Go(back, "Front View")
-        Assert.Same(frmanatomy, front)
+        Assert.False(front.Visible)
+        openLists(back)
+        Assert.Same(front, Go(back, "Front View"))
+        Assert.False(back.Visible)
+        Assert.Same(back, Go(front, "Back View"))
+        Assert.False(front.Visible)
     End Sub
 
     ''' <summary>Options &gt; Muscle Gain, 3, 4 and 5 Days, then the routine (a column of Splits) chosen in each list.</summary>
