@@ -107,9 +107,8 @@ Public Class Aerobics_Sheet
             If TextBox1.Text > 10000 Then
                 TextBox1.Text = "1"
             End If
-            ' The saved value comes from this numeric copy, not from the box text. Only keypad
-            ' presses and clears update it, so text typed directly or placed by autofill does not
-            ' reach the database.
+            ' The saved value comes from this numeric copy, not from the box text. Keypad presses,
+            ' clears and autofill update it, so text typed directly does not reach the database.
             textbox1Value = TextBox1.Text
         End If
         If TextBox2.Focused = True Then
@@ -805,6 +804,9 @@ Public Class Aerobics_Sheet
                 saveConnection.Open()
                 Cmd.ExecuteNonQuery()
             Catch SqlEx As SqlCeException
+                MsgBox("Your " + thisexercise + " session could not be saved. " & SqlEx.Message, , "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 If saveConnection.State = ConnectionState.Open Then
                     saveConnection.Close()
@@ -911,6 +913,12 @@ Public Class Aerobics_Sheet
     Private Sub createWorksheet()
         CheckBox1.CheckState = CheckState.Unchecked
         checkboxcounter = 0
+        decimalcounter1 = 0
+        decimalcounter2 = 0
+        decimalcounter3 = 0
+        decimalcounter4 = 0
+        decimalcounter5 = 0
+        decimalcounter6 = 0
         exname = cmbExercise.Text
         If exname = "" Then
             Exit Sub
@@ -937,6 +945,12 @@ Public Class Aerobics_Sheet
     ''' checkbox and checkboxcounter as they are.
     ''' </summary>
     Private Sub createWorksheet2()
+        decimalcounter1 = 0
+        decimalcounter2 = 0
+        decimalcounter3 = 0
+        decimalcounter4 = 0
+        decimalcounter5 = 0
+        decimalcounter6 = 0
         exname = newExercise
         If exname = "" Then
             Exit Sub
@@ -990,6 +1004,9 @@ Public Class Aerobics_Sheet
                     addConnection.Open()
                     Cmd.ExecuteNonQuery()
                 Catch ax As SqlCeException
+                    MsgBox(newExercise & " could not be added. " & ax.Message, , "Workout Wizard")
+                    savecounter = 0
+                    Exit Sub
                 Finally
                     If addConnection.State = ConnectionState.Open Then
                         addConnection.Close()
@@ -1092,6 +1109,12 @@ Public Class Aerobics_Sheet
             TextBox6.Text = ""
             textbox6Value = 0
             TextBox1.Focus()
+            decimalcounter1 = 0
+            decimalcounter2 = 0
+            decimalcounter3 = 0
+            decimalcounter4 = 0
+            decimalcounter5 = 0
+            decimalcounter6 = 0
             checkboxcounter = 0
         End If
     End Sub
@@ -1157,26 +1180,36 @@ Public Class Aerobics_Sheet
         ' Each zero is shown as an empty box so that keypad entry starts fresh rather than
         ' appending to "0".
         TextBox1.Text = lastLevel
+        textbox1Value = lastLevel
+        If TextBox1.Text.IndexOf(".") >= 0 Then decimalcounter1 = 1 Else decimalcounter1 = 0
         If TextBox1.Text = 0 Then
             TextBox1.Text = ""
         End If
         TextBox2.Text = lastSpeed
+        textbox2Value = lastSpeed
+        If TextBox2.Text.IndexOf(".") >= 0 Then decimalcounter2 = 1 Else decimalcounter2 = 0
         If TextBox2.Text = 0 Then
             TextBox2.Text = ""
         End If
         TextBox3.Text = lastDuration
+        textbox3Value = lastDuration
+        If TextBox3.Text.IndexOf(".") >= 0 Then decimalcounter3 = 1 Else decimalcounter3 = 0
         If TextBox3.Text = 0 Then
             TextBox3.Text = ""
         End If
         TextBox4b.Text = lastDistance 'units are carried over from original entry
+        textbox4bValue = lastDistance
+        If TextBox4b.Text.IndexOf(".") >= 0 Then decimalcounter4 = 1 Else decimalcounter4 = 0
         If TextBox4b.Text = 0 Then
             TextBox4b.Text = ""
         End If
         TextBox5.Text = lastHeartRate
+        textbox5Value = lastHeartRate
         If TextBox5.Text = 0 Then
             TextBox5.Text = ""
         End If
         TextBox6.Text = lastCalsBurned
+        textbox6Value = lastCalsBurned
         If TextBox6.Text = 0 Then
             TextBox6.Text = ""
         End If
