@@ -1097,6 +1097,9 @@ Partial Public Class Barbell_Extensions_Sheet
                 myCmd3.ExecuteNonQuery()
 
             Catch ex As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Return
 
 
             Finally
@@ -1209,14 +1212,24 @@ Partial Public Class Barbell_Extensions_Sheet
     End Sub
 
     ''' <summary>
-    ''' This fills the grid with up to three rows from the latest session of thisexercise. If every
-    ''' set number read is 0, the user gets a message and the boxes stay blank.
+    ''' This fills the grid with up to three rows from the latest session of thisexercise. If no
+    ''' row is found, the user gets a message and the boxes stay blank.
     ''' </summary>
     Public Sub autofill()
         Dim counter As Integer = 1
 
         ' It is set here because otherwise only the save handler assigns thisexercise.
         thisexercise = "Barbell Extensions"
+
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
 
         TextBox1.Text = ""
         TextBox2.Text = ""
@@ -1233,21 +1246,28 @@ Partial Public Class Barbell_Extensions_Sheet
         Dim sqlConn As New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         sqlConn.Open()
         ' This query picks the latest session for the exercise. Rows sort newest date first, then
-        ' by set number, and the loop below keeps only the first three. DISTINCT folds identical
-        ' rows into one, such as the same sets saved twice on one day or the 0/0/0 rows stored for
-        ' unused sets. Example: today set 1 is saved with weight 50 and reps 8, and sets 2 and 3
-        ' are left blank, which stores (1,50,8), (0,0,0) and (0,0,0). The query then returns
-        ' (0,0,0) first, then (1,50,8), then the first row of the previous date.
+        ' by set number, and the loop below keeps only the first three rows of the newest date.
+        ' DISTINCT folds identical rows into one, such as the same sets saved twice on one day.
+        ' The 0/0/0 rows stored for unused sets are left out. Example: today set 1 is saved with
+        ' weight 50 and reps 8, and sets 2 and 3 are left blank, which stores (1,50,8), (0,0,0)
+        ' and (0,0,0). The query then returns (1,50,8), then the rows of the previous date.
         Dim sql As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sql = sql & "(exercise = ?"
+        sql = sql & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sql = sql & ")  ORDER BY date DESC,set_number"
 
         Dim cmd As New SqlCeCommand(sql, sqlConn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters.Item("exercise").Value = thisexercise
         Dim datareader As SqlCeDataReader = cmd.ExecuteReader
-        ' Only the first three rows fill slots. Any later rows are read and skipped.
+        ' Only the first three rows fill slots. A row from an older date ends the loop, and any
+        ' further rows of the newest date are read and skipped.
+        Dim lastDate As Date
         Do While datareader.Read
+            If counter = 1 Then
+                lastDate = CDate(datareader.Item("date"))
+            ElseIf CDate(datareader.Item("date")) <> lastDate Then
+                Exit Do
+            End If
             If counter = 1 Then
                 SET1 = datareader.Item("set_number")
                 WEIGHT1 = datareader.Item("weight")
@@ -1268,9 +1288,8 @@ Partial Public Class Barbell_Extensions_Sheet
         datareader.Close()
         sqlConn.Close()
 
-        ' The message appears only when all three set numbers are 0. The boxes are still filled
-        ' below.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message appears only when no row was read, so the boxes stay blank.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
