@@ -32,8 +32,8 @@ Public Class Barbell_Press_Sheet
     ' ********* Autofill Variables *********
     Dim checkboxcounter As Integer = 0       ' toggle for checkbox-autofill pre-fill 1 = checked / 0 = unchecked (triggered by check changed event)
     ''' <summary>
-    ''' Filled by autofill from the newest rows. They are fields, so when fewer than three rows come
-    ''' back, the missing slots keep whatever an earlier call left in them.
+    ''' Filled by autofill from the newest rows. autofill sets them to 0 first, so when fewer than
+    ''' three rows come back, the missing slots stay 0.
     ''' </summary>
     Dim SET1, WEIGHT1, REPS1, SET2, WEIGHT2, REPS2, SET3, WEIGHT3, REPS3 As Integer
 
@@ -1062,6 +1062,9 @@ Public Class Barbell_Press_Sheet
                 cmd3.ExecuteNonQuery()   ' load values into database
 
             Catch ex As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, , "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' If Open failed, the state is not Open and there is nothing to close.
                 If cn.State = ConnectionState.Open Then
@@ -1070,8 +1073,8 @@ Public Class Barbell_Press_Sheet
             End Try
             ' presents an option for adding exercise sets in the event that there are more than three for this exercise
             Dim retVal As MsgBoxResult
-            ' This dialog shows after the Try block whether or not an SqlCeException was caught,
-            ' since the Catch is empty.
+            ' This dialog shows only when every insert succeeded, since the Catch leaves the
+            ' handler.
             retVal = MsgBox("Your " & thisexercise & " sets have been saved. Will you be adding more sets for this exercise?", MsgBoxStyle.YesNo, "Workout Wizard")
             If retVal = MsgBoxResult.Yes Then
                 TextBox1.Text = ""
@@ -1165,6 +1168,15 @@ Public Class Barbell_Press_Sheet
         ' Only rows 1 to 3 are copied. Any further rows are read and skipped.
         Dim counter As Integer = 1          ' counts how many records have been fetched (at the moment only up to three records)
         thisexercise = "Barbell Press"          ' change this for the other instances of this form
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""
@@ -1183,18 +1195,20 @@ Public Class Barbell_Press_Sheet
         Dim sCmd As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
         ' Only exercise is filtered, so rows for every user_name are read. DISTINCT merges rows
         ' that match on date, set, weight and reps, so saving the same set twice in one day shows
-        ' it once.
-        sCmd = sCmd & "(exercise = ?"
+        ' it once. The 0/0/0 rows that the save stores for blank grid rows are left out.
+        sCmd = sCmd & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sCmd = sCmd & ")  ORDER BY date DESC,set_number"
         Dim cmd As SqlCeCommand = New SqlCeCommand(sCmd, cn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", thisexercise))
-        ' Newest date first, then by ascending set number. Rows saved as set 0 from blank grid
-        ' rows sort ahead of sets 1 to 3 for that date. When the newest date has fewer than three
-        ' rows, the remaining slots come from earlier dates.
+        ' Newest date first, then by ascending set number. Only rows of the newest date fill
+        ' slots; a row of an earlier date ends the loop.
         Dim reader As SqlCeDataReader = cmd.ExecuteReader()
+        Dim lastDate As Date
 
         Do While (reader.Read)
+            If counter > 1 AndAlso CDate(reader.Item("date")) <> lastDate Then Exit Do
             If counter = 1 Then
+                lastDate = CDate(reader.Item("date"))
                 ' reader.Item returns Object, and the assignment converts it to Integer. This
                 ' relies on set_number, weight and reps holding numbers.
                 SET1 = reader.Item("set_number")
@@ -1214,10 +1228,8 @@ Public Class Barbell_Press_Sheet
         reader.Close()
         cn.Close()
 
-        ' This depends on all three set numbers being zero. It holds on the first call with no
-        ' matching rows, since the fields start at 0, but not after an earlier call has filled
-        ' them.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' This shows only when no row was read, so nothing is filled.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", , "Workout Wizard")
         End If
 
