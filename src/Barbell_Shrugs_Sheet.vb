@@ -1077,6 +1077,9 @@ Public Class Barbell_Shrugs_Sheet
             tmpCommand3.ExecuteNonQuery()
 
         Catch ex As SqlCeException
+            MsgBox("Your " + thisexercise + " sets could not be saved. " + ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+            savecounter = 0
+            Exit Sub
         Finally
             If tmpConnection.State = ConnectionState.Open Then
                 tmpConnection.Close()
@@ -1170,13 +1173,22 @@ Public Class Barbell_Shrugs_Sheet
     End Sub
 
     ''' <summary>
-    ''' Loads up to three stored rows for this exercise into the grid, most recent date first. It
+    ''' Loads up to three stored rows of this exercise's most recent date into the grid. It
     ''' blanks the boxes first but leaves the textboxNValue fields as they were.
     ''' </summary>
     Sub autofill()
         Dim setcounter As Integer = 1
         ' This must match the exercise name the save handler writes, or the query finds nothing.
         thisexercise = "Barbell Shrugs"
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""
@@ -1196,13 +1208,11 @@ Public Class Barbell_Shrugs_Sheet
         connx.Open()
         ' DISTINCT merges identical rows, so the same three sets saved twice on one day come back
         ' once. Rows sort newest date first, then by set number within a date. Only the first
-        ' three rows fill the grid. A row saved blank (set 0) sorts ahead of set 1. Example: one
-        ' day saved as 1/100/10 with rows 2 and 3 blank gives two distinct rows, (0,0,0) then
-        ' (1,100,10). Grid row 1 shows blank and row 2 shows 1, 100, 10. If the latest date has
-        ' fewer than three distinct rows, the remaining slots come from earlier dates. The query
-        ' has no user_name filter.
+        ' three rows of the latest date fill the grid. A row saved blank (0,0,0) is left out.
+        ' Example: one day saved as 1/100/10 with rows 2 and 3 blank gives the one row
+        ' (1,100,10), shown in grid row 1. The query has no user_name filter.
         Dim sql As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sql = sql + "(exercise = ?"
+        sql = sql + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sql = sql + ") " & " ORDER BY date DESC,set_number"
         Dim cmmd As New SqlCeCommand(sql, connx)
         ' The single ? marker binds by position to this parameter.
@@ -1210,9 +1220,12 @@ Public Class Barbell_Shrugs_Sheet
         cmmd.Parameters("exercise").Value = thisexercise
         Dim dtarzr As SqlCeDataReader = cmmd.ExecuteReader
         ' setcounter picks the grid row for each result. Rows after the third are read but not
-        ' used.
+        ' used, and a row of an earlier date ends the loop.
+        Dim lastDate As Date
         Do While dtarzr.Read
+            If setcounter > 1 AndAlso CType(dtarzr("date"), Date) <> lastDate Then Exit Do
             If setcounter = 1 Then
+                lastDate = CType(dtarzr("date"), Date)
                 SET1 = CType(dtarzr("set_number"), Integer)
                 WEIGHT1 = CType(dtarzr("weight"), Integer)
                 REPS1 = CType(dtarzr("reps"), Integer)
@@ -1233,9 +1246,8 @@ Public Class Barbell_Shrugs_Sheet
         dtarzr.Close()
         connx.Close()
 
-        ' All three set numbers being 0 is taken as no history. The boxes are still filled below,
-        ' with zeros shown as blanks.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' No row read is taken as no history. The boxes stay blank below.
+        If setcounter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
         TextBox1.Text = CType(SET1, String)
