@@ -44,8 +44,8 @@ Partial Public Class Barbell_Upright_Rows_Sheet
     ''' </summary>
     Private checkboxcounter As Integer = 0
     ''' <summary>
-    ''' These hold the set, weight and reps read by the last recall. They are fields, so they keep
-    ''' their values between recalls.
+    ''' These hold the set, weight and reps read by the last recall. Each recall sets them to 0
+    ''' first.
     ''' </summary>
     Private SET1 As Integer
     Private WEIGHT1 As Integer
@@ -1202,6 +1202,9 @@ Partial Public Class Barbell_Upright_Rows_Sheet
 
 
             Catch ex As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Runs whether or not an insert raised, so the connection opened above is closed
                 ' on both paths.
@@ -1314,8 +1317,9 @@ Partial Public Class Barbell_Upright_Rows_Sheet
     End Sub
     ''' <summary>
     ''' Recalls rows for this exercise into the three sets. Rows come newest date first, then by
-    ''' set_number ascending within that date. Only the first three rows are used; any further rows
-    ''' are read and ignored. DISTINCT merges rows with the same date, set, weight and reps, so a
+    ''' set_number ascending within that date. Only the first three rows of the newest date are
+    ''' used; a row of an earlier date ends the reading. The 0/0/0 rows stored for blank sets are
+    ''' left out. DISTINCT merges rows with the same date, set, weight and reps, so a
     ''' set saved twice on one day with the same numbers shows once.
     ''' </summary>
     Sub autofill()
@@ -1331,6 +1335,15 @@ Partial Public Class Barbell_Upright_Rows_Sheet
 
         ' Filters the recall query; it must stay identical to the name used by the save.
         thisexercise = "Barbell Upright Rows"
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""
@@ -1346,7 +1359,7 @@ Partial Public Class Barbell_Upright_Rows_Sheet
         con = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         con.Open()
         Dim query As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        query = query & "(" & "exercise = ?"
+        query = query & "(" & "exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         query = query & ")  ORDER BY date DESC,set_number"
 
 
@@ -1356,9 +1369,12 @@ Partial Public Class Barbell_Upright_Rows_Sheet
         cmds.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmds.Parameters("exercise").Value = thisexercise
         rdr = cmds.ExecuteReader()
+        Dim lastDate As Date
 
         While rdr.Read()
+            If focuscuratorCount > 1 AndAlso CDate(rdr("date")) <> lastDate Then Exit While
             If focuscuratorCount = 1 Then
+                lastDate = CDate(rdr("date"))
                 SET1 = rdr("set_number")
                 WEIGHT1 = rdr("weight")
                 REPS1 = rdr("reps")
@@ -1377,9 +1393,8 @@ Partial Public Class Barbell_Upright_Rows_Sheet
         End While
         rdr.Close()
         con.Close()
-        ' The message is only a notice. The boxes are still filled below, and zeros show as
-        ' blanks.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message shows only when no row was read, and the boxes then stay blank.
+        If focuscuratorCount = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", _
             MsgBoxStyle.OkOnly, "Workout Wizard")
 
