@@ -1529,6 +1529,9 @@ Public Class Barbell_Wrist_Curls_Sheet
         ' sharing the same user_name, date and exercise.
         AddSetThree.ExecuteNonQuery()
       Catch SaveException As SqlCeException
+        MsgBox("Your " & thisexercise & " sets could not be saved. " & SaveException.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+        savecounter = 0
+        Exit Sub
       Finally
         If SaveResults.State = ConnectionState.Open Then
           SaveResults.Close()
@@ -1624,9 +1627,18 @@ Public Class Barbell_Wrist_Curls_Sheet
   End Sub
 
   Public Sub autofill()
-    ' SET1 to REPS3 are fields and are not reset here. A slot that gets no row keeps its value
-    ' from an earlier call on this form, or 0 on the first call.
+    ' SET1 to REPS3 are fields and are reset here, so a slot that gets no row stays 0.
     Dim Position As Integer = 1
+    Dim LastDate As Date
+    SET1 = 0
+    WEIGHT1 = 0
+    REPS1 = 0
+    SET2 = 0
+    WEIGHT2 = 0
+    REPS2 = 0
+    SET3 = 0
+    WEIGHT3 = 0
+    REPS3 = 0
     ' This must match the exercise text the save writes, since rows are selected on it alone.
     thisexercise = "Barbell Wrist Curls"
     TextBox1.Text = ""
@@ -1644,12 +1656,11 @@ Public Class Barbell_Wrist_Curls_Sheet
     Dim GetResults As New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
     GetResults.Open()
 
-    ' DISTINCT collapses identical rows, for example two zero rows from unused lines saved the
-    ' same day, or the same set saved twice that day. Ordering by date descending, then set_number
-    ' ascending, puts the latest day first. Rows from unused lines carry set_number 0, so they
-    ' come before the numbered sets of that day.
+    ' DISTINCT collapses identical rows, for example the same set saved twice that day. Ordering
+    ' by date descending, then set_number ascending, puts the latest day first. The zero rows
+    ' stored for unused lines are left out.
     Dim SQL As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-    SQL = SQL & "(exercise = ?"
+    SQL = SQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
     SQL = SQL & ") " & " ORDER BY date DESC,set_number"
     Dim Command1 As New SqlCeCommand(SQL, GetResults)
     Command1.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1657,11 +1668,12 @@ Public Class Barbell_Wrist_Curls_Sheet
     Dim datareader As SqlCeDataReader
     datareader = Command1.ExecuteReader()
 
-    ' Only the first three rows are copied; later rows are read and skipped. Rows from the latest
-    ' date fill the slots first. If that day has fewer than three rows, the remaining slots take
-    ' rows from earlier dates.
+    ' Only the first three rows of the latest date are copied; later rows of that date are read
+    ' and skipped, and a row of an earlier date ends the loop.
     Do While datareader.Read()
+      If Position > 1 AndAlso CType(datareader("date"), Date) <> LastDate Then Exit Do
       If Position = 1 Then
+        LastDate = CType(datareader("date"), Date)
         SET1 = CType(datareader("set_number"), Integer)
         WEIGHT1 = CType(datareader("weight"), Integer)
         REPS1 = CType(datareader("reps"), Integer)
@@ -1683,8 +1695,8 @@ Public Class Barbell_Wrist_Curls_Sheet
     datareader.Close()
     GetResults.Close()
 
-    ' Only the set numbers are checked, so rows saved with set number 0 count as no entries.
-    If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+    ' The message shows only when no row was read.
+    If Position = 1 Then
       MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
     End If
 
