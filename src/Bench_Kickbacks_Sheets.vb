@@ -1547,6 +1547,9 @@ Public Class Bench_Kickbacks_Sheets
                 SetCommand_3.ExecuteNonQuery()
 
             Catch exp As SqlServerCe.SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & exp.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' The connection is closed only when it was opened, so a failure before Open
                 ' leaves nothing to close.
@@ -1650,7 +1653,7 @@ Public Class Bench_Kickbacks_Sheets
     End Sub
     ''' <summary>
     ''' Loads the most recent saved sets for this exercise into the nine fields. At most the first
-    ''' three rows read are used.
+    ''' three rows of the newest date are used.
     ''' </summary>
     Public Sub autofill()
         Dim Cmd As SqlServerCe.SqlCeCommand
@@ -1662,6 +1665,15 @@ Public Class Bench_Kickbacks_Sheets
         ' This name must match the exercise value the save handler writes. Otherwise no rows
         ' match.
         thisexercise = "Bench Kickbacks"
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""
@@ -1679,9 +1691,10 @@ Public Class Bench_Kickbacks_Sheets
         ' Rows come newest date first, then by set number. Saves on the same day share one date,
         ' so their rows interleave. Example: two same-day saves of sets 1, 2, 3 with different
         ' weights come back as 1, 1, 2, 2, 3, 3, and the first three read are 1, 1, 2. DISTINCT
-        ' drops rows that are identical in all four columns.
+        ' drops rows that are identical in all four columns. The 0/0/0 rows that the save stores
+        ' for blank rows are left out.
         SQLquery = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        SQLquery = SQLquery & "(exercise = ?"
+        SQLquery = SQLquery & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         SQLquery = SQLquery & ")  ORDER BY date DESC,set_number"
 
         Cmd = New SqlServerCe.SqlCeCommand(SQLquery, Sqlconnect)
@@ -1689,10 +1702,14 @@ Public Class Bench_Kickbacks_Sheets
         Cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("exercise", SqlDbType.NVarChar, 35))
         Cmd.Parameters("exercise").Value = thisexercise
         dr = Cmd.ExecuteReader()
+        Dim lastDate As Date
         While dr.Read()
 
-            ' Only the first three rows are kept. Later rows are read and skipped.
+            ' Only the first three rows of the newest date are kept. Later rows of that date are
+            ' read and skipped, and a row of an earlier date ends the loop.
+            If counter > 1 AndAlso CDate(dr.Item("date")) <> lastDate Then Exit While
             If counter = 1 Then
+                lastDate = CDate(dr.Item("date"))
                 SET1 = dr.Item("set_number")
                 WEIGHT1 = dr.Item("weight")
                 REPS1 = dr.Item("reps")
@@ -1711,9 +1728,8 @@ Public Class Bench_Kickbacks_Sheets
         dr.Close()
         Sqlconnect.Close()
 
-        ' The message is shown only when all three set numbers are 0, as they are when no row has
-        ' been read.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message is shown only when no row has been read.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
