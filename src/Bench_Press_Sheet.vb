@@ -1096,6 +1096,10 @@ Public Class Bench_Press_Sheet
                 insert3.Parameters("reps").Value = exReps3
                 insert3.ExecuteNonQuery()
             Catch exception As SqlCeException
+                ' The grid is kept as it is so the sets can be saved again.
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & exception.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' The connection is closed only if it reached the open state.
                 If dbconnect.State = ConnectionState.Open Then
@@ -1176,8 +1180,8 @@ Public Class Bench_Press_Sheet
     Dim checkboxcounter As Integer = 0
 
     ''' <summary>
-    ''' Rows read by autofill. Slots 1 to 3 hold the first three rows of its query, as set number,
-    ''' weight and reps.
+    ''' Rows read by autofill. Slots 1 to 3 hold the first three rows of the latest day of its
+    ''' query, as set number, weight and reps.
     ''' </summary>
     Dim SET1, WEIGHT1, REPS1, SET2, WEIGHT2, REPS2, SET3, WEIGHT3, REPS3 As Integer
 
@@ -1229,6 +1233,15 @@ Public Class Bench_Press_Sheet
         Dim counter As Integer = 1
 
         thisexercise = "Bench Press"
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
 
         'All Textboxes Clearing
         TextBox1.Text = ""
@@ -1256,10 +1269,14 @@ Public Class Bench_Press_Sheet
         cmd.Parameters("exercise").Value = thisexercise
         dbReader = cmd.ExecuteReader()
 
-        ' Only the first three rows fill the slots. Later rows are read and ignored, so if the
-        ' latest day has more than three sets, the rest are not shown.
+        ' Only the first three rows of the latest day fill the slots. Later rows of that day are
+        ' read and ignored, so if it has more than three sets, the rest are not shown. A row of an
+        ' earlier day ends the loop.
+        Dim lastDate As Date
         While dbReader.Read()
+            If counter > 1 AndAlso CDate(dbReader("date")) <> lastDate Then Exit While
             If counter = 1 Then
+                lastDate = CDate(dbReader("date"))
                 SET1 = CInt(dbReader("set_number"))
                 WEIGHT1 = CInt(dbReader("weight"))
                 REPS1 = CInt(dbReader("reps"))
@@ -1278,8 +1295,8 @@ Public Class Bench_Press_Sheet
         dbReader.Close()
 
         dbconnect.Close()
-        ' The query never returns set number 0. A zero in all three set slots therefore means no
-        ' row has ever been loaded into them.
+        ' The query never returns set number 0, and the slots start at 0. A zero in all three set
+        ' slots therefore means no row was read.
         If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
