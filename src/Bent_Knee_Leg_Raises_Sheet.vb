@@ -1016,9 +1016,6 @@ Public Class Bent_Knee_Leg_Raises_Sheet
         'saves entries to database
         'check savecounter to avoid multiple entries
         If savecounter = 0 Then
-            ' savecounter stays 1 for the whole save and returns to 0 at the end, so a save
-            ' started while another is still running does nothing.
-            savecounter = 1
             ' Empty boxes become "0" first because converting an empty string to Integer throws. A
             ' set left blank is therefore still saved, as a row of zeros.
             If TextBox1.Text = "" Then TextBox1.Text = 0
@@ -1043,6 +1040,10 @@ Public Class Bent_Knee_Leg_Raises_Sheet
             textbox7bValue = TextBox7b.Text
             textbox8Value = TextBox8.Text
             textbox9Value = TextBox9.Text
+            ' savecounter is set only once the text has converted, so a box that does not convert
+            ' leaves it 0. It stays 1 for the rest of the save and returns to 0 at the end, so a
+            ' save started while another is still running does nothing.
+            savecounter = 1
             ' The mapping follows the layout. TextBox1, 2 and 3 are set, weight and reps of the
             ' first row, TextBox4b, 5 and 6 of the second, and TextBox7b, 8 and 9 of the third.
             exSet1 = textbox1Value
@@ -1143,7 +1144,9 @@ Public Class Bent_Knee_Leg_Raises_Sheet
                 'Execute the sql add
                 cmd3.ExecuteNonQuery()
             Catch ex As SqlCeException
-
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' This closes the connection whether the inserts succeeded or threw a
                 ' SqlCeException.
@@ -1243,13 +1246,22 @@ Public Class Bent_Knee_Leg_Raises_Sheet
         End If
     End Sub
     ''' <summary>
-    ''' Fills the nine boxes from the first three rows of saved history for this exercise.
+    ''' Fills the nine boxes from the first three rows of the latest saved day for this exercise.
     ''' </summary>
     Sub autofill()
         ' open connection
         Dim count As Integer = 1
         ' This must equal the exercise name used when saving.
         thisexercise = "Bent-Knee Leg Raises"
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
 
         TextBox1.Text = ""
         TextBox2.Text = ""
@@ -1271,12 +1283,12 @@ Public Class Bent_Knee_Leg_Raises_Sheet
           "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
 
         ' DISTINCT over date, set, weight and reps collapses identical sets saved more than once
-        ' on the same day, for example after two saves with the same values.
-        myQuery = myQuery + "(exercise = ?"
+        ' on the same day, for example after two saves with the same values. The rows of zeros
+        ' saved for empty sets are left out.
+        myQuery = myQuery + "(exercise = ? AND (set_number <> 0 OR weight <> 0 OR reps <> 0)"
         ' Rows come newest date first, then in ascending set number within that date. For example,
         ' sets 1, 2 and 3 saved today and sets 1 and 2 saved yesterday give today's 1, 2 and 3. If
-        ' the newest date has only two distinct rows, the third slot takes the first row of the
-        ' next older date.
+        ' the newest date has only two distinct rows, the third slot stays empty.
         myQuery = myQuery + ")  ORDER BY date DESC,set_number"
         ' Execute query
         Dim myCommand As New SqlCeCommand(myQuery, myConnection3)
@@ -1284,12 +1296,16 @@ Public Class Bent_Knee_Leg_Raises_Sheet
         myCommand.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         myCommand.Parameters("exercise").Value = thisexercise
         Dim myReader As SqlCeDataReader = myCommand.ExecuteReader()
+        Dim lastDate As Date
 
         While myReader.Read()
 
 
-            ' Only the first three rows are kept. Later rows are read and ignored.
+            ' Only the first three rows of the newest date are kept. Later rows of that date are
+            ' read and ignored, and a row of an older date ends the loop.
+            If count > 1 AndAlso CDate(myReader.Item("date")) <> lastDate Then Exit While
             If count = 1 Then
+                lastDate = CDate(myReader.Item("date"))
                 SET1 = myReader.Item("set_number")
                 WEIGHT1 = myReader.Item("weight")
                 REPS1 = myReader.Item("reps")
@@ -1306,9 +1322,8 @@ Public Class Bent_Knee_Leg_Raises_Sheet
         End While
         myReader.Close()
         myConnection3.Close()
-        ' Set number 0 in all three slots is taken as no history. A set saved with an empty set
-        ' box has set number 0, so it counts as empty here too.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' No row read is taken as no history.
+        If count = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
         TextBox1.Text = SET1
