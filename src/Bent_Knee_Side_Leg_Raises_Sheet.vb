@@ -45,7 +45,7 @@ Public Class Bent_Knee_Side_Leg_Raises_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Set, weight and reps of the last three rows read by autofill. They are kept between calls.
+    ''' Set, weight and reps of the last three rows read by autofill. Each call sets them to 0 first.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1093,6 +1093,9 @@ Public Class Bent_Knee_Side_Leg_Raises_Sheet
                 mycommand3.Parameters("reps").Value = exReps3
                 mycommand3.ExecuteNonQuery()
             Catch myerror As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & myerror.Message, , "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 If myconnection.State = ConnectionState.Open Then
                     myconnection.Close()
@@ -1190,13 +1193,22 @@ Public Class Bent_Knee_Side_Leg_Raises_Sheet
     ''' <summary>
     ''' Fills the nine boxes with the first three rows for this exercise. Rows are sorted newest
     ''' date first, then by set number. If the newest date has more than three rows, its three
-    ''' lowest set numbers are used. If it has fewer, the remaining slots take rows from earlier
-    ''' dates. Rows from every user_name are included.
+    ''' lowest set numbers are used. If it has fewer, the remaining slots stay empty. The rows of
+    ''' zeros saved for empty sets are left out. Rows from every user_name are included.
     ''' </summary>
     Public Sub autofill()
         Dim counter As Integer = 1
         ' Sets the name used by the query, so autofill works before any save has set it.
         thisexercise = "Bent-Knee Side Leg Raises"
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""
@@ -1209,14 +1221,16 @@ Public Class Bent_Knee_Side_Leg_Raises_Sheet
         Dim myconnection As SqlCeConnection
         Dim mycommand As SqlCeCommand
         Dim myReader As SqlCeDataReader
-        ' Same database file as the save handler. Here the connection is opened outside any Try,
-        ' so a failure to open propagates to the caller.
+        ' Same database file as the save handler. A failure to open or read propagates to the
+        ' caller, and the reader and connection are closed on the way out.
         myconnection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
+        myReader = Nothing
+        Try
         myconnection.Open()
         ' DISTINCT drops repeated rows with the same date, set, weight and reps. For example,
         ' saving the same three sets twice on one day yields three rows here, not six.
         Dim SQLstring As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        SQLstring = SQLstring & "(exercise = ?"
+        SQLstring = SQLstring & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         SQLstring = SQLstring & ")  ORDER BY date DESC,set_number"
         mycommand = New SqlCeCommand(SQLstring, myconnection)
         mycommand.Parameters.Add( _
@@ -1224,11 +1238,13 @@ Public Class Bent_Knee_Side_Leg_Raises_Sheet
         mycommand.Parameters("exercise").Value = thisexercise
 
         myReader = mycommand.ExecuteReader()
-        ' Only the first three rows are stored; later rows are read and ignored. SET1 to REPS3 are
-        ' not reset before the loop. A slot with no row this time keeps whatever an earlier call
-        ' on this form left in it.
+        ' Only the first three rows of the newest date are stored; later rows of that date are
+        ' read and ignored, and a row of an earlier date ends the loop.
+        Dim lastDate As Date
         While myReader.Read()
+            If counter > 1 AndAlso CDate(myReader("date")) <> lastDate Then Exit While
             If counter = 1 Then
+                lastDate = CDate(myReader("date"))
                 SET1 = myReader("set_number")
                 WEIGHT1 = myReader("weight")
                 REPS1 = myReader("reps")
@@ -1243,11 +1259,14 @@ Public Class Bent_Knee_Side_Leg_Raises_Sheet
             End If
             counter = counter + 1
         End While
-        myReader.Close()
-        myconnection.Close()
-        ' The message appears only when all three set numbers are 0. That is their starting value
-        ' before any row has been read on this form.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        Finally
+            If Not myReader Is Nothing Then
+                myReader.Close()
+            End If
+            myconnection.Close()
+        End Try
+        ' The message appears only when no row has been read.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", , "Workout Wizard")
         End If
 
