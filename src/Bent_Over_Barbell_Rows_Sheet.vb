@@ -1037,6 +1037,7 @@ Public Class Bent_Over_Barbell_Rows_Sheet
             ' autofill. It has 22 characters, which fits the NChar 35 parameter.
             thisexercise = "Bent-Over Barbell Rows"
             Dim cn As System.Data.SqlServerCe.SqlCeConnection = Nothing
+            Dim tx As System.Data.SqlServerCe.SqlCeTransaction = Nothing
             Try
 
                 ' This is the same database file that autofill opens. The two connection strings
@@ -1067,8 +1068,12 @@ Public Class Bent_Over_Barbell_Rows_Sheet
                 ' All three commands were created from this connection, so a single Open serves
                 ' all of them.
                 cn.Open()
-                ' The three inserts run outside any transaction. If a later insert throws, the
-                ' rows already inserted stay in the table.
+                tx = cn.BeginTransaction()
+                sqlCommand1.Transaction = tx
+                sqlCommand2.Transaction = tx
+                sqlCommand3.Transaction = tx
+                ' The three inserts run in one transaction. If a later insert throws, the
+                ' rows already inserted are rolled back.
                 sqlCommand1.ExecuteNonQuery()
 
                 sqlCommand2.CommandText = "Insert Into workout_ppc(user_name,date,exercise,set_number,weight,reps) Values (?,?,?,?,?,?)"
@@ -1101,8 +1106,15 @@ Public Class Bent_Over_Barbell_Rows_Sheet
                 sqlCommand3.Parameters("weight").Value = exWeight3
                 sqlCommand3.Parameters("reps").Value = exReps3
                 sqlCommand3.ExecuteNonQuery()
+                tx.Commit()
 
             Catch ex As System.Data.SqlServerCe.SqlCeException
+                If Not tx Is Nothing Then
+                    tx.Rollback()
+                End If
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Runs whether or not an insert threw, so the connection is released on every path
                 ' that opened it.
@@ -1207,9 +1219,8 @@ Public Class Bent_Over_Barbell_Rows_Sheet
     End Sub
 
     ''' <summary>
-    ''' Slots for the first three rows that autofill reads. They are fields, not locals, so they
-    ''' keep their values between calls. A call overwrites only the slots for rows it actually
-    ''' reads.
+    ''' Slots for the first three rows that autofill reads. autofill sets them to 0 first, so a
+    ''' slot with no row read stays 0.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1236,6 +1247,15 @@ Public Class Bent_Over_Barbell_Rows_Sheet
         ' Row counter: 1 fills the first slots, 2 the second, 3 the third.
         count = 1
         thisexercise = "Bent-Over Barbell Rows"
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
         'CLEAR FIELDS
         Me.TextBox1.Text = ""
         Me.TextBox2.Text = ""
@@ -1253,9 +1273,10 @@ Public Class Bent_Over_Barbell_Rows_Sheet
         ' DISTINCT merges records that match in date, set, weight and reps. Sorting by date
         ' descending and then by set number puts the latest day first. If two saves of sets 1, 2
         ' and 3 happened on the same day with different weights, the order is 1, 1, 2, 2, 3, 3, so
-        ' the three slots get set 1, set 1 and set 2.
+        ' the three slots get set 1, set 1 and set 2. The 0/0/0 rows saved for blank sets are
+        ' left out.
         sql = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sql = sql + "(exercise = ?"
+        sql = sql + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sql = sql + ") "
         sql = sql + " ORDER BY date DESC,set_number"
 
@@ -1266,10 +1287,14 @@ Public Class Bent_Over_Barbell_Rows_Sheet
         cmd.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
         ReadeR = cmd.ExecuteReader()
+        Dim lastDate As Date
 
         While (ReadeR.Read() = True)
-            ' Only the first three rows are used. Later rows are still read and skipped.
+            ' Only the first three rows of the latest date are used. Later rows of that date are
+            ' still read and skipped, and a row of an earlier date ends the loop.
+            If (count > 1 AndAlso CDate(ReadeR("date")) <> lastDate) Then Exit While
             If (count = 1) Then
+                lastDate = CDate(ReadeR("date"))
                 SET1 = ReadeR("set_number")
                 WEIGHT1 = ReadeR("weight")
                 REPS1 = ReadeR("reps")
@@ -1286,9 +1311,8 @@ Public Class Bent_Over_Barbell_Rows_Sheet
         End While
         ReadeR.Close()
         local_connection.Close()
-        ' Blank set fields were saved as 0, so records with no set numbers also produce this
-        ' message.
-        If (SET1 = 0 And SET2 = 0 And SET3 = 0) Then
+        ' The message shows only when no row was read.
+        If (count = 1) Then
             MsgBox("Sorry, There are no entries to display for this exercise.", 0, "Workout Wizard")
 
         End If
