@@ -1138,10 +1138,10 @@ Partial Public Class Cable_Abductors_Sheet
     ''' </summary>
     Private Sub PictureBox13_Clicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox13.Click
 
-        ' savecounter is 1 from here until the reset at the end of this block, so the handler does
-        ' nothing if it is entered again before that. Only reaching the end puts it back to 0.
+        ' savecounter is 1 from the end of the text conversions until the reset at the end of this
+        ' block, so the handler does nothing if it is entered again before that. Only reaching the
+        ' end, or a failed save, puts it back to 0.
         If savecounter = 0 Then
-            savecounter = 1
 
             'save button
             'store/reset all entries
@@ -1194,6 +1194,8 @@ Partial Public Class Cable_Abductors_Sheet
             textbox7bValue = TextBox7b.Text
             textbox8Value = TextBox8.Text
             textbox9Value = TextBox9.Text
+
+            savecounter = 1
 
             'clean up end
 
@@ -1321,6 +1323,9 @@ Partial Public Class Cable_Abductors_Sheet
                 cmd3.ExecuteNonQuery()
 
             Catch ex As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
 
             Finally
 
@@ -1469,9 +1474,9 @@ Partial Public Class Cable_Abductors_Sheet
     End Sub ' AutoFill last session
 
     ''' <summary>
-    ''' Fills the nine boxes from the first three rows stored for this exercise. Only the Text of
-    ''' each box is set; the textbox value fields keep what they held, which is why save reads the
-    ''' text back. The database is opened without a Try, so an error here leaves this routine.
+    ''' Fills the nine boxes from the first three rows of the latest date stored for this
+    ''' exercise. Only the Text of each box is set; the textbox value fields keep what they held,
+    ''' which is why save reads the text back. The database is opened without a Try, so an error here leaves this routine.
     ''' </summary>
     Public Sub autofill()
 
@@ -1485,6 +1490,15 @@ Partial Public Class Cable_Abductors_Sheet
 
         ' Must be the same string the save handler writes, or no rows match.
         thisexercise = "Cable Abductors"
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
 
         'first clear all fields
         TextBox1.Text = ""
@@ -1510,10 +1524,11 @@ Partial Public Class Cable_Abductors_Sheet
 
         ' DISTINCT merges rows that repeat date, set, weight and reps exactly. Rows come newest
         ' date first, then by set number within a date. There is no user_name filter, so every
-        ' user's rows for this exercise are considered.
+        ' user's rows for this exercise are considered. The 0/0/0 rows saved for empty sets are
+        ' left out.
         query = ("SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE ")
 
-        query += "(exercise = ?"
+        query += "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
 
         query += ") " & " ORDER BY date DESC,set_number"
         cmd = New SqlCeCommand(query, myconnection)
@@ -1523,12 +1538,16 @@ Partial Public Class Cable_Abductors_Sheet
 
         reader = cmd.ExecuteReader()
 
-        ' Only the first three rows are used. If the newest date holds fewer than three sets, the
-        ' rest come from the date before. For example, two sets on the last day and three the day
-        ' before give set 1 and set 2 of the last day, then set 1 of the earlier day.
+        ' Only the first three rows of the newest date are used. If it holds fewer than three
+        ' sets, the rest stay empty. For example, two sets on the last day and three the day
+        ' before give set 1 and set 2 of the last day; the first row of the earlier day ends the
+        ' loop.
+        Dim lastDate As Date
         While reader.Read()
 
+            If counter1 > 1 AndAlso CDate(reader("date")) <> lastDate Then Exit While
             If counter1 = 1 Then
+                lastDate = CDate(reader("date"))
                 ' The column values are converted implicitly to Integer.
                 SET1 = reader("set_number")
                 WEIGHT1 = reader("weight")
@@ -1551,8 +1570,8 @@ Partial Public Class Cable_Abductors_Sheet
         reader.Close()
         myconnection.Close()
 
-        'display error msg if all values are zero(0)
-        If (((SET1 = 0) And (SET2 = 0)) And (SET3 = 0)) Then
+        'display error msg if no row was read
+        If counter1 = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
