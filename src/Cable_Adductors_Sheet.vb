@@ -1246,7 +1246,9 @@ Public Class Cable_Adductors_Sheet
 
             Catch caught As _
                     SqlCeException
-
+                MsgBox("Your " & CStr(thisexercise) & " sets could not be saved. " & caught.Message, , "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Close is called only when Open() succeeded. A failure while the first command is
                 ' being built leaves the state Closed.
@@ -1381,6 +1383,15 @@ Public Class Cable_Adductors_Sheet
         Dim date_select, table_select As String
 
         thisexercise = "Cable Adductors"
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
 
         ' Boxes are emptied before the query. The textbox*Value fields are left as they were; Save
         ' re-reads the box text, so the two need not match.
@@ -1397,12 +1408,12 @@ Public Class Cable_Adductors_Sheet
         conn2.Open()
 
         ' Rows come newest date first, then in ascending set number within a date. Only the first
-        ' three rows are used, so if the newest date holds fewer than three distinct rows, the
-        ' rest come from older dates. Example: today has two distinct rows, so the third slot gets
-        ' the earlier day's lowest set number. DISTINCT covers date, set_number, weight and reps
-        ' but not user_name, so identical rows saved twice show once.
+        ' three rows of the newest date are used, so if it holds fewer than three distinct rows,
+        ' the rest stay empty. Example: today has two distinct rows, so the third slot is empty.
+        ' The 0/0/0 rows saved for empty sets are left out. DISTINCT covers date, set_number,
+        ' weight and reps but not user_name, so identical rows saved twice show once.
         table_select = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        date_select = "(exercise = ?"
+        date_select = "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
 
         date_select &= ")  ORDER BY date DESC,set_number"
 
@@ -1413,9 +1424,13 @@ Public Class Cable_Adductors_Sheet
         myCommand.Parameters("exercise").Value = thisexercise
 
         Dim myReader As SqlCeDataReader = myCommand.ExecuteReader()
-        ' Every row is read, but only the first three are copied; later rows pass without effect.
+        ' Rows are read, but only the first three are copied; later rows of the newest date pass
+        ' without effect, and a row of an older date ends the loop.
+        Dim lastDate As Date
         While myReader.Read()
+            If setnumber > 1 AndAlso CDate(myReader("date")) <> lastDate Then Exit While
             If setnumber = 1 Then
+                lastDate = CDate(myReader("date"))
                 SET1 = CInt(myReader("set_number"))
                 WEIGHT1 = CInt(myReader("weight"))
                 REPS1 = CInt(myReader("reps"))
@@ -1435,9 +1450,8 @@ Public Class Cable_Adductors_Sheet
         ' The reader is closed before the connection it reads from.
         myReader.Close()
         conn2.Close()
-        ' This test looks only at the three set numbers. A stored set number of 0, as saved from
-        ' an empty box, counts the same as no row at all.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message shows only when no row was read.
+        If setnumber = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", , "Workout Wizard")
         End If
 
