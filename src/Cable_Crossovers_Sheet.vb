@@ -1147,6 +1147,9 @@ Partial Public Class Cable_Crossovers_Sheet
 
                 cmd3.ExecuteNonQuery()
             Catch ex As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, , "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' The connection is closed only if it got as far as opening.
                 If conn.State = ConnectionState.Open Then
@@ -1245,12 +1248,21 @@ Partial Public Class Cable_Crossovers_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the grid from the most recent rows saved for this exercise, up to three, treating
-    ''' zeros as blanks.
+    ''' Fills the grid from the rows of the most recent date saved for this exercise, up to three,
+    ''' treating zeros as blanks.
     ''' </summary>
     Public Sub autofill()
         Dim y As Integer = 1
         thisexercise = "Cable Crossovers"
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""
@@ -1266,21 +1278,24 @@ Partial Public Class Cable_Crossovers_Sheet
         Dim queryConn As New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         queryConn.Open()
         ' Rows come back newest date first, then by set number ascending, and the first three rows
-        ' read fill the grid. If the newest date has fewer than three distinct rows, rows from
-        ' older dates fill the rest. DISTINCT folds identical rows from one date, such as the
-        ' 0,0,0 rows stored for blank form lines. For example, a save with only the first line
-        ' filled, as set 1, stores (1,w,r) and two (0,0,0) rows. These become two distinct rows,
-        ' set 0 sorts first, so row one comes back blank and set 1 lands in row two.
+        ' of the newest date read fill the grid. If it has fewer than three distinct rows, the
+        ' rest stay blank. DISTINCT folds identical rows from one date, and the 0,0,0 rows stored
+        ' for blank form lines are left out. For example, a save with only the first line filled,
+        ' as set 1, stores (1,w,r) and two (0,0,0) rows, and set 1 comes back in row one.
         Dim query As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        query &= "(exercise = ?"
+        query &= "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         query &= ")  ORDER BY date DESC,set_number"
         Dim queryCmd As New SqlCeCommand(query, queryConn)
         queryCmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         queryCmd.Parameters("exercise").Value = thisexercise
-        ' y counts rows read; rows past the third are read and dropped.
+        ' y counts rows read; rows past the third are read and dropped, and a row of an older
+        ' date ends the loop.
         Dim readertwo As SqlCeDataReader = queryCmd.ExecuteReader()
+        Dim lastDate As Date
         While readertwo.Read()
+            If y > 1 AndAlso CDate(readertwo("date")) <> lastDate Then Exit While
             If y = 1 Then
+                lastDate = CDate(readertwo("date"))
                 SET1 = CInt((readertwo("set_number")))
                 WEIGHT1 = CInt((readertwo("weight")))
                 REPS1 = CInt((readertwo("reps")))
@@ -1299,9 +1314,8 @@ Partial Public Class Cable_Crossovers_Sheet
         readertwo.Close()
         queryConn.Close()
 
-        ' Only set numbers are tested, so rows stored with set 0 also count as no entries. The
-        ' grid is still filled below after the message.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message shows only when no row was read.
+        If y = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", , "Workout Wizard")
         End If
 
