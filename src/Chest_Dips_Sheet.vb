@@ -51,9 +51,8 @@ Public Class Chest_Dips_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' These hold their values between calls. autofill overwrites only the slots for the rows it
-    ''' reads, so with fewer than three rows the later slots keep what they held before (zero on a
-    ''' new form).
+    ''' autofill sets these to 0 and then fills only the slots for the rows it reads, so with fewer
+    ''' than three rows the later slots stay 0.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1072,11 +1071,12 @@ Public Class Chest_Dips_Sheet
             thisexercise = "Chest Dips"
 
             conn = Nothing
+            Dim tx As SqlServerCe.SqlCeTransaction = Nothing
 
             Try
                 conn = New SqlServerCe.SqlCeConnection("Data Source =\My Documents\pww_dbase.sdf")
-                ' All three inserts run on one connection, opened once before the first insert. No
-                ' transaction is used, so rows already inserted stay if a later insert fails.
+                ' All three inserts run on one connection, opened once before the first insert, in
+                ' one transaction, so if a later insert fails none of the rows are kept.
                 Dim cmd As SqlServerCe.SqlCeCommand = conn.CreateCommand
                 Dim cmd2 As SqlServerCe.SqlCeCommand = conn.CreateCommand
                 Dim cmd3 As SqlServerCe.SqlCeCommand = conn.CreateCommand
@@ -1108,6 +1108,10 @@ Public Class Chest_Dips_Sheet
                 cmd.Parameters("reps").Value = exReps1
 
                 conn.Open()
+                tx = conn.BeginTransaction()
+                cmd.Transaction = tx
+                cmd2.Transaction = tx
+                cmd3.Transaction = tx
 
                 cmd.ExecuteNonQuery()
 
@@ -1158,9 +1162,15 @@ Public Class Chest_Dips_Sheet
                 cmd3.Parameters("reps").Value = exReps3
 
                 cmd3.ExecuteNonQuery()
+                tx.Commit()
 
             Catch exception As SqlServerCe.SqlCeException
-
+                If Not tx Is Nothing Then
+                    tx.Rollback()
+                End If
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & exception.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 If conn.State = ConnectionState.Open Then
                     conn.Close()
@@ -1259,9 +1269,9 @@ Public Class Chest_Dips_Sheet
     End Sub
 
     ''' <summary>
-    ''' Loads up to three rows for this exercise into the boxes, newest date first and, within a
-    ''' date, by set_number. Two saves on the same day with sets 1, 2, 3 at different weights come
-    ''' back as 1, 1, 2, 2, 3, 3, so the boxes get both set 1 rows and the first set 2 row.
+    ''' Loads up to three rows of the newest date for this exercise into the boxes, by set_number.
+    ''' Two saves on the same day with sets 1, 2, 3 at different weights come back as 1, 1, 2, 2,
+    ''' 3, 3, so the boxes get both set 1 rows and the first set 2 row.
     ''' </summary>
     Public Sub autofill()
         Dim cmd As SqlServerCe.SqlCeCommand
@@ -1271,6 +1281,15 @@ Public Class Chest_Dips_Sheet
         Dim sqlText As String
 
         thisexercise = "Chest Dips"
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""
@@ -1287,19 +1306,24 @@ Public Class Chest_Dips_Sheet
         conn.Open()
 
         ' DISTINCT drops rows that match in all four columns, such as the same set with the same
-        ' weight and reps saved twice on one day.
+        ' weight and reps saved twice on one day. The 0, 0, 0 rows stored for unused sets are
+        ' left out.
         sqlText = "SELECT DISTINCT date,set_number,weight,reps "
         sqlText += "FROM workout_ppc WHERE "
-        sqlText += "(exercise = ?"
+        sqlText += "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sqlText += ")  ORDER BY date DESC,set_number"
         cmd = New SqlServerCe.SqlCeCommand(sqlText, conn)
         cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("exercise", _
             SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
         dataReader = cmd.ExecuteReader()
-        ' Only the first three rows fill the slots; any further rows are read and ignored.
+        ' Only the first three rows of the newest date fill the slots; any further rows of that
+        ' date are read and ignored, and a row of an older date ends the loop.
+        Dim lastDate As Date
         While dataReader.Read()
+            If pointer > 1 AndAlso CDate(dataReader.Item("date")) <> lastDate Then Exit While
             If pointer = 1 Then
+                lastDate = CDate(dataReader.Item("date"))
                 SET1 = dataReader.Item("set_number")
                 WEIGHT1 = dataReader.Item("weight")
                 REPS1 = dataReader.Item("reps")
@@ -1317,9 +1341,8 @@ Public Class Chest_Dips_Sheet
         dataReader.Close()
         conn.Close()
 
-        ' The empty-result check looks only at set numbers. Rows saved with a blank set box stored
-        ' 0 and also count as empty, and the boxes are still filled below after the message.
-        If (SET1 = 0 And SET2 = 0 And SET3 = 0) = True Then
+        ' The message shows only when no row was read.
+        If pointer = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
