@@ -83,6 +83,7 @@ Public Class Chins_Sheet
     ''' </summary>
     Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
         If (formTracker.frmWorkoutWizard Is Nothing) Then
+            formTracker.frmWorkoutWizard = New WorkoutWizard
         Else
             formTracker.frmWorkoutWizard.Close()
             formTracker.frmWorkoutWizard = New WorkoutWizard
@@ -936,10 +937,10 @@ Public Class Chins_Sheet
         Dim choice_a As MsgBoxResult
         Dim del_date As Date
         Dim connection As SqlCeConnection
-        ' savecounter stays 1 for the whole save, including while the modal message box is open,
-        ' so a click arriving then does nothing. It returns to 0 only at the end of this block.
+        ' savecounter is 1 from the text conversions to the end of the save, including while the
+        ' modal message box is open, so a click arriving then does nothing. It returns to 0 at the
+        ' end of this block or on a failed save.
         If (savecounter = 0) Then
-            savecounter = 1
             ' Blank fields become "0" because converting "" to Integer throws. An unused set row
             ' is therefore still inserted, with 0 for set number, weight and reps.
             If (Me.TextBox1.Text = "") Then
@@ -980,6 +981,7 @@ Public Class Chins_Sheet
             textbox7bValue = Me.TextBox7b.Text
             textbox8Value = Me.TextBox8.Text
             textbox9Value = Me.TextBox9.Text
+            savecounter = 1
             exSet1 = textbox1Value
             exWeight1 = textbox2Value
             exReps1 = textbox3Value
@@ -1008,8 +1010,8 @@ Public Class Chins_Sheet
             thisexercise = "Chins"
             connection = Nothing
             ' The three inserts share one open connection and no transaction. A SqlCeException
-            ' from any of them is caught and dropped. Rows already written stay, the later inserts
-            ' are skipped, and the saved message below still appears.
+            ' from any of them is caught and reported. Rows already written stay, the later inserts
+            ' are skipped, and the save ends there.
             Try
                 connection = New SqlCeConnection("Data Source =\My Documents\pww_dbase.sdf")
                 Dim cmd As SqlCeCommand = connection.CreateCommand
@@ -1065,6 +1067,9 @@ Public Class Chins_Sheet
                 cmd3.Parameters("reps").Value = exReps3
                 my_integer = cmd3.ExecuteNonQuery
             Catch err As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & err.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' The State check skips Close when Open did not succeed.
                 If connection.State = ConnectionState.Open Then
@@ -1172,6 +1177,15 @@ Public Class Chins_Sheet
         ' The WHERE clause filters on exercise only. user_name is not part of it, so rows saved
         ' under any user name are recalled.
         thisexercise = "Chins"
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
         Me.TextBox1.Text = ""
         Me.TextBox2.Text = ""
         Me.TextBox3.Text = ""
@@ -1182,23 +1196,29 @@ Public Class Chins_Sheet
         Me.TextBox8.Text = ""
         Me.TextBox9.Text = ""
         connection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
+        dataReader = Nothing
+        Try
         connection.Open()
         ' DISTINCT drops rows that match on all four columns, such as the same set saved twice on
         ' one day. Rows come newest date first, then by set_number ascending. date holds
         ' Date.Today with no time part, so every save on one day shares a date and set_number
         ' alone orders them. If that day has more than three rows, the lowest set numbers win. If
-        ' it has fewer than three distinct rows, rows from earlier dates fill the remaining slots.
+        ' it has fewer than three distinct rows, the remaining slots stay empty. The 0, 0, 0 rows
+        ' saved for unused sets are left out.
         sqlCommand = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sqlCommand = sqlCommand & "(exercise = ?"
+        sqlCommand = sqlCommand & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sqlCommand = sqlCommand & ") " & " ORDER BY date DESC,set_number"
         cmd = New SqlCeCommand(sqlCommand, connection)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
         dataReader = cmd.ExecuteReader
         ' Only the first three rows are kept. holder keeps counting past 3, and the loop still
-        ' reads every remaining row.
+        ' reads every remaining row of the newest date; a row of an earlier date ends it.
+        Dim lastDate As Date
         Do While dataReader.Read()
+            If holder > 1 AndAlso CDate(dataReader.Item("date")) <> lastDate Then Exit Do
             If holder = 1 Then
+                lastDate = CDate(dataReader.Item("date"))
                 SET1 = dataReader.Item("set_number")
                 WEIGHT1 = dataReader.Item("weight")
                 REPS1 = dataReader.Item("reps")
@@ -1213,11 +1233,15 @@ Public Class Chins_Sheet
             End If
             holder = holder + 1
         Loop
-        dataReader.Close()
-        connection.Close()
-        ' The message appears only when all three recalled set numbers are 0, as for an exercise
-        ' with no saved rows. The fields are still filled below.
-        If (SET1 = 0 And SET2 = 0 And SET3 = 0) Then
+        Finally
+            If Not (dataReader Is Nothing) Then
+                dataReader.Close()
+            End If
+            connection.Close()
+        End Try
+        ' The message appears only when no row was recalled, as for an exercise with no saved
+        ' rows.
+        If (holder = 1) Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
         ' A stored 0 shows as a blank field, mirroring how blank fields are saved as 0. The
