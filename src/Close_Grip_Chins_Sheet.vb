@@ -46,7 +46,7 @@ Partial Public Class Close_Grip_Chins_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' SET1 to REPS3 hold the rows read by autofill and start at 0.
+    ''' SET1 to REPS3 hold the rows read by autofill, which sets them to 0 first.
     ''' </summary>
     Dim SET1, WEIGHT1, REPS1 As Integer
     Dim SET2, WEIGHT2, REPS2 As Integer
@@ -1309,7 +1309,9 @@ Partial Public Class Close_Grip_Chins_Sheet
 
 
         Catch ex As SqlCeException
-
+            MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, , "Workout Wizard")
+            savecounter = 0
+            Exit Sub
         Finally
             If dbConnection.State = ConnectionState.Open Then
                 dbConnection.Close()
@@ -1411,7 +1413,7 @@ Partial Public Class Close_Grip_Chins_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the sheet from the newest stored rows for this exercise. The query matches on exercise
+    ''' Fills the sheet from the newest stored date for this exercise. The query matches on exercise
     ''' only, so rows under any user_name are included.
     ''' </summary>
     Sub autofill()
@@ -1421,6 +1423,15 @@ Partial Public Class Close_Grip_Chins_Sheet
         ' thisexercise is otherwise set only by the save handler, and autofill can run before any
         ' save.
         thisexercise = "Close-Grip Chins"
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
 
         ' This method sets only Text; the textboxNValue fields are left as they were. The save
         ' handler reads every box again with CInt, so it does not depend on them.
@@ -1442,10 +1453,11 @@ Partial Public Class Close_Grip_Chins_Sheet
 
         ' DISTINCT drops rows that repeat the same date, set, weight and reps, such as the same
         ' sets saved twice in one day. Sorting newest date first and then by set number puts the
-        ' latest day's lowest-numbered sets first.
+        ' latest day's lowest-numbered sets first. The 0, 0, 0 rows stored for blank rows are left
+        ' out.
         strCommand = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
 
-        strCommand = strCommand & "(exercise = ?"
+        strCommand = strCommand & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
 
         strCommand = strCommand & ")  ORDER BY date DESC,set_number"
 
@@ -1457,15 +1469,16 @@ Partial Public Class Close_Grip_Chins_Sheet
 
         Dim dbDataReader As SqlCeDataReader = dbCommand.ExecuteReader
 
-        ' Only the first three rows are used, and later rows are read and ignored. If the newest
-        ' date has fewer than three rows, the remaining slots take rows from earlier dates. A save
-        ' with only the first row filled also stores two 0, 0, 0 rows. DISTINCT keeps one of
-        ' those, and because set 0 sorts first it takes slot 1 and shows as blank, putting the
-        ' real set in slot 2.
+        ' Only the first three rows of the newest date are used, and later rows of that date are
+        ' read and ignored. If it has fewer than three rows, the remaining slots stay empty, since
+        ' a row of an earlier date ends the loop.
+        Dim lastDate As Date
         Do While dbDataReader.Read
 
             ' rdrColumnCount counts rows read, starting at 1.
+            If rdrColumnCount > 1 AndAlso CDate(dbDataReader("date")) <> lastDate Then Exit Do
             If rdrColumnCount = 1 Then
+                lastDate = CDate(dbDataReader("date"))
 
                 SET1 = dbDataReader("set_number")
                 WEIGHT1 = dbDataReader("weight")
@@ -1493,10 +1506,8 @@ Partial Public Class Close_Grip_Chins_Sheet
         dbDataReader.Close()
         dbConnection.Close()
 
-        ' SET1 to REPS3 start at 0 and are written only in the loop above, so all three set
-        ' numbers at 0 is taken to mean nothing was found. They are not reset before the loop, so
-        ' a slot that no row fills keeps its value from an earlier call.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' No row read is taken to mean nothing was found.
+        If rdrColumnCount = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", , "Workout Wizard")
         End If
 
