@@ -1125,7 +1125,9 @@ Public Class Deadlifts_Sheet
 
 
             Catch err As SqlCeException
-
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + err.Message, , "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 If myconnection.State = ConnectionState.Open Then
                     myconnection.Close()
@@ -1252,6 +1254,9 @@ Public Class Deadlifts_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         'end clear former values
 
         'create new connection 
@@ -1260,23 +1265,29 @@ Public Class Deadlifts_Sheet
         'end create new connection 
 
         Dim dbasequery As String
-        ' Only the exercise is filtered, so rows of every user_name match. DISTINCT drops rows
-        ' identical in all four columns, so the same set saved twice with the same values on one
-        ' day counts once. Rows come newest date first and, within a date, by set number. If the
-        ' latest day has only sets 1 and 2, the third slot takes the lowest-numbered set of the
-        ' day before. If one day holds two saves, each with set numbers 1, 2 and 3, the three
-        ' slots get set 1, set 1 and set 2.
+        ' Only the exercise is filtered, so rows of every user_name match. The 0, 0, 0 rows stored
+        ' for rows left empty are skipped. DISTINCT drops rows identical in all four
+        ' columns, so the same set saved twice with the same values on one day counts once. Rows
+        ' come newest date first and, within a date, by set number. Only rows of the latest date
+        ' are used. If one day holds two saves, each with set numbers 1, 2 and 3, the three slots
+        ' get set 1, set 1 and set 2.
         dbasequery = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        dbasequery = dbasequery + "(exercise = ?"
+        dbasequery = dbasequery + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         dbasequery = dbasequery + ")  ORDER BY date DESC,set_number"
 
         cmd = New SqlCeCommand(dbasequery, sqlcon)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
         mydatareader = cmd.ExecuteReader
-        ' Only the first three rows are used; the rest are read and ignored. A NULL in set_number,
-        ' weight or reps would fail the conversion to Integer.
+        ' Only the first three rows of the latest date are used; reading stops at an older date.
+        ' A NULL in set_number, weight or reps would fail the conversion to Integer.
+        Dim lastdate As Object = Nothing
         Do While mydatareader.Read()
+            If counter = 1 Then
+                lastdate = mydatareader.Item("date")
+            ElseIf Not lastdate.Equals(mydatareader.Item("date")) Then
+                Exit Do
+            End If
             If counter = 1 Then
                 SET1 = mydatareader.Item("set_number")
                 WEIGHT1 = mydatareader.Item("weight")
@@ -1299,9 +1310,8 @@ Public Class Deadlifts_Sheet
 
 
         'send message alert if arrays empty
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
-            ' A set number of 0 counts as no entry. This is also what the save stores for a row
-            ' left empty.
+        If counter = 1 Then
+            ' No row read counts as no entry.
             MsgBox("Sorry, There are no entries to display for this exercise.", , "Workout Wizard")
         End If
         'BEGIN _ POPULATE FORM
@@ -1356,8 +1366,8 @@ Public Class Deadlifts_Sheet
 
 
     ''' <summary>
-    ''' Slots for the first three rows read by autofill, in the same row order as the grid. These
-    ''' are fields, so they keep their values between calls.
+    ''' Slots for the first three rows read by autofill, in the same row order as the grid.
+    ''' autofill sets them to 0 before it reads.
     ''' </summary>
     Dim SET1, WEIGHT1, REPS1 As Integer
     Dim SET2, WEIGHT2, REPS2 As Integer
