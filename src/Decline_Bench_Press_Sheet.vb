@@ -42,7 +42,7 @@ Partial Public Class Decline_Bench_Press_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' These hold the last values read by autofill. They are not reset between calls.
+    ''' These hold the last values read by autofill, which sets them to 0 first.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1275,6 +1275,9 @@ Partial Public Class Decline_Bench_Press_Sheet
                 cmd3.ExecuteNonQuery()
 
             Catch SQLEx As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & SQLEx.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Close only when open, since Open may not have been reached.
                 If prodconnection.State = ConnectionState.Open Then
@@ -1376,7 +1379,7 @@ Partial Public Class Decline_Bench_Press_Sheet
 
 
     ''' <summary>
-    ''' Fills the three set lines from the first three rows for this exercise, newest date first.
+    ''' Fills the three set lines from the first three rows of the newest date for this exercise.
     ''' The database file must already exist, and only the save handler creates it.
     ''' </summary>
     Public Sub autofill()
@@ -1388,6 +1391,15 @@ Partial Public Class Decline_Bench_Press_Sheet
         ' This must match the exercise text stored by the save handler exactly, since the query
         ' filters on it.
         thisexercise = "Decline Bench Press"
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
 
         ' Boxes are emptied first. The textboxNValue fields are left as they were.
         TextBox1.Text = ""
@@ -1405,21 +1417,24 @@ Partial Public Class Decline_Bench_Press_Sheet
         connection.Open()
         Dim querystring As String
         ' DISTINCT drops rows that repeat the same date, set, weight and reps, such as the same
-        ' set saved twice in one day.
+        ' set saved twice in one day. The 0, 0, 0 rows saved for blank lines are left out.
         querystring = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        querystring = querystring & "(exercise = ?"
+        querystring = querystring & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         querystring = querystring & ")  ORDER BY date DESC,set_number"
         command = New SqlCeCommand(querystring, connection)
         command.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         command.Parameters("exercise").Value = thisexercise
         datareader = command.ExecuteReader()
 
-        ' Every row is read, but only the first three are kept. When the newest date has fewer
-        ' than three rows, the rest come from earlier dates. When it has more, only the three
-        ' lowest set numbers appear: after two saves of sets 1-3 and 4-6 on one day, only sets 1,
-        ' 2 and 3 are shown.
+        ' Only the first three rows of the newest date are kept; a row of an earlier date ends the
+        ' loop. When the newest date has fewer than three rows, the rest stay empty. When it has
+        ' more, only the three lowest set numbers appear: after two saves of sets 1-3 and 4-6 on
+        ' one day, only sets 1, 2 and 3 are shown.
+        Dim lastDate As Date
         Do While datareader.Read()
+            If i > 1 AndAlso CDate(datareader("date")) <> lastDate Then Exit Do
             If i = 1 Then
+                lastDate = CDate(datareader("date"))
                 SET1 = CInt(datareader("set_number"))
                 WEIGHT1 = CInt(datareader("weight"))
                 REPS1 = CInt(datareader("reps"))
@@ -1439,10 +1454,8 @@ Partial Public Class Decline_Bench_Press_Sheet
         datareader.Close()
         connection.Close()
 
-        ' The SET fields start at 0, and 0 is how a blank line is saved. So this message shows
-        ' both when no rows exist and when the recalled sets are all 0. The boxes are still filled
-        ' below.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' This message shows only when no row was read.
+        If i = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
