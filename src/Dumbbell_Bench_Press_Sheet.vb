@@ -1360,7 +1360,9 @@ Public Class Dumbbell_Bench_Press_Sheet
                 command3.ExecuteNonQuery()
 
             Catch sqlcee As SqlCeException
-
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & sqlcee.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 If connection.State = ConnectionState.Open Then
                     connection.Close()
@@ -1473,7 +1475,7 @@ Public Class Dumbbell_Bench_Press_Sheet
     End Sub
 
     ''' <summary>
-    ''' Loads the first three rows for this exercise, newest date first, into the three grid rows.
+    ''' Loads the first three rows of the newest date for this exercise into the three grid rows.
     ''' Zeros are shown as blank boxes.
     ''' </summary>
     Public Sub autofill()
@@ -1481,11 +1483,20 @@ Public Class Dumbbell_Bench_Press_Sheet
 
         Dim Cmd As SqlCeCommand
         Dim Con As SqlCeConnection
-        Dim RS As SqlCeDataReader
+        Dim RS As SqlCeDataReader = Nothing
         ' 1-based position of the current reader row. Rows 1 to 3 fill grid rows 1 to 3.
         Dim holder As Int32 = 1
         ' Must match the text written by the save handler, because rows are matched on it.
         thisexercise = "Dumbbell Bench Press"
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""
@@ -1503,22 +1514,26 @@ Public Class Dumbbell_Bench_Press_Sheet
 
         Dim sqlds As String
         ' DISTINCT drops rows that repeat the same date, set, weight and reps. Within one date,
-        ' rows come in ascending set_number, so rows saved from blank lines (set 0) come before
-        ' set 1. If the newest date has fewer than three rows, the remaining slots are filled from
-        ' the next older date. For example, sets 1 and 2 today plus sets 1-3 yesterday fill the
-        ' grid with today's 1, today's 2 and yesterday's 1.
+        ' rows come in ascending set_number. The 0, 0, 0 rows saved from blank lines are left out.
+        ' If the newest date has fewer than three rows, the remaining slots stay empty. For
+        ' example, sets 1 and 2 today plus sets 1-3 yesterday fill the grid with today's 1 and
+        ' today's 2.
         sqlds = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sqlds = sqlds & "(exercise = ?"
+        sqlds = sqlds & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sqlds = sqlds & ") " & " ORDER BY date DESC,set_number"
 
         Cmd = New SqlCeCommand(sqlds, Con)
         Cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         Cmd.Parameters("exercise").Value = thisexercise
-        ' The reader is read to the end even after the third row. Only the first three rows are
-        ' used.
+        ' The reader is read to the end of the newest date even after the third row; a row of an
+        ' older date ends the loop. Only the first three rows are used.
+        Dim lastDate As Date
+        Try
         RS = Cmd.ExecuteReader()
         While RS.Read
+            If holder > 1 AndAlso CDate(RS("date")) <> lastDate Then Exit While
             If holder = 1 Then
+                lastDate = CDate(RS("date"))
                 ' The save path always supplies set_number, weight and reps, so rows written by
                 ' this form never hold NULL in these columns.
                 SET1 = RS("set_number")
@@ -1540,12 +1555,14 @@ Public Class Dumbbell_Bench_Press_Sheet
             holder = holder + 1
 
         End While
-        RS.Close()
-        Con.Close()
+        Finally
+            If RS IsNot Nothing Then RS.Close()
+            Con.Close()
+        End Try
 
-        ' SET1 to REPS3 keep whatever an earlier call stored. Only slots reached by the reader are
-        ' overwritten. This message therefore only shows while all three set numbers are still 0.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' SET1 to REPS3 are set to 0 above, and only slots reached by the reader are overwritten.
+        ' This message shows only when the reader returned no rows.
+        If holder = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
