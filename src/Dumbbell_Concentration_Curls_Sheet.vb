@@ -66,8 +66,8 @@ Public Class Dumbbell_Concentration_Curls_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Rows read by autofill, one group per row in query order. Nothing resets them, so a later
-    ''' call that reads fewer rows leaves the earlier values in the unread slots.
+    ''' Rows read by autofill, one group per row in query order. autofill sets them to 0 first, so
+    ''' a call that reads fewer rows leaves 0 in the unread slots.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1256,7 +1256,9 @@ Public Class Dumbbell_Concentration_Curls_Sheet
                 objCommand3.ExecuteNonQuery()  'this statement runs the command syntax
 
             Catch ex As System.Data.SqlServerCe.SqlCeException
-
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Closing is skipped when the connection never reached the Open state.
                 If objConnection.State = ConnectionState.Open Then
@@ -1363,14 +1365,23 @@ Public Class Dumbbell_Concentration_Curls_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the grid from the first three rows stored for this exercise, newest date first and by
-    ''' set number within a date. Rows after the third are read and ignored.
+    ''' Fills the grid from the first three rows of the newest date stored for this exercise, by
+    ''' set number. Rows after the third are read and ignored.
     ''' </summary>
     Public Sub autofill()
         Dim count As Integer = 1
         ' Set here as well as in the save handler, because autofill can run before any save in
         ' this session.
         thisexercise = "Dumbbell Concentration Curls" 'value gets set here
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
 
         ' The textboxNValue mirrors are left unchanged here. The save handler reads the box text
         ' again, so they need not match.
@@ -1397,9 +1408,10 @@ Public Class Dumbbell_Concentration_Curls_Sheet
         Dim SqlExpr As String = _
          "SELECT DISTINCT date,set_number,weight,reps " + _
          "FROM workout_ppc WHERE "
-        SqlExpr += "(exercise = ?"
+        SqlExpr += "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         ' DISTINCT covers date, set number, weight and reps together, so two identical saves on
-        ' one day come back as a single group of rows. The query does not filter on user_name.
+        ' one day come back as a single group of rows. The 0, 0, 0 rows saved for blank sets are
+        ' left out. The query does not filter on user_name.
         ' Worked example: two different saves on the same day, each with set numbers 1, 2, 3, sort
         ' as 1, 1, 2, 2, 3, 3. The three rows taken are then two set-1 rows and one set-2 row.
         SqlExpr += ") " + " ORDER BY date DESC,set_number"
@@ -1409,10 +1421,14 @@ Public Class Dumbbell_Concentration_Curls_Sheet
         cmd.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("exercise", SqlDbType.NVarChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
         mydr = cmd.ExecuteReader
+        Dim lastDate As Date
 
         While (mydr.Read())
 
+            ' A row of an older date ends the loop.
+            If count > 1 AndAlso CDate(mydr("date")) <> lastDate Then Exit While
             If count = 1 Then
+                lastDate = CDate(mydr("date"))
                 SET1 = CInt(mydr("set_number")) 'CInt is short for Convert Integer
                 WEIGHT1 = CInt(mydr("weight"))
                 REPS1 = CInt(mydr("reps"))
@@ -1432,10 +1448,8 @@ Public Class Dumbbell_Concentration_Curls_Sheet
         mydr.Close()
         conn.Close()
 
-        ' All three set numbers being zero counts as no entries. A set saved from a blank box is
-        ' stored as 0, so rows whose set numbers were all left blank also give this message. The
-        ' boxes are still filled below after the message closes.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' No row read counts as no entries.
+        If count = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
