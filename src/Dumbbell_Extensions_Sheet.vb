@@ -38,7 +38,7 @@ Public Class Dumbbell_Extensions_Sheet
     Dim exReps3 As Integer
     Dim checkboxcounter As Integer = 0 'zero this out when form starts
     ''' <summary>
-    ''' Values of the last session read by autofill. They start at 0 when the form is created.
+    ''' Values of the last session read by autofill, which sets them to 0 before it reads.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1254,6 +1254,9 @@ Public Class Dumbbell_Extensions_Sheet
                 wkout_command3.ExecuteNonQuery()
 
             Catch ex As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 If mycon.State = ConnectionState.Open Then
                     mycon.Close()
@@ -1347,7 +1350,7 @@ Public Class Dumbbell_Extensions_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the nine boxes from the most recent rows saved for this exercise.
+    ''' Fills the nine boxes from the rows of the most recent date saved for this exercise.
     ''' </summary>
     Sub autofill()
         Dim mycmd As SqlCeCommand
@@ -1355,6 +1358,15 @@ Public Class Dumbbell_Extensions_Sheet
         Dim myread As SqlCeDataReader
         Dim setcounter As Integer = 1
         thisexercise = "Dumbbell Extensions"
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
 
         ' Cleared first, so boxes for slots that stay 0 end up empty.
         TextBox1.Text = ""
@@ -1368,16 +1380,18 @@ Public Class Dumbbell_Extensions_Sheet
         TextBox9.Text = ""
         ' Must point at the same database file the save handler writes to.
         mycon = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
+        myread = Nothing
+        Try
         mycon.Open()
 
         ' DISTINCT applies to the whole row, so identical rows on one day collapse into one. Blank
-        ' lines are saved with set, weight and reps of 0, so they sort first within their date.
-        ' Example: one day saved (1,20,10), (2,20,8) and a blank line. They come back as (0,0,0),
-        ' (1,20,10), (2,20,8), and the first row of boxes shows empty.
+        ' lines are saved with set, weight and reps of 0, and those rows are left out. Example:
+        ' one day saved (1,20,10), (2,20,8) and a blank line. They come back as (1,20,10),
+        ' (2,20,8), and the third row of boxes shows empty.
         Dim strSQLcomdSTRING As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
         ' Only the exercise name is filtered, not user_name, so rows saved under any user are
         ' considered. The name must match the one written by the save handler exactly.
-        strSQLcomdSTRING = strSQLcomdSTRING & "(exercise = ?"
+        strSQLcomdSTRING = strSQLcomdSTRING & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         strSQLcomdSTRING = strSQLcomdSTRING & ")  ORDER BY date DESC,set_number"
         mycmd = New SqlCeCommand(strSQLcomdSTRING, mycon)
         mycmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1386,10 +1400,13 @@ Public Class Dumbbell_Extensions_Sheet
         ' Only the first three rows are used; later rows are read and ignored. Rows are ordered
         ' newest date first and then by set number, so "last session" means the first three rows
         ' of the most recent date. If that date has fewer than three distinct rows, the remaining
-        ' slots are filled from earlier dates.
+        ' slots stay empty, since a row of an earlier date ends the loop.
+        Dim lastDate As Date
         While myread.Read()
 
+            If setcounter > 1 AndAlso CDate(myread("date")) <> lastDate Then Exit While
             If setcounter = 1 Then
+                lastDate = CDate(myread("date"))
                 SET1 = CInt(myread("set_number"))
                 WEIGHT1 = CInt(myread("weight"))
                 REPS1 = CInt(myread("reps"))
@@ -1406,12 +1423,15 @@ Public Class Dumbbell_Extensions_Sheet
             setcounter = setcounter + 1
 
         End While
-        myread.Close()
-        mycon.Close()
+        Finally
+            If Not myread Is Nothing Then
+                myread.Close()
+            End If
+            mycon.Close()
+        End Try
 
-        ' This message also appears when every row read has set number 0, such as lines that were
-        ' saved blank.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' This message appears only when no row was read.
+        If setcounter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
