@@ -1057,6 +1057,9 @@ Public Class Dumbbell_Flyes_Sheet
                 iResult = sqlcmd3.ExecuteNonQuery()
 
             Catch ex As SqlCeException
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
 
             Finally
 
@@ -1145,6 +1148,7 @@ Public Class Dumbbell_Flyes_Sheet
         Dim sqldr As SqlCeDataReader
         Dim sqlcmdText As String
         Dim counter As Int32
+        Dim lastdate As Date
 
         counter = 1
 
@@ -1159,9 +1163,13 @@ Public Class Dumbbell_Flyes_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         'CONNECT TO DATABASE TO RESET VARIABLES
         sqlconnection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
+        Try
         sqlconnection.Open()
 
         'EXTRACT FROM DATABASE
@@ -1169,8 +1177,8 @@ Public Class Dumbbell_Flyes_Sheet
         sqlcmdText = sqlcmdText & "(exercise = ?"
         ' Rows with set_number 0 come from sets saved with a blank Set box, and they are excluded
         ' here. DISTINCT drops identical rows, such as the same set saved twice on one day. ORDER
-        ' BY date DESC, set_number puts the latest day's sets first, in set order. If that day
-        ' holds fewer than three sets, the remaining slots are filled from earlier days.
+        ' BY date DESC, set_number puts the latest day's sets first, in set order. Only that day's
+        ' sets fill the slots; a slot it leaves over stays blank.
         sqlcmdText = sqlcmdText & ") AND set_number!=0 ORDER BY date DESC,set_number"
 
         sqlcmd = New SqlCeCommand(sqlcmdText, sqlconnection)
@@ -1184,8 +1192,10 @@ Public Class Dumbbell_Flyes_Sheet
         'ASSIGN VARIABLES VALUES FROM LAST SESSIONS
 
         While sqldr.Read()
-            ' Only the first three rows are used. Later rows are read and counted, but their
-            ' values are not kept.
+            ' Only the first three rows of the latest day are used. Later rows of that day are
+            ' read and counted, but their values are not kept.
+            If counter = 1 Then lastdate = CDate(sqldr("date"))
+            If CDate(sqldr("date")) <> lastdate Then Exit While
             If counter = 1 Then
                 SET1 = CInt(sqldr("set_number"))
                 WEIGHT1 = CInt(sqldr("weight"))
@@ -1204,7 +1214,9 @@ Public Class Dumbbell_Flyes_Sheet
         End While
 
         sqldr.Close()
+        Finally
         sqlconnection.Close()
+        End Try
 
         ' Every row read has a non-zero set_number. SET1, SET2 and SET3 all being zero therefore
         ' means no row has been read into any slot.
