@@ -1251,7 +1251,9 @@ Public Class Dumbbell_Leg_Curls_Sheet
 
                 Xcmd2.ExecuteNonQuery()
             Catch excpt As SqlCeException
-
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & excpt.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' The connection is closed here whether or not the inserts succeed.
                 If cnprimary.State = ConnectionState.Open Then
@@ -1350,10 +1352,11 @@ Public Class Dumbbell_Leg_Curls_Sheet
         End If
     End Sub
     ''' <summary>
-    ''' Fills the grid with the first three rows stored for this exercise, latest date first.
+    ''' Fills the grid with the first three rows stored for this exercise on its latest date.
     ''' </summary>
     Public Sub autofill()
         Dim counter As Integer = 1
+        Dim lastdate As Date
         thisexercise = "Dumbbell Leg Curls"
 
         ' The boxes are emptied first, so the grid is blank while the query runs. The numeric
@@ -1368,6 +1371,9 @@ Public Class Dumbbell_Leg_Curls_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         Dim cnprimary As SqlCeConnection
         cnprimary = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
@@ -1376,7 +1382,8 @@ Public Class Dumbbell_Leg_Curls_Sheet
         ' DISTINCT merges identical rows. For example, saving the same three sets twice on one day
         ' gives three rows here, not six.
         sqlcmnd = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sqlcmnd = sqlcmnd & "(exercise = ?"
+        ' Rows saved from blank grid rows, all zeros, are left out.
+        sqlcmnd = sqlcmnd & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         ' Rows with the same date are ordered by set_number only. Two different saves on one day
         ' therefore interleave. For example, sets 1,2,3 saved twice come back as 1,1,2,2,3,3, so
         ' the grid shows two set-1 rows and one set-2 row.
@@ -1388,9 +1395,11 @@ Public Class Dumbbell_Leg_Curls_Sheet
         Dim reader As SqlCeDataReader = SqlCmd.ExecuteReader()
 
 
-        ' Only the first three rows are used, whatever their dates. If the latest date has fewer
-        ' than three distinct rows, the remaining grid rows come from earlier dates.
+        ' Only the first three rows of the latest date are used. If it has fewer than three
+        ' distinct rows, the remaining grid rows stay blank.
         While reader.Read
+            If counter = 1 Then lastdate = CDate(reader.Item("date"))
+            If CDate(reader.Item("date")) <> lastdate Then Exit While
 
             If counter = 1 Then
                 SET1 = reader.Item("set_number")
@@ -1411,9 +1420,8 @@ Public Class Dumbbell_Leg_Curls_Sheet
         reader.Close()
         cnprimary.Close()
 
-        ' A set number of 0 counts as no entry. Rows saved from blank grid rows hold zeros, so
-        ' they can also trigger this message.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message shows only when no row was read.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
