@@ -1044,8 +1044,8 @@ Public Class Dumbbell_Preacher_Curls_Sheet
 
     End Sub
     Private Sub PictureBox13_Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox13.Click
-        ' savecounter is 1 for the whole save and is set back to 0 only at the end. A click seen
-        ' while it is 1 falls through the Select Case and does nothing.
+        ' savecounter is 1 for the whole save and is set back to 0 at its end or when it fails.
+        ' A click seen while it is 1 falls through the Select Case and does nothing.
         Select Case savecounter
             Case Is = 0
                 savecounter = 1
@@ -1189,6 +1189,9 @@ Public Class Dumbbell_Preacher_Curls_Sheet
                     mySqlCommand3.Parameters("reps").Value = exReps3
                     mySqlCommand3.ExecuteNonQuery()
                 Catch ex As SqlCeException
+                    MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                    savecounter = 0
+                    Exit Sub
                 Finally
                     ' The connection is closed only if it reached the Open state, so a failure
                     ' before Open does not call Close.
@@ -1297,14 +1300,15 @@ Public Class Dumbbell_Preacher_Curls_Sheet
     End Sub
     ''' <summary>
     ''' autofill loads the figures for this exercise into the nine boxes. It takes the first three
-    ''' rows of the query result and shows them as sets 1 to 3.
+    ''' rows of the query result from the newest day and shows them as sets 1 to 3.
     ''' </summary>
     Sub autofill()
         Dim thissql As String
         Dim mycommand As SqlCeCommand
         Dim myconnection As SqlCeConnection
-        Dim datareader As SqlCeDataReader
+        Dim datareader As SqlCeDataReader = Nothing
         Dim Counter As Integer
+        Dim lastdate As Date
         Counter = 1
         'Clear then fill last workout box with last set, weight and reps
         thisexercise = "Dumbbell Preacher Curls"
@@ -1319,15 +1323,19 @@ Public Class Dumbbell_Preacher_Curls_Sheet
         TextBox7b.Text = "" '                      set_number
         TextBox8.Text = "" '                       weight
         TextBox9.Text = "" '                       reps
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         myconnection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
+        Try
         myconnection.Open()
 
         ' DISTINCT merges rows that share date, set number, weight and reps. Sorting by date
         ' descending and then by set number puts the newest day's sets first, lowest set number
-        ' first.
+        ' first. Rows saved from blank boxes, all zeros, are left out.
         thissql = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        thissql = thissql & "(exercise = @exercise"
+        thissql = thissql & "(exercise = @exercise AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         thissql = thissql & ")  ORDER BY date DESC,set_number"
 
         mycommand = New SqlCeCommand(thissql, myconnection)
@@ -1339,9 +1347,11 @@ Public Class Dumbbell_Preacher_Curls_Sheet
 
         ' Rows after the third are read but ignored. For example, rows (day 2, 1, 20, 10), (day 2,
         ' 2, 20, 8), (day 2, 3, 22, 6), (day 1, 1, 18, 10) fill the three rows with the day 2
-        ' sets, and the day 1 row is skipped. If the newest day has fewer than three rows, rows
-        ' from earlier days fill the rest.
+        ' sets, and the day 1 row is skipped. If the newest day has fewer than three rows, the
+        ' rest stay blank.
         Do While datareader.Read
+            If Counter = 1 Then lastdate = CDate(datareader.Item("date"))
+            If CDate(datareader.Item("date")) <> lastdate Then Exit Do
             If Counter = 1 Then
                 SET1 = CInt(datareader.Item("set_number"))
                 WEIGHT1 = CInt(datareader.Item("weight"))
@@ -1359,14 +1369,14 @@ Public Class Dumbbell_Preacher_Curls_Sheet
             End If
             Counter = Counter + 1
         Loop
-        datareader.Close()
-        myconnection.Close()
+        Finally
+            If Not datareader Is Nothing Then datareader.Close()
+            If myconnection.State = ConnectionState.Open Then myconnection.Close()
+        End Try
 
         ' If no records to show me a message and return from function
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
-            ' SET1 to SET3 stay 0 when no row reaches them. Blank set numbers are also saved as 0,
-            ' so rows with zero set numbers give the same message. The boxes below are still
-            ' written either way.
+        If Counter = 1 Then
+            ' Counter stays 1 when no row is read. The boxes below are still written either way.
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
 
         End If
