@@ -1003,8 +1003,8 @@ Partial Public Class Dumbbell_Presses_Sheet
         'Start new Workout Data Entry here
 
         If savecounter = 0 Then
-            ' savecounter is 1 while a save runs and goes back to 0 at the end. A click handled
-            ' while it is 1 does nothing.
+            ' savecounter is 1 while a save runs and goes back to 0 at the end or when the save
+            ' fails. A click handled while it is 1 does nothing.
             savecounter = 1
             ' CInt of an empty string throws, so blank boxes are set to "0" first. An untouched
             ' row is therefore saved as set 0, weight 0, reps 0.
@@ -1158,8 +1158,9 @@ Partial Public Class Dumbbell_Presses_Sheet
 
 
             Catch ex As SqlServerCe.SqlCeException
-
-
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + ex.Message, 0, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 If conn.State = ConnectionState.Open Then
                     conn.Close()
@@ -1281,6 +1282,7 @@ Partial Public Class Dumbbell_Presses_Sheet
     Public Sub autofill()
         ' Position of the row being read, starting at 1. Only positions 1 to 3 are stored.
         Dim counter As Integer = 1
+        Dim lastdate As Date
 
         'First, clear the data in the boxes '
         thisexercise = "Dumbbell Presses"
@@ -1293,18 +1295,24 @@ Partial Public Class Dumbbell_Presses_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         'Then get the most recent entry for this excercise and fill the boxes
         Dim myConnection As New SqlServerCe.SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
 
         Dim commandText As String
+        Dim myReader As SqlServerCe.SqlCeDataReader = Nothing
+        Try
         myConnection.Open()
 
         ' Rows come newest date first, with set numbers ascending within a date. The first three
-        ' rows read fill rows 1 to 3 on screen, and any further rows are read and ignored. If the
-        ' newest date has fewer than three distinct rows, the rest come from earlier dates.
+        ' rows of the newest date fill rows 1 to 3 on screen, and any further rows are ignored. If
+        ' it has fewer than three distinct rows, the rest stay blank. Rows saved from untouched
+        ' rows, all zeros, are left out.
         commandText = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        commandText = commandText & "(exercise = ?"
+        commandText = commandText & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         commandText = commandText & ")  ORDER BY date DESC,set_number"
 
         Dim myCommand As New System.Data.SqlServerCe.SqlCeCommand(commandText, myConnection)
@@ -1312,10 +1320,12 @@ Partial Public Class Dumbbell_Presses_Sheet
         ' This must match the exercise name the save writes, or the query finds nothing.
         myCommand.Parameters.Item("exercise").Value = thisexercise
 
-        Dim myReader As SqlServerCe.SqlCeDataReader = myCommand.ExecuteReader
+        myReader = myCommand.ExecuteReader
 
         'code to populate the three row fields given retrieved data
         While myReader.Read
+            If counter = 1 Then lastdate = CDate(myReader.Item("date"))
+            If CDate(myReader.Item("date")) <> lastdate Then Exit While
 
             If counter = 1 Then
                 SET1 = CInt(myReader.Item("set_number"))
@@ -1333,12 +1343,15 @@ Partial Public Class Dumbbell_Presses_Sheet
             End If
             counter = counter + 1
         End While
-        myReader.Close()
-        myConnection.Close()
+        Finally
+            If myReader IsNot Nothing Then
+                myReader.Close()
+            End If
+            myConnection.Close()
+        End Try
 
-        ' The message appears only when all three set numbers are 0. The boxes are still filled
-        ' below.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message appears only when no row was read. The boxes are still filled below.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", 0, "Workout Wizard")
         End If
 
