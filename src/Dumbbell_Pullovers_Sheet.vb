@@ -1115,6 +1115,10 @@ Public Class Dumbbell_Pullovers_Sheet
                 ws_command3.ExecuteNonQuery()
 
             Catch ex As SqlCeException
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + ex.Message, _
+                MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Return
             Finally
                 ' The state check skips Close when Open was never reached.
                 If ws_connection.State = ConnectionState.Open Then
@@ -1217,15 +1221,16 @@ Public Class Dumbbell_Pullovers_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the grid with the first three stored rows for this exercise, newest date first. Boxes
+    ''' Fills the grid with the first three stored rows for this exercise on its newest date. Boxes
     ''' are cleared before the read, so the grid never mixes typed and recalled values.
     ''' </summary>
     Sub autofill()
         ' Auto-Populated if there are previous entries
         Dim command As SqlCeCommand
         Dim connection As SqlCeConnection
-        Dim rc As SqlCeDataReader
+        Dim rc As SqlCeDataReader = Nothing
         Dim counter As Integer = 1
+        Dim lastdate As Date
         thisexercise = "Dumbbell Pullovers"
 
         'Clear all textbox values
@@ -1238,15 +1243,19 @@ Public Class Dumbbell_Pullovers_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         connection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
+        Try
         connection.Open()
         ' DISTINCT with ORDER BY date DESC, set_number puts the most recent date's sets first, in
         ' set order, and shows identical rows saved twice on one day only once. If the latest date
-        ' has fewer than three rows, rows from earlier dates fill the rest. Rows saved from empty
-        ' boxes carry set 0 and sort ahead of set 1.
+        ' has fewer than three rows, the rest stay blank. Rows saved from empty boxes, all zeros,
+        ' are left out.
         Dim sql As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sql = sql & "(exercise = ?"
+        sql = sql & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
 
         sql = sql & ")  ORDER BY date DESC,set_number"
 
@@ -1255,8 +1264,10 @@ Public Class Dumbbell_Pullovers_Sheet
         command.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         command.Parameters("exercise").Value = thisexercise
         rc = command.ExecuteReader()
-        ' Only the first three rows are kept. Any further rows are read and ignored.
+        ' Only the first three rows of the latest date are kept.
         While rc.Read()
+            If counter = 1 Then lastdate = CDate(rc.Item("date"))
+            If CDate(rc.Item("date")) <> lastdate Then Exit While
             If (counter = 1) Then
                 SET1 = CInt(rc.Item("set_number"))
                 WEIGHT1 = CInt(rc.Item("weight"))
@@ -1272,15 +1283,17 @@ Public Class Dumbbell_Pullovers_Sheet
             End If
             counter = counter + 1
         End While
-        ' The reader is closed before the connection, and both are closed before the grid is
-        ' filled.
-        rc.Close()
-        connection.Close()
+        Finally
+            ' The reader is closed before the connection, and both are closed before the grid is
+            ' filled.
+            If Not rc Is Nothing Then
+                rc.Close()
+            End If
+            connection.Close()
+        End Try
 
-        ' SET1 to REPS3 are fields, not locals, and are not zeroed at the start of this method.
-        ' They read as zero here only when no row, in this call or an earlier one on this
-        ' instance, has set them.
-        If ((SET1 = 0) And (SET2 = 0) And (SET3 = 0)) Then
+        ' counter is still 1 only when no row was read.
+        If (counter = 1) Then
             MsgBox("Sorry, There are no entries to display for this exercise.", _
         MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
