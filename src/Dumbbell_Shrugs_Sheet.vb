@@ -1001,6 +1001,7 @@ Public Class Dumbbell_Shrugs_Sheet
 
             'insert 3 new records into the workout table
             Dim sdrInsertData As System.Data.SqlServerCe.SqlCeConnection = Nothing
+            Dim tx As System.Data.SqlServerCe.SqlCeTransaction = Nothing
 
             Try
                 ' Each save inserts three rows, including sets left blank, which go in with set
@@ -1035,6 +1036,10 @@ Public Class Dumbbell_Shrugs_Sheet
                 ' The connection opens only once cmd1 is filled in, just before the first execute.
                 ' cmd2 and cmd3 run on that same open connection.
                 sdrInsertData.Open()
+                tx = sdrInsertData.BeginTransaction()
+                cmd1.Transaction = tx
+                cmd2.Transaction = tx
+                cmd3.Transaction = tx
                 cmd1.ExecuteNonQuery()
 
                 cmd2.CommandText = "Insert Into workout_ppc(user_name,date,exercise,set_number,weight,reps) Values (?,?,?,?,?,?)"
@@ -1073,8 +1078,13 @@ Public Class Dumbbell_Shrugs_Sheet
                 cmd3.Parameters.Item("weight").Value = exWeight3
                 cmd3.Parameters.Item("reps").Value = exReps3
                 cmd3.ExecuteNonQuery()
+                tx.Commit()
 
             Catch ex As System.Data.SqlServerCe.SqlCeException
+                If Not tx Is Nothing Then tx.Rollback()
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, , "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Closing depends on State, so the connection is closed whether the inserts ran to
                 ' the end or stopped partway after opening.
@@ -1201,8 +1211,7 @@ Public Class Dumbbell_Shrugs_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the sheet with up to three rows for this exercise, taken from the newest stored date
-    ''' first.
+    ''' Fills the sheet with up to three rows for this exercise, taken from the newest stored date.
     ''' </summary>
     Sub autofill()
 
@@ -1211,6 +1220,7 @@ Public Class Dumbbell_Shrugs_Sheet
         Dim strSQLdatareader As System.Data.SqlServerCe.SqlCeDataReader
         Dim strSQL As String
         Dim exdifcounter As Integer = 1
+        Dim lastdate As Date
 
         ' This must match the exercise name written by the save handler.
         thisexercise = "Dumbbell Shrugs"
@@ -1224,6 +1234,9 @@ Public Class Dumbbell_Shrugs_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
 
         strSQLconnect = New System.Data.SqlServerCe.SqlCeConnection _
@@ -1232,11 +1245,12 @@ Public Class Dumbbell_Shrugs_Sheet
         ' not caught here and passes up to the CheckStateChanged handler.
         strSQLconnect.Open()
         ' Rows sort newest date first, then by set_number within a date, and only the first three
-        ' rows are used. If the newest date holds sets 1 and 2 and the date before holds sets 1, 2
-        ' and 3, the slots get newest set 1, newest set 2, then the earlier set 1. DISTINCT folds
-        ' rows that agree in date, set, weight and reps into one.
+        ' rows of the newest date are used. If the newest date holds sets 1 and 2 and the date
+        ' before holds sets 1, 2 and 3, the slots get newest set 1, newest set 2, then a blank
+        ' row. DISTINCT folds rows that agree in date, set, weight and reps into one. Rows saved
+        ' from blank boxes, all zeros, are left out.
         strSQL = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        strSQL = strSQL & "(exercise = ?"
+        strSQL = strSQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         strSQL = strSQL & ")  ORDER BY date DESC,set_number"
         strSQLcmnd = New System.Data.SqlServerCe.SqlCeCommand(strSQL, strSQLconnect)
         strSQLcmnd.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("exercise", System.Data.SqlDbType.NChar, 35))
@@ -1247,6 +1261,8 @@ Public Class Dumbbell_Shrugs_Sheet
 
 
         While strSQLdatareader.Read()
+            If exdifcounter = 1 Then lastdate = CDate(strSQLdatareader("date"))
+            If CDate(strSQLdatareader("date")) <> lastdate Then Exit While
 
             ' exdifcounter picks the slot for each row; rows after the third are read and skipped.
             If exdifcounter = 1 Then
@@ -1277,10 +1293,8 @@ Public Class Dumbbell_Shrugs_Sheet
         strSQLdatareader.Close()
         strSQLconnect.Close()
 
-        ' The empty test rests on all three set numbers being 0, which is where Integer fields
-        ' start. Stored rows whose set number is 0, as saved from blank boxes, also count as no
-        ' entries.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' exdifcounter is still 1 only when no row was read.
+        If exdifcounter = 1 Then
 
             MsgBox("Sorry, There are no entries to display for this exercise.", , "Workout Wizard")
 
