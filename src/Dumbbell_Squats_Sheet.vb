@@ -1293,7 +1293,9 @@ Partial Public Class Dumbbell_Squats_Sheet
 
                 sqlComm3.ExecuteNonQuery()
             Catch myException As SqlCeException
-
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & myException.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Closes the connection whichever way the Try ends, if it was opened.
                 If MyConnection.State = ConnectionState.Open Then
@@ -1398,14 +1400,16 @@ Partial Public Class Dumbbell_Squats_Sheet
 #Region " AutoFill Sub "
     ''' <summary>
     ''' Loads up to three rows for this exercise into the boxes, newest date first and by set number
-    ''' within a date. Rows after the third are read and ignored. If the newest date has fewer than
-    ''' three distinct rows, the remaining slots take rows from the next older date.
+    ''' within a date. Only the newest date's rows are used, and after the third they are read and
+    ''' ignored. If the newest date has fewer than three distinct rows, the remaining slots stay
+    ''' blank.
     ''' </summary>
     Sub autofill()
         Dim mCmd As SqlCeCommand
         Dim mConn As SqlCeConnection
         Dim mDr As SqlCeDataReader
         Dim counter As Integer = 1
+        Dim lastdate As Date
         thisexercise = "Dumbbell Squats"
 
         ' Empties the boxes before loading. textboxNValue is left as it is, because save re-reads
@@ -1419,14 +1423,18 @@ Partial Public Class Dumbbell_Squats_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         mConn = New SqlCeConnection("Data Source=" & "\My Documents\pww_dbase.sdf")
         mConn.Open()
         Dim strSQL As String
         ' DISTINCT drops exact repeats saved on the same day. ORDER BY date DESC puts the latest
-        ' day first, and set_number orders the rows within it.
+        ' day first, and set_number orders the rows within it. Rows saved from blank boxes, all
+        ' zeros, are left out.
         strSQL = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        strSQL = strSQL & "(exercise = ?"
+        strSQL = strSQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         strSQL = strSQL & ")  ORDER BY date DESC,set_number"
         mCmd = New SqlCeCommand(strSQL, mConn)
         mCmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1435,6 +1443,8 @@ Partial Public Class Dumbbell_Squats_Sheet
         ' newest.
         mDr = mCmd.ExecuteReader
         While mDr.Read
+            If counter = 1 Then lastdate = CDate(mDr("date"))
+            If CDate(mDr("date")) <> lastdate Then Exit While
             'Pull data from the data reader here
             If counter = 1 Then
                 SET1 = mDr("set_number")
@@ -1456,9 +1466,8 @@ Partial Public Class Dumbbell_Squats_Sheet
         mDr.Close()
         mConn.Close()
 
-        ' Only set numbers are tested. A row saved from a blank set box has set number 0, so here
-        ' it counts the same as no row.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' counter is still 1 only when no row was read.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
