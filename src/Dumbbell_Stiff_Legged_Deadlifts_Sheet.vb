@@ -1193,6 +1193,9 @@ Public Class Dumbbell_Stiff_Legged_Deadlifts_Sheet
 
 
             Catch ex As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 'close if already open.
                 If pwwconnection.State = ConnectionState.Open Then
@@ -1290,11 +1293,12 @@ Public Class Dumbbell_Stiff_Legged_Deadlifts_Sheet
         End If
     End Sub
     ''' <summary>
-    ''' Fills the nine boxes from the first three rows stored for this exercise. Only exercise is
-    ''' filtered, so rows under every user name are matched.
+    ''' Fills the nine boxes from the first three rows stored for this exercise on its newest date.
+    ''' Only exercise is filtered, so rows under every user name are matched.
     ''' </summary>
     Public Sub autofill()
         Dim setcount As Integer = 1
+        Dim lastdate As Date
         thisexercise = "Dumbbell Stiff-Legged Deadlifts"
         TextBox1.Text = ""
         TextBox2.Text = ""
@@ -1305,23 +1309,27 @@ Public Class Dumbbell_Stiff_Legged_Deadlifts_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         Dim db As SqlCeConnection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         db.Open()
         ' DISTINCT drops rows that repeat date, set number, weight and reps, so two identical sets
         ' on one day come back once. Rows come newest date first, then by ascending set_number,
-        ' and only the first three are used. If the newest day has fewer than three distinct rows,
-        ' the rest come from an earlier day. A row saved blank has set_number 0 and sorts first.
-        ' For example, a day saved as (1, 20, 10) plus two blank rows reads back as (0, 0, 0) then
-        ' (1, 20, 10), so slot one shows blank and the real set lands in slot two.
+        ' and only the first three of the newest day are used. If it has fewer than three distinct
+        ' rows, the rest stay blank. A row saved blank, (0, 0, 0), is left out, so a day saved as
+        ' (1, 20, 10) plus two blank rows reads back as (1, 20, 10) in slot one.
         Dim sqlSTRING As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sqlSTRING = sqlSTRING & "(exercise = ?"
+        sqlSTRING = sqlSTRING & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sqlSTRING = sqlSTRING & ")  ORDER BY date DESC,set_number"
         Dim sqlCOMMAND As New SqlCeCommand(sqlSTRING, db)
         sqlCOMMAND.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35)).Value = thisexercise
         Dim sqlREADER As SqlCeDataReader = sqlCOMMAND.ExecuteReader
         While sqlREADER.Read() = True
-            ' SET1 through REPS3 are fields and are not reset at the start of this method. A slot
-            ' that gets no row this time keeps the value from an earlier call.
+            ' SET1 through REPS3 are fields and are reset to 0 at the start of this method, so a
+            ' slot that gets no row this time is blank.
+            If setcount = 1 Then lastdate = CDate(sqlREADER("date"))
+            If CDate(sqlREADER("date")) <> lastdate Then Exit While
             If setcount = 1 Then
                 SET1 = sqlREADER("set_number")
                 WEIGHT1 = sqlREADER("weight")
@@ -1339,9 +1347,8 @@ Public Class Dumbbell_Stiff_Legged_Deadlifts_Sheet
         End While
         sqlREADER.Close()
         db.Close()
-        ' The message appears only when all three set numbers are 0. The boxes are still filled
-        ' afterwards.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message appears only when no row was read. The boxes are still filled afterwards.
+        If setcount = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
         TextBox1.Text = SET1
