@@ -1039,7 +1039,8 @@ Partial Public Class Dumbbell_Upright_Rows_Sheet
 
     Private Sub PictureBox13_Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox13.Click
         ' savecounter stops a second save from starting while one is still in progress, including
-        ' the wait on the prompt below. It goes back to 0 only after the prompt is answered.
+        ' the wait on the prompt below. It goes back to 0 after the prompt is answered or when the
+        ' save fails.
         If savecounter = 0 Then
             savecounter = 1
 
@@ -1223,6 +1224,9 @@ Partial Public Class Dumbbell_Upright_Rows_Sheet
 
 
             Catch exception As System.Data.SqlServerCe.SqlCeException
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + exception.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' The connection is closed only if it reached the Open state.
                 If t.State = System.Data.ConnectionState.Open Then
@@ -1325,13 +1329,14 @@ Partial Public Class Dumbbell_Upright_Rows_Sheet
     End Sub
 
     ''' <summary>
-    ''' Loads up to three sets from the newest saved rows for this exercise into the nine fields.
+    ''' Loads up to three sets from the newest date's rows for this exercise into the nine fields.
     ''' Zero values are shown as empty.
     ''' </summary>
     Sub autofill()
         ' countset numbers the rows read, starting at 1; values 1 to 3 choose which set receives
         ' the row.
         Dim countset As Integer = 1
+        Dim lastdate As Date
 
         thisexercise = "Dumbbell Upright Rows"
         ' All fields are blanked first, then refilled from SET1 to REPS3 after the read.
@@ -1344,6 +1349,9 @@ Partial Public Class Dumbbell_Upright_Rows_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         ' This connection is separate from the one used by the save. The reader must be closed
         ' before the connection is.
@@ -1354,10 +1362,9 @@ Partial Public Class Dumbbell_Upright_Rows_Sheet
         ' DISTINCT merges rows that match on date, set, weight and reps, so identical sets saved
         ' on the same day load only once. Rows for every user name are read for this exercise.
         ' Rows come newest date first, then by set_number ascending. When one day holds several
-        ' saves, their rows mix by set number, and zero rows from empty fields sort first within
-        ' their day.
+        ' saves, their rows mix by set number. Zero rows from empty fields are left out.
         queryString = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        queryString = queryString & "(exercise = ?"
+        queryString = queryString & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         queryString = queryString & ") " & " ORDER BY date DESC,set_number"
         Dim mycommand As _
                       New System.Data.SqlServerCe.SqlCeCommand(queryString, _
@@ -1369,14 +1376,13 @@ Partial Public Class Dumbbell_Upright_Rows_Sheet
         mycommand.Parameters("exercise").Value = thisexercise
         Dim reader As System.Data.SqlServerCe.SqlCeDataReader = _
         mycommand.ExecuteReader()
-        ' Only the first three rows are used; any later rows are read and ignored. Example: rows
-        ' (1,20,10), (2,20,8), (3,15,8) and an older (1,20,10) fill the three sets, and the fourth
-        ' row is dropped.
+        ' Only the first three rows of the newest date are used. Example: rows (1,20,10),
+        ' (2,20,8), (3,15,8) and an older (1,20,10) fill the three sets, and the fourth row is
+        ' dropped. When the newest date has fewer than three rows, the remaining sets stay 0.
         While reader.Read()
+            If countset = 1 Then lastdate = CDate(reader.Item("date"))
+            If CDate(reader.Item("date")) <> lastdate Then Exit While
             If countset = 1 Then
-                ' SET1 to REPS3 are form fields and are not reset here. When fewer than three rows
-                ' come back, the remaining sets keep whatever an earlier autofill on this form
-                ' loaded, or 0 if there was none.
                 SET1 = reader.Item("set_number")
                 WEIGHT1 = reader.Item("weight")
                 REPS1 = reader.Item("reps")
@@ -1394,9 +1400,8 @@ Partial Public Class Dumbbell_Upright_Rows_Sheet
         End While
         reader.Close()
         myconnection.Close()
-        ' This check looks at set numbers only. The message shows when no rows were read, and also
-        ' when every row read had set_number 0. The fields are filled either way.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message shows only when no rows were read. The fields are filled either way.
+        If countset = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
