@@ -966,8 +966,8 @@ Public Class Dumbbell_Wrist_Curls_Sheet
 
         ' savecounter stays 1 from here to the end of the handler, including while the
         ' confirmation box is open, so a Save tap in that time is ignored. If an exception other
-        ' than SqlCeException leaves the handler, savecounter stays 1 and later Save taps do
-        ' nothing.
+        ' than SqlCeException leaves the handler after the box values are read, savecounter stays
+        ' 1 and later Save taps do nothing.
         If savecounter = 0 Then
             savecounter = 1
             'set the fields to 0 for blank fields in the worksheet
@@ -1004,15 +1004,20 @@ Public Class Dumbbell_Wrist_Curls_Sheet
 
 
             'set the field values for this worksheet
-            textbox1Value = TextBox1.Text
-            textbox2Value = TextBox2.Text
-            textbox3Value = TextBox3.Text
-            textbox4bValue = TextBox4b.Text
-            textbox5Value = TextBox5.Text
-            textbox6Value = TextBox6.Text
-            textbox7bValue = TextBox7b.Text
-            textbox8Value = TextBox8.Text
-            textbox9Value = TextBox9.Text
+            Try
+                textbox1Value = TextBox1.Text
+                textbox2Value = TextBox2.Text
+                textbox3Value = TextBox3.Text
+                textbox4bValue = TextBox4b.Text
+                textbox5Value = TextBox5.Text
+                textbox6Value = TextBox6.Text
+                textbox7bValue = TextBox7b.Text
+                textbox8Value = TextBox8.Text
+                textbox9Value = TextBox9.Text
+            Catch ex As Exception
+                savecounter = 0
+                Throw
+            End Try
 
             'set the local vars
             exSet1 = textbox1Value
@@ -1047,8 +1052,8 @@ Public Class Dumbbell_Wrist_Curls_Sheet
             Dim sqlCon As SqlCeConnection = Nothing
 
             ' The three inserts are separate statements with no transaction. A SqlCeException from
-            ' one skips the inserts after it, while rows already written stay. The code then goes
-            ' on to the confirmation message below.
+            ' one skips the inserts after it, while rows already written stay. The handler then
+            ' reports the error and ends, leaving the grid as it was.
             Try
                 sqlCon = New SqlCeConnection("Data Source =\My Documents\pww_dbase.sdf")
                 Dim sqlCmdSet1 As SqlCeCommand = sqlCon.CreateCommand()
@@ -1109,7 +1114,9 @@ Public Class Dumbbell_Wrist_Curls_Sheet
                 sqlCmdSet3.ExecuteNonQuery()
 
             Catch sqlEx As SqlCeException
-
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & sqlEx.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Closes the connection whether or not an insert failed. Checking State avoids
                 ' closing a connection that never opened.
@@ -1219,7 +1226,7 @@ Public Class Dumbbell_Wrist_Curls_Sheet
 
 
     ''' <summary>
-    ''' Fills the 3x3 grid from the newest rows stored for this exercise. It opens its own
+    ''' Fills the 3x3 grid from the newest date's rows stored for this exercise. It opens its own
     ''' connection, and a database error here is not caught and leaves this method.
     ''' </summary>
     Public Sub autofill()
@@ -1237,6 +1244,7 @@ Public Class Dumbbell_Wrist_Curls_Sheet
 
         ' i counts rows read. Rows after the third are still read but not stored.
         Dim i As Integer = 1
+        Dim lastdate As Date
         thisexercise = "Dumbbell Wrist Curls"
 
         'blank out the text entry boxes on screen, so that the data from previous will fill in.
@@ -1249,6 +1257,9 @@ Public Class Dumbbell_Wrist_Curls_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         'this code will build the exercise history screen to display data for the specific exercise
         sqlCon = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
@@ -1257,13 +1268,14 @@ Public Class Dumbbell_Wrist_Curls_Sheet
 
         ' The exercise name is passed as a parameter, so its text never becomes part of the SQL
         ' string.
-        strSQL = strSQL & "(exercise = ?"
+        ' Rows saved from blank boxes, all zeros, are left out.
+        strSQL = strSQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         ' Rows come newest date first, then by set_number, and only the first three are kept. Save
         ' stores Date.Today, so all saves on one day share one date. After two saves that day with
         ' different weights, the first three rows can be set 1, set 1, set 2, drawn from both
         ' saves. Rows with the same date and set_number come in no fixed order. DISTINCT merges
-        ' only rows identical in all four columns. If the newest date has fewer than three rows,
-        ' the remaining slots take rows from an earlier date.
+        ' only rows identical in all four columns. Only the newest date's rows are kept; if it has
+        ' fewer than three, the remaining slots stay blank.
         strSQL = strSQL & ")  ORDER BY date DESC,set_number"
 
         'Execute an SqlCommand to retrieve exercise history from the database
@@ -1273,9 +1285,9 @@ Public Class Dumbbell_Wrist_Curls_Sheet
         myReader = cmdRetrieveAllExerciseData.ExecuteReader()
 
         Do While (myReader).Read() = True
+            If i = 1 Then lastdate = CDate(myReader.Item("date"))
+            If CDate(myReader.Item("date")) <> lastdate Then Exit Do
 
-            ' SET1 to REPS3 are not reset at the start of autofill. A slot this query does not
-            ' fill keeps its value from an earlier call, and on the first call it is 0.
             If i = 1 Then
                 SET1 = CInt(myReader.Item("set_number"))
                 WEIGHT1 = CInt(myReader.Item("weight"))
@@ -1298,10 +1310,8 @@ Public Class Dumbbell_Wrist_Curls_Sheet
         myReader.Close()
         sqlCon.Close()
 
-        ' No entries is detected only by all three set numbers being 0. Saved rows whose Set boxes
-        ' were left blank, and so stored as 0, also give this message, and their weights and reps
-        ' are still shown below.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' No entries is detected by i still being 1, when no row was read.
+        If i = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
