@@ -1026,15 +1026,20 @@ Public Class Floor_Crunches_Sheet
             ' The values are read again from the text rather than from the keypad fields. Text can
             ' also arrive by recall or by direct typing, and neither of those updates the
             ' textboxNValue fields.
-            textbox1Value = TextBox1.Text
-            textbox2Value = TextBox2.Text
-            textbox3Value = TextBox3.Text
-            textbox4bValue = TextBox4b.Text
-            textbox5Value = TextBox5.Text
-            textbox6Value = TextBox6.Text
-            textbox7bValue = TextBox7b.Text
-            textbox8Value = TextBox8.Text
-            textbox9Value = TextBox9.Text
+            Try
+                textbox1Value = TextBox1.Text
+                textbox2Value = TextBox2.Text
+                textbox3Value = TextBox3.Text
+                textbox4bValue = TextBox4b.Text
+                textbox5Value = TextBox5.Text
+                textbox6Value = TextBox6.Text
+                textbox7bValue = TextBox7b.Text
+                textbox8Value = TextBox8.Text
+                textbox9Value = TextBox9.Text
+            Catch ex As Exception
+                savecounter = 0
+                Throw
+            End Try
 
             '   Section Begins setting form values to variables for entry into the database.
 
@@ -1154,6 +1159,10 @@ Public Class Floor_Crunches_Sheet
 
                 sqlCommand3.ExecuteNonQuery()                                            '=== Execute the query with the Parameters
             Catch sqlexception As SqlCeException                                         '=== Error Trap
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & sqlexception.Message, _
+                       MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Close runs only when Open succeeded.
                 If mdconnection.State = ConnectionState.Open Then                        '=== Test to see if the connection is open
@@ -1264,8 +1273,8 @@ Public Class Floor_Crunches_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the nine boxes from the first three rows stored for this exercise, newest date first.
-    ''' When the newest date has fewer than three distinct rows, the rest come from earlier dates.
+    ''' Fills the nine boxes from the first three rows stored for this exercise on the newest date.
+    ''' When the newest date has fewer than three distinct rows, the rest stay blank.
     ''' </summary>
     Public Sub autofill()
 
@@ -1273,6 +1282,7 @@ Public Class Floor_Crunches_Sheet
         Dim connection As SqlCeConnection
         Dim reader As SqlCeDataReader
         Dim chkCounter As Integer = 1
+        Dim lastdate As Date
 
         ' Must match the exercise name written by save.
         thisexercise = "Floor Crunches"
@@ -1287,6 +1297,9 @@ Public Class Floor_Crunches_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
 
         ' Same database file that save writes to.
@@ -1294,9 +1307,10 @@ Public Class Floor_Crunches_Sheet
         connection.Open()
 
         ' DISTINCT drops rows whose date, set number, weight and reps all match. For example, the
-        ' same three sets saved twice on one day come back once each.
+        ' same three sets saved twice on one day come back once each. Rows saved from a blank set
+        ' line, all zeros, are left out.
         Dim sql As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sql &= "(exercise = ?"
+        sql &= "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         ' Rows come newest date first, and within a date, lowest set number first.
         sql &= ")  ORDER BY date DESC,set_number"
         command = New SqlCeCommand(sql, connection)
@@ -1304,8 +1318,10 @@ Public Class Floor_Crunches_Sheet
         command.Parameters("exercise").Value = thisexercise
         reader = command.ExecuteReader()
 
-        ' Every matching row is read, but only the first three are kept.
+        ' Only the first three rows of the newest date are kept.
         Do While reader.Read
+            If chkCounter = 1 Then lastdate = CDate(reader("date"))
+            If CDate(reader("date")) <> lastdate Then Exit Do
             ' chkCounter starts at 1 and counts the rows read.
             If chkCounter = 1 Then
                 ' The columns come back as objects and are converted to Integer on assignment, so
@@ -1330,9 +1346,8 @@ Public Class Floor_Crunches_Sheet
         reader.Close()
         connection.Close()
 
-        ' The message shows when all three set slots hold 0. A blank set line is saved as 0, so
-        ' rows like that read as empty here.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message shows when no row was read.
+        If chkCounter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
