@@ -31,7 +31,8 @@ Public Class Front_Dumbbell_Raises_Sheet
     ''' </summary>
     Dim clrcounter As Integer = 0
     ''' <summary>
-    ''' 1 while the save handler runs; save taps are ignored until it drops back to 0 at the end.
+    ''' 1 while the save handler runs; save taps are ignored until it drops back to 0 at the end
+    ''' or when the save fails.
     ''' </summary>
     Dim savecounter As Integer = 0
     Private user_name As String
@@ -1182,12 +1183,12 @@ Public Class Front_Dumbbell_Raises_Sheet
 
     ''' <summary>
     ''' Saves all three rows as three inserts into workout_ppc, then asks whether more sets follow
-    ''' and clears the sheet either way.
+    ''' and clears the sheet either way. A failed save is reported and the sheet kept.
     ''' </summary>
     Private Sub PictureBox13_Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox13.Click
 
-        ' Set here and cleared at the very end, so a second tap on save does nothing while this
-        ' handler is still running.
+        ' Set here and cleared at the very end or when the save fails, so a second tap on save
+        ' does nothing while this handler is still running.
         If savecounter = 0 Then
             savecounter = 1
 
@@ -1360,6 +1361,9 @@ Public Class Front_Dumbbell_Raises_Sheet
                 myCommand2.ExecuteNonQuery()
 
             Catch ex As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Closes the connection whether the inserts succeeded or an SqlCeException was
                 ' caught.
@@ -1466,8 +1470,8 @@ Public Class Front_Dumbbell_Raises_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the sheet from the most recent rows for this exercise. It reads all matching rows but
-    ''' uses only the first three.
+    ''' Fills the sheet from the most recent date's rows for this exercise. It uses only the first
+    ''' three.
     ''' </summary>
     Sub autofill()
         'fills in the sheet with the last set for this exercise
@@ -1475,6 +1479,7 @@ Public Class Front_Dumbbell_Raises_Sheet
         Dim myConnection As SqlCeConnection
         Dim myReader As SqlCeDataReader
         Dim counter As Integer = 1
+        Dim lastdate As Date
         'fixes exercise to this worksheets exercise
         thisexercise = "Front Dumbbell Raises"
         ' Blank first, so boxes the query does not fill do not keep earlier entries.
@@ -1487,6 +1492,9 @@ Public Class Front_Dumbbell_Raises_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         ' Same database file as the save handler.
         myConnection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
@@ -1495,13 +1503,12 @@ Public Class Front_Dumbbell_Raises_Sheet
         Dim sql As String
         ' DISTINCT works on date, set_number, weight and reps. Identical sets logged on the same
         ' day collapse into one row. Newest date comes first; within a date, rows sort by set
-        ' number. Rows saved from blank lines hold set 0, so they sort ahead of real sets for that
-        ' date. Example: one save with only set 1 filled leaves (0,0,0) and (1,w,r) after
-        ' DISTINCT. (0,0,0) lands in row one of the sheet and set 1 in row two.
+        ' number. Rows saved from blank lines, (0,0,0), are left out. Example: one save with only
+        ' set 1 filled puts (1,w,r) in row one of the sheet.
         sql = "SELECT DISTINCT date,set_number,weight,reps " & _
           "FROM workout_ppc " & _
           "WHERE "
-        sql = sql & "(exercise = ?"
+        sql = sql & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sql = sql & ") " & " ORDER BY date DESC,set_number"
         myCommand = New SqlCeCommand(sql, myConnection)
         ' Length 35 matches the exercise parameter used by the inserts.
@@ -1510,9 +1517,11 @@ Public Class Front_Dumbbell_Raises_Sheet
 
         myReader = myCommand.ExecuteReader()
 
-        ' If the newest date has fewer than three distinct rows, the remaining sheet rows are
-        ' filled from the next older dates.
+        ' If the newest date has fewer than three distinct rows, the remaining sheet rows stay
+        ' blank.
         Do While myReader.Read()       'some rows in database are returned between 1 and 3
+            If counter = 1 Then lastdate = CDate(myReader("date"))
+            If CDate(myReader("date")) <> lastdate Then Exit Do
             If counter = 1 Then
                 SET1 = myReader("set_number")       'set 1
                 WEIGHT1 = myReader("weight")        'w 1
@@ -1533,9 +1542,8 @@ Public Class Front_Dumbbell_Raises_Sheet
         myReader.Close()
 
         myConnection.Close()
-        ' Shows when all three set fields are 0, for example when no row matches on the first
-        ' call. The boxes are still filled below.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' Shows when no row was read. The boxes are still filled below.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
         ' Zeros are shown as blank boxes rather than "0". Example: set 2, weight 15, reps 0 fills
