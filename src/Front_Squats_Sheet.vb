@@ -944,7 +944,8 @@ Partial Public Class Front_Squats_Sheet
    End Sub
 
    ''' <summary>
-   ''' Save key. It always writes three rows, one per set, dated today, then clears the sheet.
+   ''' Save key. It always writes three rows, one per set, dated today, then clears the sheet. A
+   ''' failed save is reported and the sheet kept.
    ''' </summary>
    Private Sub PictureBox13_Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox13.Click
       ' savecounter is 1 only while this handler runs. A click arriving during that time is
@@ -1090,6 +1091,9 @@ Partial Public Class Front_Squats_Sheet
          insertcmd3.ExecuteNonQuery()
 
       Catch sqlError As System.Data.SqlServerCe.SqlCeException
+         MsgBox("Your " & thisexercise & " sets could not be saved. " & sqlError.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+         savecounter = 0
+         Exit Sub
       Finally
          ' Close is only called on a connection that reached the Open state.
          If SQLCEcon.State = ConnectionState.Open Then
@@ -1184,12 +1188,13 @@ Partial Public Class Front_Squats_Sheet
       End If
    End Sub
    ''' <summary>
-   ''' autofill fills the sheet from the first three rows stored for thisexercise. A stored 0 is
-   ''' shown as an empty box.
+   ''' autofill fills the sheet from the first three rows stored for thisexercise on its newest
+   ''' date. A stored 0 is shown as an empty box.
    ''' </summary>
    Public Sub autofill()
 
       Dim SetNumber As Integer = 1
+      Dim lastdate As Date
       ' The query matches on this text, so it must equal the exercise name written by the Save
       ' key.
       thisexercise = "Front Squats"
@@ -1202,24 +1207,30 @@ Partial Public Class Front_Squats_Sheet
       TextBox7b.Text = ""
       TextBox8.Text = ""
       TextBox9.Text = ""
+      SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+      SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+      SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
       Dim SQLCEdbased As SqlCeConnection
       SQLCEdbased = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
       SQLCEdbased.Open()
 
       ' DISTINCT merges identical set rows saved more than once on one day. The rows are newest
-      ' date first, then by set number within a date.
+      ' date first, then by set number within a date. Fully blank sets, rows of zeros, are left
+      ' out.
       Dim sqlstring As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-      sqlstring = sqlstring & "(exercise = ?"
+      sqlstring = sqlstring & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
       sqlstring = sqlstring & ")  ORDER BY date DESC,set_number"
       Dim SQLCEcmd As SqlCeCommand = New SqlCeCommand(sqlstring, SQLCEdbased)
       SQLCEcmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
       SQLCEcmd.Parameters("exercise").Value = thisexercise
 
       Dim SQLCEreader As SqlCeDataReader = SQLCEcmd.ExecuteReader()
-      ' Only the first three rows are used, and any further rows are read and skipped. If the
-      ' newest date holds fewer than three distinct rows, the rest come from the next older date.
+      ' Only the first three rows of the newest date are used. If it holds fewer than three
+      ' distinct rows, the rest stay blank.
       While SQLCEreader.Read()
+         If SetNumber = 1 Then lastdate = CDate(SQLCEreader("date"))
+         If CDate(SQLCEreader("date")) <> lastdate Then Exit While
          If SetNumber = 1 Then
             SET1 = SQLCEreader("set_number")
             WEIGHT1 = SQLCEreader("weight")
@@ -1238,8 +1249,8 @@ Partial Public Class Front_Squats_Sheet
       SQLCEreader.Close()
       SQLCEdbased.Close()
 
-      ' When SET1, SET2 and SET3 are all 0, the sheet is treated as having nothing to show.
-      If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+      ' When no row was read, the sheet is treated as having nothing to show.
+      If SetNumber = 1 Then
          MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
       End If
 
