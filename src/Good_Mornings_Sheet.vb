@@ -1192,6 +1192,9 @@ Public Class Good_Mornings_Sheet
 
                 cmd3.ExecuteNonQuery()
             Catch ex As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, , "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
 
                 ' Closes the connection whether or not an insert failed.
@@ -1304,7 +1307,7 @@ Public Class Good_Mornings_Sheet
 
     ''' <summary>
     ''' Loads the newest rows saved for this exercise into the sheet. Rows come newest date first,
-    ''' then by set_number. Only the first three are used; later rows are read and skipped.
+    ''' then by set_number. Only the first three of the newest date are used.
     ''' </summary>
     Public Sub autofill()
 
@@ -1314,6 +1317,7 @@ Public Class Good_Mornings_Sheet
         Dim reader As SqlCeDataReader
 
         Dim cpccount As Integer = 1
+        Dim lastdate As Date
         ' Must match the exercise name the save routine writes, or no rows are found.
         thisexercise = "Good Mornings"
 
@@ -1330,13 +1334,17 @@ Public Class Good_Mornings_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         cn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         cn.Open()
         ' DISTINCT drops rows with the same date, set, weight and reps. Saving an identical sheet
-        ' twice in one day therefore shows it once.
+        ' twice in one day therefore shows it once. Rows saved from blank boxes, all zeros, are
+        ' left out.
         Dim strSQL As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        strSQL = strSQL & "(exercise = ?"
+        strSQL = strSQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         strSQL = strSQL & ")  ORDER BY date DESC,set_number"
         cmd = New SqlCeCommand(strSQL, cn)
         ' Same type and length as the exercise parameter used by the inserts; keep the two in
@@ -1345,6 +1353,8 @@ Public Class Good_Mornings_Sheet
         cmd.Parameters("exercise").Value = thisexercise
         reader = cmd.ExecuteReader()
         While reader.Read()
+            If cpccount = 1 Then lastdate = CDate(reader("date"))
+            If CDate(reader("date")) <> lastdate Then Exit While
             If cpccount = 1 Then
                 ' Columns are read by name and converted to Integer here.
                 SET1 = reader("set_number")
@@ -1367,9 +1377,8 @@ Public Class Good_Mornings_Sheet
         reader.Close()
         cn.Close()
 
-        ' A blank set is saved with set_number 0, so rows that all came from blank boxes count as
-        ' no entries here.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' cpccount is still 1 only when no row was read.
+        If cpccount = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", , "Workout Wizard")
         End If
 
