@@ -852,15 +852,20 @@ Partial Public Class Hack_Squats_Sheet
             If TextBox9.Text = "" Then TextBox9.Text = 0
 
             ' Implicit String to Integer conversion. Text like "05" becomes 5.
-            textbox1Value = TextBox1.Text
-            textbox2Value = TextBox2.Text
-            textbox3Value = TextBox3.Text
-            textbox4bValue = TextBox4b.Text
-            textbox5Value = TextBox5.Text
-            textbox6Value = TextBox6.Text
-            textbox7bValue = TextBox7b.Text
-            textbox8Value = TextBox8.Text
-            textbox9Value = TextBox9.Text
+            Try
+                textbox1Value = TextBox1.Text
+                textbox2Value = TextBox2.Text
+                textbox3Value = TextBox3.Text
+                textbox4bValue = TextBox4b.Text
+                textbox5Value = TextBox5.Text
+                textbox6Value = TextBox6.Text
+                textbox7bValue = TextBox7b.Text
+                textbox8Value = TextBox8.Text
+                textbox9Value = TextBox9.Text
+            Catch ex As Exception
+                savecounter = 0
+                Throw
+            End Try
 
 
             ' Row 1 becomes set 1, row 2 becomes set 2 and row 3 becomes set 3, each as set
@@ -967,6 +972,9 @@ Partial Public Class Hack_Squats_Sheet
                 cmd3.ExecuteNonQuery()
 
             Catch ex As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' When an exception is caught, Open may not have been reached, so the state is
                 ' checked before closing.
@@ -1042,36 +1050,43 @@ Partial Public Class Hack_Squats_Sheet
 
     ''' <summary>
     ''' Fills the nine boxes with the first three rows stored for this exercise, taken from the
-    ''' newest date first. Any user's rows can match.
+    ''' newest date only. Any user's rows can match.
     ''' </summary>
     Public Sub autofill()
         Dim counter As Integer = 1
+        Dim lastdate As Date
         thisexercise = "Hack Squats"
         TextBox1.Text = "" : TextBox2.Text = "" : TextBox3.Text = ""
         TextBox4b.Text = "" : TextBox5.Text = "" : TextBox6.Text = ""
         TextBox7b.Text = "" : TextBox8.Text = "" : TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
 
         Dim CN As SqlCeConnection = New _
         SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         CN.Open()
         Dim sSQL As String
-        ' DISTINCT drops identical rows, such as the same set saved twice on the same day.
+        ' DISTINCT drops identical rows, such as the same set saved twice on the same day. Rows
+        ' saved from blank boxes, all zeros, are left out.
         sSQL = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sSQL += "(exercise = ?"
+        sSQL += "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
 
         ' Newest date first, then ascending set_number within a date. If the newest date has more
         ' than three distinct rows, only the three with the lowest set numbers are shown. If it
-        ' has fewer, the remaining slots come from older dates. Example: today set 1, then
-        ' yesterday sets 1 and 2.
+        ' has fewer, the remaining slots stay blank. Example: today set 1 alone fills the first
+        ' slot, and yesterday's sets are not shown.
         sSQL += ")  ORDER BY date DESC,set_number"
 
         Dim CMD As New SqlCeCommand(sSQL, CN)
         CMD.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         CMD.Parameters("exercise").Value = thisexercise
         Dim DR As SqlCeDataReader = CMD.ExecuteReader
-        ' Only the first three rows are kept. Later rows are read and ignored.
+        ' Only the first three rows of the newest date are kept.
         While DR.Read
+            If counter = 1 Then lastdate = CDate(DR("date"))
+            If CDate(DR("date")) <> lastdate Then Exit While
 
             If counter = 1 Then
                 SET1 = CType(DR("set_number"), Integer)
@@ -1091,9 +1106,9 @@ Partial Public Class Hack_Squats_Sheet
         DR.Close()
         CN.Close()
 
-        ' The message appears only when all three set numbers are 0. The boxes are still written
-        ' below and show as blank.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message appears only when no row was read. The boxes are still written below and
+        ' show as blank.
+        If counter = 1 Then
 
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
