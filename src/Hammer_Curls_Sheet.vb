@@ -1013,7 +1013,7 @@ Public Class Hammer_Curls_Sheet
 
     Private Sub PictureBox13_Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox13.Click
         ' The flag is set before anything else and cleared only after the dialog has been
-        ' answered.
+        ' answered, or after a failed save has been reported.
         If savecounter = 0 Then
             savecounter = 1
             ' This is the SAVE BUTTON!
@@ -1174,6 +1174,10 @@ Public Class Hammer_Curls_Sheet
                 workoutCmd3.ExecuteNonQuery()
 
             Catch exp As SqlServerCe.SqlCeException
+                ' The boxes keep their values so the sets can be saved again.
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & exp.Message, , "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Closes the connection whether or not an insert failed, so the database file is
                 ' not left open while the dialog shows.
@@ -1274,13 +1278,14 @@ Public Class Hammer_Curls_Sheet
     End Sub
 
     ''' <summary>
-    ''' Loads up to three rows for this exercise, newest date first, into the nine boxes.
+    ''' Loads up to three rows for this exercise, from the newest date, into the nine boxes.
     ''' </summary>
     Public Sub autofill()
         Dim SSCcommand As SqlServerCe.SqlCeCommand
         Dim SSCconnection As SqlServerCe.SqlCeConnection
         Dim SSCreader As SqlServerCe.SqlCeDataReader
         Dim counter As Integer = 1
+        Dim lastdate As Date
         ' Must match the exercise name written by the save, or no rows are found.
         thisexercise = "Hammer Curls"
 
@@ -1293,17 +1298,19 @@ Public Class Hammer_Curls_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         SSCconnection = New SqlServerCe.SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         SSCconnection.Open()
         Dim SelectQuery As String
         ' DISTINCT drops rows that are equal in date, set, weight and reps, such as the same sets
         ' saved twice on one day. Rows come newest date first, then by set number within a date.
-        ' Only the first three are shown, and if the latest date has fewer than three rows the
-        ' rest come from earlier dates. Rows saved with an empty set box carry set_number 0, so
-        ' they come before set 1 of the same date.
+        ' Only the first three of the latest date are shown, and if it has fewer than three rows
+        ' the rest stay blank. Rows saved from empty boxes, all zeros, are left out.
         SelectQuery = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        SelectQuery = SelectQuery & "(exercise = ?"
+        SelectQuery = SelectQuery & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         SelectQuery = SelectQuery & ")  ORDER BY date DESC,set_number"
 
         'Command and Reader objects
@@ -1313,8 +1320,11 @@ Public Class Hammer_Curls_Sheet
         SSCcommand.Parameters("exercise").Value = thisexercise
         SSCreader = SSCcommand.ExecuteReader()
 
-        ' Every row is read but only the first three are kept; counter keeps counting past 3.
+        ' Rows of the latest date are read but only the first three are kept; counter keeps
+        ' counting past 3.
         Do While SSCreader.Read()
+            If counter = 1 Then lastdate = CDate(SSCreader("date"))
+            If CDate(SSCreader("date")) <> lastdate Then Exit Do
             If counter = 1 Then
                 SET1 = SSCreader("set_number")
                 WEIGHT1 = SSCreader("weight")
@@ -1334,9 +1344,8 @@ Public Class Hammer_Curls_Sheet
         SSCreader.Close()
         SSCconnection.Close()
 
-        ' Only set numbers are tested, so rows that are found but all carry set_number 0 also give
-        ' this message.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' counter is still 1 only when no row was read.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", , "Workout Wizard")
         End If
 
