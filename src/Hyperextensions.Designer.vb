@@ -268,7 +268,7 @@ Partial Class Hyperextensions
         Me.Label9.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
         Me.Label9.Location = New System.Drawing.Point(8, 25)
         Me.Label9.Size = New System.Drawing.Size(216, 100)
-        Me.Label9.Text = "Performance: Look straight ahead and arch your back slightly. Carefully take a step back from the front of the power rack. Place your feet slightly wider than shoulder width apart. Point your toes out"
+        Me.Label9.Text = "Performance: Cross your arms over your chest or place your hands behind your head. Keep your back straight and your head in line with your spine. Slowly bend forward at the waist"
         '
         'performance_p2
         '
@@ -303,7 +303,7 @@ Partial Class Hyperextensions
         Me.Label11.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
         Me.Label11.Location = New System.Drawing.Point(8, 25)
         Me.Label11.Size = New System.Drawing.Size(216, 112)
-        Me.Label11.Text = "slightly in a comfortable position. Keep your back tight and your torso upright throughout the exercise. Slowly lower yourself all the way down until your thighs are slightly below parallel to the floor. "
+        Me.Label11.Text = "as far as you comfortably can without rounding your back. You should feel a stretch in your hamstrings and lower back. Keep the movement slow and controlled throughout the exercise. "
         '
         'performance_p3
         '
@@ -331,7 +331,7 @@ Partial Class Hyperextensions
         Me.Label12.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular)
         Me.Label12.Location = New System.Drawing.Point(8, 25)
         Me.Label12.Size = New System.Drawing.Size(216, 112)
-        Me.Label12.Text = "Try to keep your knees in line with your toes. Do not bounce at the bottom of the movement. Reverse the direction and travel upward. Repeat."
+        Me.Label12.Text = "Slowly raise your torso back up until your body is in a straight line. Do not arch your back past this point or jerk your body upward. Repeat."
         '
         'Hyperextensions
         '
