@@ -971,6 +971,7 @@ Public Class Hyperextensions_Sheet
         ' nothing. Both message box answers lead to the reset at the end.
         If savecounter = 0 Then
             savecounter = 1
+            Try
             ' Blank boxes are set to "0" before the Integer conversions below, which would throw
             ' on an empty string. A blank set row is therefore saved as a row of zeros, not
             ' skipped.
@@ -1039,7 +1040,7 @@ Public Class Hyperextensions_Sheet
             ' Each save always writes exactly three rows, one per set row, whether or not all
             ' three were filled. A SqlCeException stops the inserts at the failing row and goes no
             ' further than this Try. The inserts run outside a transaction, so rows already
-            ' written stay, and the saved message below is still shown.
+            ' written stay, but the saved message below is not shown and the sheet is kept.
             Try
                 connection = New SqlCeConnection("Data Source =\My Documents\pww_dbase.sdf")
                 Dim command1 As SqlCeCommand = connection.CreateCommand
@@ -1107,6 +1108,8 @@ Public Class Hyperextensions_Sheet
                 command3.Parameters("reps").Value = exReps3
                 command3.ExecuteNonQuery()
             Catch sqlError As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & sqlError.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                Exit Sub
             Finally
                 ' The connection is closed only if it reached the Open state.
                 If connection.State = Data.ConnectionState.Open Then
@@ -1168,7 +1171,9 @@ Public Class Hyperextensions_Sheet
                 ' Hide keeps the instance and its field values; the form is not closed.
                 Me.Hide()
             End If
-            savecounter = 0
+            Finally
+                savecounter = 0
+            End Try
         End If
     End Sub
 
@@ -1222,8 +1227,8 @@ Public Class Hyperextensions_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the three set rows from the most recent saved entries for this exercise, for any
-    ''' user_name.
+    ''' Fills the three set rows from the most recent date's saved entries for this exercise, for
+    ''' any user_name.
     ''' </summary>
     Public Sub autofill()
         Dim connection As SqlCeConnection
@@ -1231,6 +1236,7 @@ Public Class Hyperextensions_Sheet
         Dim reader As SqlCeDataReader
         Dim ex_selected As String
         Dim counter As Integer = 1
+        Dim lastdate As Date
 
         ' This literal must match what PictureBox13_Clicked writes into the exercise column. It is
         ' compared through a 35-character NChar parameter.
@@ -1245,6 +1251,9 @@ Public Class Hyperextensions_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
 
         ' Must name the same database file as the save in PictureBox13_Clicked.
@@ -1252,19 +1261,19 @@ Public Class Hyperextensions_Sheet
         connection.Open()
         ' DISTINCT over date, set, weight and reps merges identical rows, so the same sets saved
         ' twice on one day come back once. Rows are ordered newest date first, then by set number
-        ' within a date.
+        ' within a date. Blank set rows, saved as zeros, are left out.
         ex_selected = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        ex_selected = ex_selected & "(exercise = ?"
+        ex_selected = ex_selected & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         ex_selected = ex_selected & ") " & " ORDER BY date DESC,set_number"
         selectCommand = New SqlCeCommand(ex_selected, connection)
         selectCommand.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         selectCommand.Parameters("exercise").Value = thisexercise
         reader = selectCommand.ExecuteReader()
-        ' Only the first three rows are used; later rows are read and ignored. If the newest date
-        ' has fewer than three distinct rows, the remaining slots take rows from the next older
-        ' date. Blank set rows, saved as zeros, have set number 0 and sort ahead of numbered sets
-        ' within their date.
+        ' Only the first three rows of the newest date are used. If it has fewer than three
+        ' distinct rows, the remaining slots stay blank.
         While reader.Read()
+            If counter = 1 Then lastdate = CDate(reader("date"))
+            If CDate(reader("date")) <> lastdate Then Exit While
             If counter = 1 Then
                 SET1 = reader("set_number")
                 WEIGHT1 = reader("weight")
@@ -1286,9 +1295,8 @@ Public Class Hyperextensions_Sheet
         reader.Close()
         connection.Close()
 
-        ' This check looks only at the set numbers, so rows saved with set number 0 count as no
-        ' entries.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' counter is still 1 only when no row was read.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
