@@ -1291,8 +1291,8 @@ Partial Public Class Incline_Bench_Press_Sheet
 
             conn_local2 = Nothing
 
-            ' An SqlCeException stops any remaining inserts without a report. The confirmation
-            ' below is shown either way.
+            ' An SqlCeException stops any remaining inserts and is reported, and the confirmation
+            ' below is not shown.
             Try
                 ' connect to SqlCe database directly from connect button click event
                 '   note - the windows ce file must be unprotected, so no password appears in connection string
@@ -1368,6 +1368,10 @@ Partial Public Class Incline_Bench_Press_Sheet
 
 
             Catch ex As SqlCeException
+
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
 
             Finally
 
@@ -1484,14 +1488,15 @@ Partial Public Class Incline_Bench_Press_Sheet
 
     End Sub
     ''' <summary>
-    ''' Fills the nine boxes with set, weight and reps from the most recent saved rows for this
-    ''' exercise.
+    ''' Fills the nine boxes with set, weight and reps from the most recent date's saved rows for
+    ''' this exercise.
     ''' </summary>
     Public Sub autofill() 'subroutine to retrieve and place last entry in the textboxes
 
         Dim NumRecords As Integer
         Dim cmd As SqlCeCommand, conn_local2 As SqlCeConnection, reader As SqlCeDataReader
         Dim sql As String
+        Dim lastdate As Date
 
         NumRecords = 1
 
@@ -1507,18 +1512,23 @@ Partial Public Class Incline_Bench_Press_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         ' The database file must already exist here; only a save creates it.
         conn_local2 = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
+        reader = Nothing
+        Try
         conn_local2.Open()
 
         ' DISTINCT drops rows that repeat the same date, set, weight and reps. Saves store the day
         ' with no time, so ORDER BY date DESC puts the newest day first, and set_number orders the
-        ' sets within it. Only the first three rows are kept. If the newest day has only sets 1
-        ' and 2, the third row is the lowest-numbered set from the next earlier day. If it has
-        ' more than three, the rest are not shown.
+        ' sets within it. Only the first three rows of the newest day are kept. If it has only
+        ' sets 1 and 2, the third row stays blank. If it has more than three, the rest are not
+        ' shown. Rows saved from blank boxes, all zeros, are left out.
         sql = "SELECT DISTINCT date,set_number,weight,reps" + " FROM workout_ppc" + " WHERE "
-        sql = sql + "(exercise = ?"
+        sql = sql + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sql = sql + ")  ORDER BY date DESC,set_number"
         cmd = New SqlCeCommand(sql, conn_local2)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1529,6 +1539,9 @@ Partial Public Class Incline_Bench_Press_Sheet
 
         ' NumRecords counts every row read. Rows after the third are read but not used.
         While reader.Read
+
+            If NumRecords = 1 Then lastdate = CDate(reader("date"))
+            If CDate(reader("date")) <> lastdate Then Exit While
 
             If NumRecords = 1 Then
 
@@ -1554,12 +1567,15 @@ Partial Public Class Incline_Bench_Press_Sheet
 
         End While
 
-        reader.Close()
-        conn_local2.Close()
+        Finally
 
-        ' A blank set box is saved as 0, so a session saved with all three set boxes empty also
-        ' gets this message.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+            If Not reader Is Nothing Then reader.Close()
+            conn_local2.Close()
+
+        End Try
+
+        ' NumRecords is still 1 only when no row was read.
+        If NumRecords = 1 Then
 
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
 
