@@ -1132,6 +1132,9 @@ Partial Public Class Incline_Dumbbell_Bench_Press_Sheet
 
 
             Catch ex As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, , "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Closes the connection whether or not the inserts succeeded.
                 If two.State = ConnectionState.Open Then
@@ -1232,6 +1235,7 @@ Partial Public Class Incline_Dumbbell_Bench_Press_Sheet
     ''' </summary>
     Public Sub autofill()
         Dim p As Integer = 1
+        Dim lastdate As Date
         Dim command As SqlCeCommand
         Dim connection As SqlCeConnection
         Dim reader As SqlCeDataReader
@@ -1245,14 +1249,18 @@ Partial Public Class Incline_Dumbbell_Bench_Press_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         connection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         connection.Open()
         ' DISTINCT drops identical rows. ORDER BY puts the newest date first and, within a date,
-        ' the lower set numbers first. Only the first three rows are used. Example: sets 1 and 2
-        ' saved today and sets 1 to 3 saved yesterday fill the grid with today's set 1, today's
-        ' set 2 and yesterday's set 1.
+        ' the lower set numbers first. Only the first three rows of the newest date are used.
+        ' Example: sets 1 and 2 saved today and sets 1 to 3 saved yesterday fill the grid with
+        ' today's set 1 and set 2, and the third row stays blank. Rows saved from an empty grid
+        ' row, all zeros, are left out.
         Dim findBest_exercise As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        findBest_exercise = findBest_exercise & "(exercise = ?"
+        findBest_exercise = findBest_exercise & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         findBest_exercise = findBest_exercise & ") " & " ORDER BY date DESC,set_number"
         command = New SqlCeCommand(findBest_exercise, connection)
         command.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1260,6 +1268,8 @@ Partial Public Class Incline_Dumbbell_Bench_Press_Sheet
         reader = command.ExecuteReader()
         ' Rows after the third are read but ignored.
         While reader.Read()
+            If p = 1 Then lastdate = CDate(reader("date"))
+            If CDate(reader("date")) <> lastdate Then Exit While
             If p = 1 Then
                 SET1 = CInt(reader("set_number"))
                 WEIGHT1 = CInt(reader("weight"))
@@ -1277,8 +1287,8 @@ Partial Public Class Incline_Dumbbell_Bench_Press_Sheet
         End While
         reader.Close()
         connection.Close()
-        ' Only the set numbers are tested here. A set number of 0 counts as no entry.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' p is still 1 only when no row was read.
+        If p = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", , "Workout Wizard")
         End If
         ' The Integer is written as text, then that text is compared with 0 as a number. A 0 shows
