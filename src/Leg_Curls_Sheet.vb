@@ -1289,8 +1289,8 @@ Public Class Leg_Curls_Sheet
     ''' </summary>
     Private Sub PictureBox13_Clicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox13.Click
 
-        ' savecounter stays 1 until the end of the handler, including while the message box is
-        ' open. A save click that arrives before then does nothing.
+        ' savecounter stays 1 until the end of the handler or a failed save, including while the
+        ' message box is open. A save click that arrives before then does nothing.
         If savecounter = 0 Then
             savecounter = 1
 
@@ -1381,6 +1381,7 @@ Public Class Leg_Curls_Sheet
 
             ' New Sql connection and command object
             Dim SqlConnection As SqlCeConnection = Nothing
+            Dim SqlTransaction As SqlCeTransaction = Nothing
 
             Try
                 ' All three commands share this one connection. It is opened once, right before
@@ -1435,6 +1436,10 @@ Public Class Leg_Curls_Sheet
 
                 'Execute quary
                 SqlConnection.Open()
+                SqlTransaction = SqlConnection.BeginTransaction()
+                SqlCommand.Transaction = SqlTransaction
+                SqlCommand2.Transaction = SqlTransaction
+                SqlCommand3.Transaction = SqlTransaction
                 SqlCommand.ExecuteNonQuery()
 
                 SqlCommand2.CommandText = "Insert Into workout_ppc(user_name,date,exercise,set_number," + _
@@ -1515,9 +1520,17 @@ Public Class Leg_Curls_Sheet
 
                 'Execute quary3
                 SqlCommand3.ExecuteNonQuery()
+                SqlTransaction.Commit()
 
 
             Catch sqlexception As SqlCeException
+                If SqlTransaction IsNot Nothing Then
+                    SqlTransaction.Rollback()
+                End If
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + sqlexception.Message, _
+                       vbOKOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
 
             Finally
                 ' Close runs only when the connection is open, so it is skipped when the failure
@@ -1644,11 +1657,13 @@ Public Class Leg_Curls_Sheet
     'method to auto-fill
     Public Sub autofill()
 
-        ' Reads past sets of this exercise and fills the nine fields from the first three rows.
+        ' Reads past sets of this exercise and fills the nine fields from the first three rows of
+        ' the newest date.
         Dim set_cmd As SqlCeCommand
         Dim set_conn As SqlCeConnection
         Dim set_reader As SqlCeDataReader
         Dim set_iterator As Integer = 1
+        Dim lastdate As Date
 
         ' The query matches this exact string, so it must equal the exercise name the save handler
         ' writes.
@@ -1663,6 +1678,9 @@ Public Class Leg_Curls_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         ' This connection is opened and closed here, apart from the save connection. It points at
         ' the same database file as the save handler, so the two paths must change together.
@@ -1673,8 +1691,8 @@ Public Class Leg_Curls_Sheet
         ' back as a single session. Rows come newest date first, then by set_number within a date.
         Dim set_query As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
 
-        ' Specifies the exercise for query
-        set_query = set_query + "(exercise = ?"
+        ' Specifies the exercise for query; rows saved from blank fields, all zeros, are left out
+        set_query = set_query + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
 
         'Specifies the ORDER for the information to be queried
         set_query = set_query + ")  ORDER BY date DESC,set_number"
@@ -1688,10 +1706,11 @@ Public Class Leg_Curls_Sheet
 
         'Read Query record set and fill in the text boxes
         While (set_reader.Read)
-            ' Only the first three rows are used, and later rows are read and skipped. If the
-            ' newest date has fewer than three rows, the rest come from the next older date. If it
-            ' has more, the three with the lowest set numbers are taken: two saves today, each
-            ' with sets 1, 2 and 3, give set 1, set 1 and set 2.
+            ' Only the first three rows of the newest date are used. If it has fewer than three
+            ' rows, the rest stay blank. If it has more, the three with the lowest set numbers are
+            ' taken: two saves today, each with sets 1, 2 and 3, give set 1, set 1 and set 2.
+            If (set_iterator = 1) Then lastdate = CDate(set_reader("date"))
+            If CDate(set_reader("date")) <> lastdate Then Exit While
             If (set_iterator = 1) Then
                 'SET
                 SET1 = CInt(set_reader("set_number"))
@@ -1734,9 +1753,8 @@ Public Class Leg_Curls_Sheet
         set_conn.Close()
 
         'If there are no entires show message for worksheet 1
-        If (SET1 = 0 And SET2 = 0 And SET3 = 0) Then
-            ' A set number of 0 counts as no entry. A saved session whose set fields were all
-            ' blank therefore also shows this message.
+        If (set_iterator = 1) Then
+            ' set_iterator is still 1 only when no row was read.
             MsgBox("Sorry, There are no entries to display for this exercise.", vbOKOnly, "Workout Wizard")
         End If
 
