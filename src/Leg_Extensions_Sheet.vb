@@ -1018,8 +1018,8 @@ Public Class Leg_Extensions_Sheet
                                ByVal e As System.EventArgs) _
                               Handles PictureBox13.Click
 
-        ' savecounter blocks a second save while this one is running. It is set back to 0 only at
-        ' the end of this sub, after the user answers the message.
+        ' savecounter blocks a second save while this one is running. It is set back to 0 at the
+        ' end of this sub, after the user answers the message, or when the save fails.
         If savecounter = 0 Then
             savecounter = 1
         Else
@@ -1192,6 +1192,9 @@ Public Class Leg_Extensions_Sheet
             icmd3.ExecuteNonQuery()
 
         Catch ex As SqlCeException
+            MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, , "Workout Wizard")
+            savecounter = 0
+            Exit Sub
 
         Finally
 
@@ -1327,6 +1330,7 @@ Public Class Leg_Extensions_Sheet
 
         'Create a counter so that data is processed accordingly
         Dim setcounter As Integer = 1
+        Dim lastdate As Date
 
         'Set exercise variable
         thisexercise = "Leg Extensions"
@@ -1342,6 +1346,9 @@ Public Class Leg_Extensions_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         ' This must be the same .sdf file that the save handler writes to.
         cnn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
@@ -1351,11 +1358,12 @@ Public Class Leg_Extensions_Sheet
         Dim wstr As String = "SELECT DISTINCT date,set_number,weight,reps " & _
             "FROM workout_ppc WHERE "
         ' The exercise name is the only filter, so rows saved under any user_name are included.
-        wstr += "(exercise = ?"
+        ' Rows saved from empty cells, all zeros, are left out.
+        wstr += "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
 
         ' Rows come newest date first, then by set_number ascending. For the latest day, sets 1, 2
-        ' and 3 arrive in that order. Rows from older dates follow and only reach the three slots
-        ' if the latest day has fewer than three distinct rows.
+        ' and 3 arrive in that order. Rows from older dates follow but never reach the three
+        ' slots.
         wstr += ")  ORDER BY date DESC,set_number"
 
         cmd = New SqlCeCommand(wstr, cnn)
@@ -1363,9 +1371,11 @@ Public Class Leg_Extensions_Sheet
         cmd.Parameters.Item("exercise").Value = thisexercise
         dr = cmd.ExecuteReader()
 
-        ' Every matching row is read, but only the first three are copied. setcounter keeps
+        ' Rows of the latest day are read, but only the first three are copied. setcounter keeps
         ' counting past 3 and the later rows are ignored.
         While dr.Read()
+            If setcounter = 1 Then lastdate = CDate(dr("date"))
+            If CDate(dr("date")) <> lastdate Then Exit While
             'The first three rows fill the three sets
             If (setcounter = 1) Then
                 ' Columns are read by name, and the values are converted to Integer on assignment.
@@ -1391,9 +1401,9 @@ Public Class Leg_Extensions_Sheet
         'When you read from the database it returns 0's for storage reasons.
         'If the Textbox displays 0 either intentionally or unintentionally
         'you just replace it with a blank!
-        If (SET1 = 0 And SET2 = 0 And SET3 = 0) Then
-            ' Shown when all three set numbers are 0. The cells are still filled below, each 0
-            ' becoming an empty cell.
+        If (setcounter = 1) Then
+            ' Shown when no row was read. The cells are still filled below, each 0 becoming an
+            ' empty cell.
             MsgBox("Sorry, There are no entries to display for this exercise.", , "Workout Wizard")
         End If
         ' Assigning an Integer puts its digits in the cell. The check then compares that text as a
