@@ -1108,7 +1108,9 @@ Partial Public Class Leg_Press_Sheet
                 cmd3.ExecuteNonQuery()
 
             Catch ex As SqlCeException
-
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
 
                 ' The close runs whether or not an insert failed, so the file is not left open
@@ -1117,8 +1119,8 @@ Partial Public Class Leg_Press_Sheet
 
             End Try
 
-            ' This message is shown even when the insert failed with an SqlCeException, because
-            ' the Catch block leaves execution to continue here.
+            ' This message is shown only when the inserts did not fail with an SqlCeException,
+            ' because the Catch block reports the error and leaves the sub.
             Dim msg As MsgBoxResult = MsgBox("Your " + thisexercise + " sets have been saved. Will you be adding more sets for this exercise?", MsgBoxStyle.YesNo, "Workout Wizard")
             ' Yes clears the sheet and stays on it for another round of three sets.
             If msg = MsgBoxResult.Yes Then
@@ -1206,15 +1208,19 @@ Partial Public Class Leg_Press_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the nine boxes with the set, weight and reps of the three most recent rows saved for
-    ''' this exercise. SET1..REPS3 are fields, not locals, so they keep their values between calls.
+    ''' Fills the nine boxes with the set, weight and reps of the first three rows of the newest date
+    ''' saved for this exercise. SET1..REPS3 are fields, so they are reset to 0 first.
     ''' </summary>
     Public Sub autofill()
         Dim SqlCmd As SqlCeCommand
         Dim SqlConnect As SqlCeConnection
 
         Dim cntr As Integer = 1
+        Dim lastDate As Date
         thisexercise = "Leg Press"
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         ' The boxes are blanked first so that, if the read fails, no stale entries remain. The
         ' textboxNValue fields are not reset here.
         TextBox1.Text = ""
@@ -1233,10 +1239,10 @@ Partial Public Class Leg_Press_Sheet
 
         Dim strtext As String
         ' DISTINCT folds rows that match on date, set, weight and reps. A set saved twice on the
-        ' same day therefore fills only one slot.
+        ' same day therefore fills only one slot. Rows saved from blank lines (all 0) are left out.
         strtext = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
 
-        strtext += "(exercise = ?"
+        strtext += "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
 
         strtext += ")  ORDER BY date DESC,set_number"
 
@@ -1246,10 +1252,11 @@ Partial Public Class Leg_Press_Sheet
         SqlCmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NVarChar, 35))
         SqlCmd.Parameters("exercise").Value = thisexercise
         SqlReader = SqlCmd.ExecuteReader()
-        ' Every matching row is read, but only the first three fill SET1..SET3. Rows come newest
-        ' date first, then by set number. If the newest date has fewer than three rows, the
-        ' remaining slots take rows from the next older date.
+        ' Only the first three rows fill SET1..SET3. Rows come newest date first, then by set
+        ' number. Reading stops at the first row of an older date, so its slots stay 0.
         Do While SqlReader.Read
+            If cntr = 1 Then lastDate = SqlReader("date")
+            If SqlReader("date") <> lastDate Then Exit Do
             If cntr = 1 Then
                 SET1 = SqlReader("set_number")
                 WEIGHT1 = SqlReader("weight")
@@ -1270,10 +1277,8 @@ Partial Public Class Leg_Press_Sheet
         SqlReader.Close()
         SqlConnect.Close()
 
-        ' vbEmpty compares as 0, so this fires when all three set numbers are 0. That happens when
-        ' the query returned no rows, or when the stored set numbers were 0 (blank boxes are saved
-        ' as 0).
-        If SET1 = vbEmpty And SET2 = vbEmpty And SET3 = vbEmpty Then
+        ' The counter is still 1 when the query returned no rows.
+        If cntr = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", , "Workout Wizard")
         End If
 
