@@ -984,15 +984,20 @@ Public Class Lunges_Sheet
                 TextBox9.Text = 0
             End If
             'Integerize all text box values
-            textbox1Value = CInt(TextBox1.Text)
-            textbox2Value = CInt(TextBox2.Text)
-            textbox3Value = CInt(TextBox3.Text)
-            textbox4bValue = CInt(TextBox4b.Text)
-            textbox5Value = CInt(TextBox5.Text)
-            textbox6Value = CInt(TextBox6.Text)
-            textbox7bValue = CInt(TextBox7b.Text)
-            textbox8Value = CInt(TextBox8.Text)
-            textbox9Value = CInt(TextBox9.Text)
+            Try
+                textbox1Value = CInt(TextBox1.Text)
+                textbox2Value = CInt(TextBox2.Text)
+                textbox3Value = CInt(TextBox3.Text)
+                textbox4bValue = CInt(TextBox4b.Text)
+                textbox5Value = CInt(TextBox5.Text)
+                textbox6Value = CInt(TextBox6.Text)
+                textbox7bValue = CInt(TextBox7b.Text)
+                textbox8Value = CInt(TextBox8.Text)
+                textbox9Value = CInt(TextBox9.Text)
+            Catch
+                savecounter = 0
+                Throw
+            End Try
             'Assign values of text boxes to the set variables. 
             exSet1 = textbox1Value
             exWeight1 = textbox2Value
@@ -1077,14 +1082,17 @@ Public Class Lunges_Sheet
                 InsertCmd3.Parameters("reps").Value = exReps3
                 InsertCmd3.ExecuteNonQuery()
             Catch x As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & x.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Closes only if Open was reached.
                 If myConnection.State = ConnectionState.Open Then
                     myConnection.Close()
                 End If
             End Try
-            ' Also reached after a SqlCeException is caught above, so this message is shown
-            ' whether or not all three rows were stored.
+            ' Reached only when all three inserts ran, so this message is shown only after all
+            ' three rows were stored.
             Dim sessionselect As MsgBoxResult
             sessionselect = MsgBox("Your " & thisexercise & " sets have been saved. Will you be adding more sets for this exercise?", MsgBoxStyle.YesNo, "Workout Wizard")
             ' Both answers clear the grid. Yes keeps the sheet up for the next sets, with focus on
@@ -1193,14 +1201,18 @@ Public Class Lunges_Sheet
         End If
     End Sub
     ''' <summary>
-    ''' Reloads up to three stored sets for Lunges into the grid, newest date first.
+    ''' Reloads up to three stored sets of the newest date for Lunges into the grid.
     ''' </summary>
     Public Sub autofill()
 
         'Set occurrence counter
         Dim occur As Integer = 1
+        Dim lastDate As Date
         'Set exercise
         thisexercise = "Lunges"
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         'Clear Text Boxes
         TextBox1.Text = ""
         TextBox2.Text = ""
@@ -1219,7 +1231,7 @@ Public Class Lunges_Sheet
         ' DISTINCT drops exact repeats, so identical sets saved twice on one day come back once.
         ' Within one date, rows come in set_number order.
         Dim lastSetRecord As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        lastSetRecord = lastSetRecord & "(exercise = ?"
+        lastSetRecord = lastSetRecord & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         lastSetRecord = lastSetRecord & ") " & " ORDER BY date DESC,set_number"
         Dim command As SqlCeCommand = New SqlCeCommand(lastSetRecord, myConnection)
         command.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1227,10 +1239,10 @@ Public Class Lunges_Sheet
         Dim dataReader As SqlCeDataReader = command.ExecuteReader
         'Code to retrieve the last three sets for THIS EXERCISE
         Do While dataReader.Read
-            ' Only the first three rows are kept, though the loop reads them all. A set saved
-            ' blank has set_number 0, so it sorts ahead of that day's other sets. For example,
-            ' saving sets 1 and 2 with the third left blank stores rows 0, 1 and 2, and the blank
-            ' row lands in the first grid row.
+            ' Only the first three rows of the newest date are kept. A set saved blank is stored
+            ' as 0, 0, 0 and left out by the query, so it takes no grid row.
+            If occur = 1 Then lastDate = dataReader("date")
+            If dataReader("date") <> lastDate Then Exit Do
             If occur = 1 Then
                 SET1 = dataReader("set_number")
                 WEIGHT1 = dataReader("weight")
@@ -1249,7 +1261,7 @@ Public Class Lunges_Sheet
         dataReader.Close()
         myConnection.Close()
         ' The message does not end the method; the boxes are still filled below.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        If occur = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
         ' Each value is written as text and blanked when it is 0, so a stored 0 and an empty box
