@@ -50,8 +50,7 @@ Partial Public Class Lying_Dumbbell_Curls_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' SET1 to REPS3 hold the first three rows read by autofill. They are never reset between
-    ''' calls.
+    ''' SET1 to REPS3 hold the first three rows read by autofill. autofill resets them to 0 first.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1202,7 +1201,9 @@ Partial Public Class Lying_Dumbbell_Curls_Sheet
                 cmd3.ExecuteNonQuery()
 
             Catch ex As SqlCeException
-
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Ensure the Connection gets closed, even if an error occurs.
                 If connection.State = ConnectionState.Open Then
@@ -1210,8 +1211,8 @@ Partial Public Class Lying_Dumbbell_Curls_Sheet
                 End If
             End Try
 
-            ' A SqlCeException is caught above and not reported, so this message appears even when
-            ' no row was written.
+            ' A SqlCeException is reported above and ends the save with the sheet kept, so this
+            ' message appears only after all three inserts ran.
             Dim sheetAnswer As MsgBoxResult
             ' Both answers clear the sheet. Yes keeps it open with the first Set box focused. No
             ' hides the form rather than closing it, so the instance remains.
@@ -1312,7 +1313,11 @@ Partial Public Class Lying_Dumbbell_Curls_Sheet
     Sub autofill()
 
         Dim i As Integer = 1
+        Dim lastDate As Date
         thisexercise = "Lying Dumbbell Curls"
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""
@@ -1329,11 +1334,12 @@ Partial Public Class Lying_Dumbbell_Curls_Sheet
         MyConnection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         MyConnection.Open()
 
-        ' DISTINCT drops rows saved twice with identical date, set, weight and reps. Sorting by
-        ' newest date first, then by set number, puts the latest day's lowest set numbers first.
+        ' DISTINCT drops rows saved twice with identical date, set, weight and reps. Rows saved
+        ' blank (0, 0, 0) are left out. Sorting by newest date first, then by set number, puts the
+        ' latest day's lowest set numbers first.
         Dim SelectSQL As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
 
-        SelectSQL = SelectSQL & "(exercise = ?"
+        SelectSQL = SelectSQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         SelectSQL = SelectSQL & ")  " _
                 & "ORDER BY date DESC,set_number"
 
@@ -1345,12 +1351,12 @@ Partial Public Class Lying_Dumbbell_Curls_Sheet
         Dim updateReader As SqlCeDataReader
         updateReader = MyCommand.ExecuteReader
 
-        ' Every row is read, but only the first three fill slots. If the latest day has fewer than
-        ' three rows, the remaining slots take rows from an earlier day. If it has more, for
-        ' example from two saves that day, only its three lowest set numbers show.
+        ' Only the first three rows of the latest day fill slots; reading stops at an earlier
+        ' day, so a slot that gets no row stays zero. If the latest day has more, for example
+        ' from two saves that day, only its three lowest set numbers show.
         While updateReader.Read
-            ' A slot that gets no row keeps the value left by an earlier call. The slots are all
-            ' zero only before the first call.
+            If i = 1 Then lastDate = updateReader.Item("date")
+            If updateReader.Item("date") <> lastDate Then Exit While
             If i = 1 Then
                 SET1 = updateReader.Item("set_number")
                 WEIGHT1 = updateReader.Item("weight")
@@ -1370,9 +1376,8 @@ Partial Public Class Lying_Dumbbell_Curls_Sheet
         MyConnection.Close()
 
 
-        ' Save stores blank boxes as 0, so a session whose three set numbers were all left blank
-        ' also gets this message.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' i is still 1 when no row was read.
+        If i = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", , "Workout Wizard")
         End If
         ' A stored zero is shown as an empty box, so boxes saved blank come back blank. The test
