@@ -42,8 +42,7 @@ Public Class Lying_Leg_Raises_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Filled only by autofill, from the first three query rows. They keep their values between
-    ''' calls.
+    ''' Filled only by autofill, from the first three query rows. autofill resets them to 0 first.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1097,7 +1096,10 @@ Public Class Lying_Leg_Raises_Sheet
                 objCommand3.Parameters("reps").Value = exReps3
                 objCommand3.ExecuteNonQuery()
             Catch objException As SqlCeException
-                'Do nothing, no reason to keep the error message.
+                ' The boxes keep their values so the sets can be saved again.
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & objException.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Open may have failed, so the connection is closed only when it is actually open.
                 If objConnection.State = ConnectionState.Open Then
@@ -1200,8 +1202,12 @@ Public Class Lying_Leg_Raises_Sheet
     ''' </summary>
     Public Sub autofill()
         Dim setcounter As Integer = 1 'used to increment set numbers from query results
+        Dim lastDate As Date
         ' Must match the exercise string used when saving, or recall finds no rows.
         thisexercise = "Lying Leg Raises"
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""
@@ -1219,18 +1225,19 @@ Public Class Lying_Leg_Raises_Sheet
         Dim sqlstr As String
         'get all the entries for this exercise
         sqlstr = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sqlstr = sqlstr & "(exercise = ?"
-        ' Newest date first, then set number ascending. The loop keeps only the first three rows,
-        ' so recall shows the three lowest set numbers of the latest day, topped up from earlier
-        ' days when that day has fewer than three rows. DISTINCT merges rows with equal date, set,
-        ' weight and reps.
+        sqlstr = sqlstr & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        ' Newest date first, then set number ascending. The loop keeps only the first three rows
+        ' of the latest day, so recall shows its three lowest set numbers. Rows saved blank
+        ' (0, 0, 0) are left out. DISTINCT merges rows with equal date, set, weight and reps.
         sqlstr = sqlstr & ")  ORDER BY date DESC,set_number"
         cmd = New SqlCeCommand(sqlstr, myConnection)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
         reader = cmd.ExecuteReader()
         While reader.Read()
-            ' Rows after the third are still read but ignored.
+            ' Rows after the third are still read but ignored; reading stops at an earlier day.
+            If setcounter = 1 Then lastDate = reader("date")
+            If reader("date") <> lastDate Then Exit While
             If setcounter = 1 Then
                 SET1 = reader("set_number")
                 WEIGHT1 = reader("weight")
@@ -1249,9 +1256,7 @@ Public Class Lying_Leg_Raises_Sheet
         reader.Close()
         myConnection.Close()
         'if no results display error message
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
-            ' Decided on set numbers only. A 0 can mean that no row was read or that the stored
-            ' set number was 0, and the boxes are filled below either way.
+        If setcounter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
