@@ -1118,6 +1118,9 @@ Partial Public Class Lying_Side_Lateral_Raises_Sheet
                 cmd3.ExecuteNonQuery()
 
             Catch exp As SqlCeException
+                MsgBox("Your " & Me.thisexercise & " sets could not be saved. " & exp.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 'If we opened the connection (in the Try) then 
                 'close the connection
@@ -1223,10 +1226,15 @@ Partial Public Class Lying_Side_Lateral_Raises_Sheet
 
     End Sub
     Public Sub autofill()
-        ' counter picks the line. Rows after the third are read and ignored.
+        ' counter picks the line. Rows after the third are read and ignored; reading stops at the
+        ' first row of an older date. Lines saved blank (0, 0, 0) are left out by the query.
         Dim counter As Integer = 1
+        Dim lastDate As Date
         ' Must match the name the save key stores.
         thisexercise = "Lying Side Lateral Raises"
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         Me.TextBox1.Text = ""
         Me.TextBox2.Text = ""
@@ -1243,7 +1251,7 @@ Partial Public Class Lying_Side_Lateral_Raises_Sheet
                            New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         conn.Open()
         Dim strSQL As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        strSQL &= "(exercise = ?"
+        strSQL &= "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         strSQL &= ")  ORDER BY date DESC,set_number"
         Dim cmd As New SqlCeCommand(strSQL, conn)
         ' The same type and size as the exercise parameter on insert.
@@ -1251,6 +1259,8 @@ Partial Public Class Lying_Side_Lateral_Raises_Sheet
         cmd.Parameters.Item("exercise").Value = thisexercise
         Dim rdr As SqlCeDataReader = cmd.ExecuteReader()
         While rdr.Read()
+            If counter = 1 Then lastDate = rdr("date")
+            If rdr("date") <> lastDate Then Exit While
             If counter = 1 Then
                 SET1 = rdr("set_number")
                 WEIGHT1 = rdr("weight")
@@ -1268,9 +1278,8 @@ Partial Public Class Lying_Side_Lateral_Raises_Sheet
         End While
         rdr.Close()
         conn.Close()
-        ' All three set numbers are 0 when no row has come back since the form was created, or
-        ' when the rows read carry set number 0. The boxes are still filled below.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
+        ' counter is still 1 when no row came back. The boxes are still filled below.
+        If counter = 1 Then MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         ' A 0, which is what save writes for an empty box, is shown as an empty box. Each check
         ' converts the text back to a number, so "0" equals 0. The eight lines below follow the
         ' same rule.
