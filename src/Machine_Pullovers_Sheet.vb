@@ -40,8 +40,8 @@ Partial Public Class Machine_Pullovers_Sheet
     'Autofill Variables
     Dim SET1, WEIGHT1, REPS1 As Integer
     ''' <summary>
-    ''' Set only by autofill and never reset, so a slot the query does not reach keeps its value
-    ''' from an earlier call.
+    ''' Set only by autofill, which resets them to 0 first, so a slot the query does not reach
+    ''' stays 0.
     ''' </summary>
     Dim SET2, WEIGHT2, REPS2 As Integer
     Dim SET3, WEIGHT3, REPS3 As Integer
@@ -1168,6 +1168,9 @@ Partial Public Class Machine_Pullovers_Sheet
                 'Exception happened during execution. 
                 'To display a useful message to the page user, an application can parse the 
                 'SqlCeException object.
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + ex.Message, vbOKOnly, "Workout Wizard")
+                saveCounter = 0
+                Exit Sub
             Finally
                 'Release resources.
                 If conn.State = ConnectionState.Open Then
@@ -1176,8 +1179,8 @@ Partial Public Class Machine_Pullovers_Sheet
 
             End Try
 
-            ' A SqlCeException stops the remaining inserts and is not reported, so this message
-            ' appears either way. Style 4 gives Yes and No buttons.
+            ' A SqlCeException stops the remaining inserts and is reported above, so this message
+            ' appears only after a successful save. Style 4 gives Yes and No buttons.
             ans = MsgBox("Your " + thisexercise + " sets have been saved. Will you be adding more sets for this exercise?", 4, "Workout Wizard")
 
             ' 6 is Yes: clear the boxes and stay on this form for another round.
@@ -1274,11 +1277,12 @@ Partial Public Class Machine_Pullovers_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the nine boxes from the three newest rows stored for this exercise, showing zeros as
-    ''' blanks.
+    ''' Fills the nine boxes from the first three rows of the newest date stored for this exercise,
+    ''' showing zeros as blanks.
     ''' </summary>
     Sub autofill()
         Dim ecounter As Integer = 1
+        Dim lastDate As Date
         Dim db_command As String
         Dim myCommand As SqlCeCommand
         Dim myReader As SqlCeDataReader
@@ -1286,6 +1290,9 @@ Partial Public Class Machine_Pullovers_Sheet
 
         ' Must match the exercise string written by the save handler.
         thisexercise = "Machine Pullovers"
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""
@@ -1301,12 +1308,11 @@ Partial Public Class Machine_Pullovers_Sheet
         myConn.Open()
 
         ' DISTINCT folds identical rows together. Rows come newest date first and by set_number
-        ' within a date. If the newest date has fewer than three distinct rows, rows from earlier
-        ' dates fill the remaining slots. Zero rows saved for blank sets have set_number 0, so
-        ' they sort before set 1 of the same date.
+        ' within a date. Only the newest date fills slots; if it has fewer than three distinct
+        ' rows, the remaining slots stay 0. Zero rows saved for blank sets are left out.
         db_command = "SELECT DISTINCT" + " " + "date,set_number,weight,reps" + " " + "FROM workout_ppc WHERE "
         'exercise
-        db_command &= "(exercise = ?"
+        db_command &= "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         db_command &= ")" + " " + " ORDER BY date DESC,set_number"
 
 
@@ -1320,6 +1326,8 @@ Partial Public Class Machine_Pullovers_Sheet
 
         While myReader.Read()
             ' Only the first three rows are kept; later rows are read and skipped.
+            If ecounter = 1 Then lastDate = myReader("date")
+            If myReader("date") <> lastDate Then Exit While
             If ecounter = 1 Then
                 SET1 = CInt(myReader("set_number"))
                 WEIGHT1 = CInt(myReader("weight"))
@@ -1342,9 +1350,8 @@ Partial Public Class Machine_Pullovers_Sheet
         myReader.Close()
         myConn.Close()
 
-        ' The test reads the fields, not the row count. It passes when nothing was found on a
-        ' first call, or when every kept row has set_number 0.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' ecounter is still 1 when nothing was found.
+        If ecounter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", vbOKOnly, "Workout Wizard")
         End If
 
