@@ -62,7 +62,7 @@ Partial Public Class One_leg_Dumbbell_Calf_Raises_Sheet
     Private checkboxcounter As Integer = 0
     ''' <summary>
     ''' Rows read by the recall, in the same grid order as the boxes. Only autofill sets these
-    ''' fields, and they are never reset between calls.
+    ''' fields, and it resets them to 0 first.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1088,6 +1088,9 @@ Partial Public Class One_leg_Dumbbell_Calf_Raises_Sheet
                 command3.ExecuteNonQuery()
 
             Catch errSqlCe As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & errSqlCe.Message, vbOKOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' State is checked because the exception can arrive before Open has run. In
                 ' that case there is nothing to close.
@@ -1196,11 +1199,15 @@ Partial Public Class One_leg_Dumbbell_Calf_Raises_Sheet
     ''' </summary>
     Sub autofill()
         Dim flg As Integer = 1
+        Dim lastDate As Date
         Dim comndSqlCe As SqlCeCommand
         Dim connSqlCe As SqlCeConnection
         Dim rdrSqlCe As SqlCeDataReader
 
         thisexercise = "One-leg Dumbbell Calf Raises"
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         ' The boxes are emptied first. The textboxNValue fields are not changed here.
         TextBox1.Text = ""
@@ -1223,10 +1230,9 @@ Partial Public Class One_leg_Dumbbell_Calf_Raises_Sheet
         ' one day with the same figures therefore comes back once. The latest date comes
         ' first, and within that date rows are ordered by set_number across every save made
         ' that day. For example, two saves on one day holding sets 1 to 3 and 4 to 6 return
-        ' sets 1, 2 and 3 first. Blank sets are saved with set_number 0, so they sort ahead of
-        ' numbered sets from the same day.
+        ' sets 1, 2 and 3 first. Blank sets are saved as 0, 0, 0 and are left out.
         strSQL = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        strSQL = strSQL & "(exercise = ?) " & " ORDER BY date DESC,set_number"
+        strSQL = strSQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)) " & " ORDER BY date DESC,set_number"
         comndSqlCe = New SqlCeCommand(strSQL, connSqlCe)
         comndSqlCe.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         comndSqlCe.Parameters("exercise").Value = thisexercise
@@ -1234,9 +1240,11 @@ Partial Public Class One_leg_Dumbbell_Calf_Raises_Sheet
 
         'set = set, weight = weight, reps = repititions
         While rdrSqlCe.Read
-            ' Only the first three rows fill the slots; later rows are read and discarded.
-            ' Slots are filled by row position, not by the set_number value read. A slot the
-            ' query does not reach keeps whatever an earlier call left in that field.
+            ' Only the first three rows of the latest date fill the slots; later rows are read
+            ' and discarded. Slots are filled by row position, not by the set_number value read.
+            ' A slot the query does not reach stays 0.
+            If flg = 1 Then lastDate = rdrSqlCe("date")
+            If rdrSqlCe("date") <> lastDate Then Exit While
             If flg = 1 Then
                 SET1 = rdrSqlCe("set_number")
                 WEIGHT1 = rdrSqlCe("weight")
@@ -1256,9 +1264,8 @@ Partial Public Class One_leg_Dumbbell_Calf_Raises_Sheet
         rdrSqlCe.Close()
         connSqlCe.Close()
 
-        ' A set_number of 0 counts as no entry. This is the same value the save writes for a
-        ' blank box.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' flg is still 1 when no row was read.
+        If flg = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", vbOKOnly, "Workout Wizard")
         End If
 
