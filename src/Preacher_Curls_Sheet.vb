@@ -31,7 +31,7 @@ Public Class Preacher_Curls_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Last rows read by autofill. They are not reset between calls.
+    ''' Last rows read by autofill. autofill resets them to 0 first.
     ''' </summary>
     Dim SET1, WEIGHT1, REPS1 As Integer
     Dim SET2, WEIGHT2, REPS2 As Integer
@@ -1072,7 +1072,10 @@ Public Class Preacher_Curls_Sheet
                 'End Command 3
 
             Catch SqlCeException1 As SqlCeException
-                'database errors are ignored
+                'database errors are reported and the save stops here
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + SqlCeException1.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 If cnn.State = ConnectionState.Open Then
                     cnn.Close()
@@ -1184,15 +1187,19 @@ Public Class Preacher_Curls_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the nine boxes from the three most recent distinct rows for this exercise. Unlike the
-    ''' save, database errors here are not caught and reach the caller.
+    ''' Fills the nine boxes from the first three distinct rows of the newest date for this
+    ''' exercise. Unlike the save, database errors here are not caught and reach the caller.
     ''' </summary>
     Sub autofill()
         'retrieve last session for this exercise
         Dim cmd1 As SqlCeCommand
         Dim da As SqlCeDataReader
         Dim thisset As Integer = 1
+        Dim lastDate As Date
         thisexercise = "Preacher Curls"
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""
@@ -1210,10 +1217,10 @@ Public Class Preacher_Curls_Sheet
         ' DISTINCT merges rows that repeat date, set, weight and reps. The order puts the newest
         ' date first, with set numbers rising within that date. Only the first three rows are
         ' used. Two saves on one day with sets 1, 2, 3 and 4, 5, 6 show sets 1, 2, 3. Rows saved
-        ' with a blank set field sort first as set 0. If the newest date has fewer than three
-        ' rows, the rest come from earlier days.
+        ' with all three fields blank (0, 0, 0) are left out. If the newest date has fewer than
+        ' three rows, the rest stay blank; earlier days are not used.
         sql1 = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sql1 = sql1 + "(exercise = ?"
+        sql1 = sql1 + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sql1 = sql1 + ")  ORDER BY date DESC,set_number"
 
         cmd1 = New Global.System.Data.SqlServerCe.SqlCeCommand(sql1, cn1)
@@ -1223,6 +1230,8 @@ Public Class Preacher_Curls_Sheet
         da = cmd1.ExecuteReader
 
         Do While (da.Read())
+            If thisset = 1 Then lastDate = da.Item("date")
+            If da.Item("date") <> lastDate Then Exit Do
             If thisset = 1 Then
                 ' Each item converts to Integer implicitly, so a NULL in set_number, weight or
                 ' reps throws here.
@@ -1244,9 +1253,8 @@ Public Class Preacher_Curls_Sheet
         da.Close()
         cn1.Close()
 
-        ' This check looks only at the set numbers. Rows whose set fields were saved blank bring
-        ' up the message too, even when weights and reps are filled in below.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' thisset is still 1 when no row was read.
+        If thisset = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", _
                      MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
