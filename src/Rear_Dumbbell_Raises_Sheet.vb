@@ -1293,6 +1293,9 @@ Public Class Rear_Dumbbell_Raises_Sheet
                 InsertData3.ExecuteNonQuery()
 
             Catch myexception As SqlCeException
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + myexception.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Runs whether or not an insert failed, so the database file is not left open by
                 ' this handler.
@@ -1397,12 +1400,16 @@ Public Class Rear_Dumbbell_Raises_Sheet
         End If
     End Sub
     ''' <summary>
-    ''' Fills the three rows from the most recent entries for this exercise. Rows from any user_name
+    ''' Fills the three rows from the newest date's entries for this exercise. Rows from any user_name
     ''' match; only the exercise column filters.
     ''' </summary>
     Public Sub autofill()
         Dim counter As Integer = 1
+        Dim lastDate As Date
         thisexercise = "Rear Dumbbell Raises"
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""
@@ -1419,12 +1426,12 @@ Public Class Rear_Dumbbell_Raises_Sheet
         Dim results As SqlCeDataReader
         Dim traceToday As String
         ' Rows come newest date first, and by set_number within a date; only the first three are
-        ' used. Blank sets were saved with set_number 0, so they come first within their date. If
-        ' the newest date has fewer than three distinct rows, the rest come from the next older
-        ' date. If it has more, the three lowest set numbers are taken. DISTINCT folds rows that
-        ' repeat the same date, set, weight and reps into one.
+        ' used. Blank sets were saved as 0, 0, 0 and are left out. If the newest date has fewer
+        ' than three distinct rows, the rest stay empty; older dates are not used. If it has more,
+        ' the three lowest set numbers are taken. DISTINCT folds rows that repeat the same date,
+        ' set, weight and reps into one.
         traceToday = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        traceToday = traceToday & "(exercise = ?"
+        traceToday = traceToday & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         traceToday = traceToday & ")  ORDER BY date DESC,set_number"
         sqlcmd = New SqlCeCommand(traceToday, myconn)
         sqlcmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1434,6 +1441,8 @@ Public Class Rear_Dumbbell_Raises_Sheet
         ' counter picks the field group for each row; rows past the third are read but ignored.
         While results.Read()
 
+            If counter = 1 Then lastDate = results("date")
+            If results("date") <> lastDate Then Exit While
             If counter = 1 Then
                 SET1 = CInt(results("set_number"))
                 WEIGHT1 = CInt(results("weight"))
@@ -1453,9 +1462,8 @@ Public Class Rear_Dumbbell_Raises_Sheet
         results.Close()
         myconn.Close()
 
-        ' All three set numbers at 0 is read as having no entries. This also happens when the rows
-        ' found came from blank sets.
-        If (SET1 = 0) And (SET2 = 0) And (SET3 = 0) Then
+        ' counter is still 1 when no row was found.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
