@@ -1157,6 +1157,9 @@ Public Class Rear_Leg_Scissors_Sheet
                 cmd3.ExecuteNonQuery()
 
             Catch ex As SqlCeException
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
 
             Finally
                 ' The state check skips Close when Open itself was never reached or failed.
@@ -1281,17 +1284,21 @@ Public Class Rear_Leg_Scissors_Sheet
 
     End Sub
     ''' <summary>
-    ''' Fills the nine boxes from the first three stored rows for this exercise. It opens and closes
-    ''' its own connection.
+    ''' Fills the nine boxes from the first three rows of the newest date for this exercise. It
+    ''' opens and closes its own connection.
     ''' </summary>
     Public Sub autofill()
         Dim sqlComm As SqlCeCommand
         Dim sqlConn As SqlCeConnection
         Dim sqlRead As SqlCeDataReader
         Dim intcount As Integer = 1
+        Dim lastDate As Date
         ' thisexercise is set here as well because the check box can run autofill before any save
         ' has set it.
         thisexercise = "Rear Leg Scissors"
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""
@@ -1305,10 +1312,12 @@ Public Class Rear_Leg_Scissors_Sheet
         sqlConn.Open()
         ' DISTINCT drops rows that match on all four columns, so identical sets saved twice on one
         ' day come back once. Rows are ordered newest date first, then by set number upward, and
-        ' the loop keeps only the first three. For example, today's rows for sets 1, 2 and 3 fill
-        ' the rows in that order.
+        ' the loop keeps only the first three of the newest date. For example, today's rows for
+        ' sets 1, 2 and 3 fill the rows in that order. Rows saved wholly blank (0, 0 and 0) are
+        ' skipped.
         Dim strSQL As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
         strSQL = strSQL & "(exercise = ?"
+        strSQL += " AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         strSQL += ")  ORDER BY date DESC,set_number"
         sqlComm = New SqlCeCommand(strSQL, sqlConn)
         ' The filter is an exact match, so the exercise name must be the same text the save
@@ -1318,6 +1327,8 @@ Public Class Rear_Leg_Scissors_Sheet
 
         While sqlRead.Read
 
+            If intcount = 1 Then lastDate = sqlRead("date")
+            If sqlRead("date") <> lastDate Then Exit While
             If intcount = 1 Then
                 SET1 = sqlRead("set_number")
                 WEIGHT1 = sqlRead("weight")
@@ -1336,9 +1347,8 @@ Public Class Rear_Leg_Scissors_Sheet
         End While
         sqlRead.Close()
         sqlConn.Close()
-        ' The message depends only on the three set numbers being 0. It also shows when rows exist
-        ' but were saved with blank set numbers. The boxes are still filled below either way.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' intcount is still 1 when no row was read. The boxes are still filled below either way.
+        If intcount = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
 
         End If
