@@ -49,7 +49,7 @@ Public Class Reverse_Crunches_Sheet
     ''' </summary>
     Private checkboxcounter As Integer = 0
     ''' <summary>
-    ''' The last rows read by autofill. Being fields, they keep their values between calls.
+    ''' The last rows read by autofill, which resets them to 0 first.
     ''' </summary>
     Private SET1 As Integer
     Private WEIGHT1 As Integer
@@ -931,15 +931,20 @@ Public Class Reverse_Crunches_Sheet
             If TextBox9.Text = "" Then TextBox9.Text = 0
             ' Text is read again because digits typed on a keyboard change Text without updating
             ' the textboxNValue fields.
-            textbox1Value = TextBox1.Text
-            textbox2Value = TextBox2.Text
-            textbox3Value = TextBox3.Text
-            textbox4bValue = TextBox4b.Text
-            textbox5Value = TextBox5.Text
-            textbox6Value = TextBox6.Text
-            textbox7bValue = TextBox7b.Text
-            textbox8Value = TextBox8.Text
-            textbox9Value = TextBox9.Text
+            Try
+                textbox1Value = TextBox1.Text
+                textbox2Value = TextBox2.Text
+                textbox3Value = TextBox3.Text
+                textbox4bValue = TextBox4b.Text
+                textbox5Value = TextBox5.Text
+                textbox6Value = TextBox6.Text
+                textbox7bValue = TextBox7b.Text
+                textbox8Value = TextBox8.Text
+                textbox9Value = TextBox9.Text
+            Catch
+                savecounter = 0
+                Throw
+            End Try
             exSet1 = textbox1Value
             exWeight1 = textbox2Value
             exReps1 = textbox3Value
@@ -1027,6 +1032,9 @@ Public Class Reverse_Crunches_Sheet
                 insertCmd2.ExecuteNonQuery()
 
             Catch ex As SqlCeException
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + ex.Message, 0, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 If conn.State = ConnectionState.Open Then conn.Close()
             End Try
@@ -1125,8 +1133,8 @@ Public Class Reverse_Crunches_Sheet
 
     End Sub
     ''' <summary>
-    ''' Fills the nine boxes from the first three rows for this exercise: newest date first, then
-    ''' set numbers in ascending order within a date. Rows for every user name are included.
+    ''' Fills the nine boxes from the first three rows of the newest date for this exercise, set
+    ''' numbers in ascending order. Rows for every user name are included.
     ''' </summary>
     Public Sub autofill()
         Dim x As Integer
@@ -1134,8 +1142,12 @@ Public Class Reverse_Crunches_Sheet
         Dim cmd As SqlCeCommand
         Dim conn As SqlCeConnection
         Dim reader As SqlCeDataReader
+        Dim lastDate As Date
         x = 1
         thisexercise = "Reverse Crunches"
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         ' The boxes are blanked first. The textboxNValue fields are left as they were, and Save
         ' rereads Text in any case.
         TextBox1.Text = ""
@@ -1152,7 +1164,7 @@ Public Class Reverse_Crunches_Sheet
         conn.Open()
         ' Get row from workout table
         madeit = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        madeit = madeit + "(exercise = ?"
+        madeit = madeit + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         madeit += ")  ORDER BY date DESC,set_number"
         ' DISTINCT drops identical rows, so a set saved twice with the same values on one day is
         ' listed once. Two saves in one day, each with sets 1, 2 and 3 but different weights, give
@@ -1161,10 +1173,12 @@ Public Class Reverse_Crunches_Sheet
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
         reader = cmd.ExecuteReader()
-        ' Only the first three rows are kept; later rows are still read but ignored. Saving only
-        ' set 1 writes (1, w, r) plus two (0, 0, 0) rows. DISTINCT keeps one zero row, which sorts
-        ' first, so SET1 is 0 and set 1 lands in the second row of boxes.
+        ' Only the first three rows of the newest date are kept; later rows of that date are read
+        ' but ignored. Saving only set 1 writes (1, w, r) plus two (0, 0, 0) rows; the query leaves
+        ' the zero rows out, so set 1 lands in the first row of boxes.
         While reader.Read()
+            If x = 1 Then lastDate = reader("date")
+            If reader("date") <> lastDate Then Exit While
             If (x = 1) Then
                 SET1 = reader("set_number")
                 WEIGHT1 = reader("weight")
@@ -1182,9 +1196,8 @@ Public Class Reverse_Crunches_Sheet
         End While
         reader.Close()
         conn.Close()
-        ' This notice appears only when all three set numbers are 0. That also covers rows that
-        ' exist but were saved blank. The boxes are filled below either way.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' This notice appears only when no row was read. The boxes are filled below either way.
+        If x = 1 Then
             Dim returnVal As Integer
             returnVal = MsgBox("Sorry, There are no entries to display for this exercise.", 0, "Workout Wizard")
         End If
