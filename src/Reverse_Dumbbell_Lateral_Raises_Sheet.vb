@@ -1093,6 +1093,9 @@ Public Class Reverse_Dumbbell_Lateral_Raises_Sheet
                 insCmd3.ExecuteNonQuery()
 
             Catch ex As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 If (cxn.State = ConnectionState.Open) Then
                     cxn.Close()
@@ -1196,7 +1199,11 @@ Public Class Reverse_Dumbbell_Lateral_Raises_Sheet
     ''' </summary>
     Public Sub autofill()
         Dim exercise_set As Integer = 1
+        Dim newest_date As Date
         thisexercise = "Reverse Dumbbell Lateral Raises"
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""
@@ -1210,20 +1217,23 @@ Public Class Reverse_Dumbbell_Lateral_Raises_Sheet
         Dim cxn As SqlCeConnection
         cxn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         cxn.Open()
-        ' DISTINCT merges identical rows from one date, such as two blank sets saved as 0,0,0.
-        ' Rows come newest date first, then by set number, so blank sets (set 0) sort ahead of
-        ' real sets on the same date. There is no user_name filter, so rows of every user are
-        ' considered.
+        ' DISTINCT merges identical rows from one date. Blank sets (0, 0, 0) are left out.
+        ' Rows come newest date first, then by set number. There is no user_name filter, so
+        ' rows of every user are considered.
         Dim strSQL As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        strSQL = strSQL & "(exercise = ?"
+        strSQL = strSQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         strSQL = strSQL & ")  ORDER BY date DESC,set_number"
         Dim cxnINFO As New SqlCeCommand(strSQL, cxn)
         cxnINFO.Parameters.Add(New SqlCeParameter("exercise", thisexercise))
         Dim dataread As SqlCeDataReader = cxnINFO.ExecuteReader()
 
-        ' Only the first three rows are kept. If the newest date has fewer than three, rows from
-        ' earlier dates fill the remaining slots. The loop still reads to the end.
+        ' Only the first three rows of the newest date are kept. If that date has fewer than
+        ' three, the remaining slots stay 0. The loop stops at the first row of an earlier date.
         While dataread.Read()
+            If exercise_set > 1 AndAlso CDate(dataread.Item("date")) <> newest_date Then
+                Exit While
+            End If
+            newest_date = CDate(dataread.Item("date"))
             If exercise_set = 1 Then
                 SET1 = CInt(dataread.Item("set_number"))
                 WEIGHT1 = CInt(dataread.Item("weight"))
@@ -1244,9 +1254,8 @@ Public Class Reverse_Dumbbell_Lateral_Raises_Sheet
         dataread.Close()
         cxn.Close()
 
-        ' The message appears only when SET1, SET2 and SET3 are all 0. The fields are still
-        ' written below.
-        If (SET1 = 0 And SET2 = 0 And SET3 = 0) Then
+        ' The message appears only when no row was read. The fields are still written below.
+        If (exercise_set = 1) Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
