@@ -1140,6 +1140,9 @@ Public Class Reverse_Grip_Barbell_Rows_Sheet
 
                 ' Catch any error thrown by the SQL Server Mobile .NET Compact Framework provider.
             Catch ex As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
 
                 ' Make sure we close our database connection.
             Finally
@@ -1262,8 +1265,8 @@ Public Class Reverse_Grip_Barbell_Rows_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the nine boxes from the newest stored rows for this exercise, three rows at most. Zero
-    ''' values show as blanks.
+    ''' Fills the nine boxes from the rows of the newest date for this exercise, three rows at most.
+    ''' Zero values show as blanks.
     ''' </summary>
     Public Sub autofill()
 
@@ -1272,9 +1275,13 @@ Public Class Reverse_Grip_Barbell_Rows_Sheet
         Dim myCmd As SqlCeCommand
         Dim myReader As SqlCeDataReader
         Dim indexSet As Integer = 1
+        Dim lastDate As Date
 
         ' Must be the same text Save stores in the exercise column.
         thisexercise = "Reverse-Grip Barbell Rows"
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         'clear text boxes
         TextBox1.Text = ""
@@ -1297,8 +1304,9 @@ Public Class Reverse_Grip_Barbell_Rows_Sheet
         '2. set up query
         Dim myquery As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
 
-        myquery &= "(exercise = ?"
-        ' The exercise text must match what Save writes exactly, or no rows come back.
+        myquery &= "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        ' The exercise text must match what Save writes exactly, or no rows come back. Rows saved
+        ' blank (0, 0, 0) are left out.
         myquery &= ")  ORDER BY date DESC,set_number"
 
         '3. create query and reader
@@ -1311,7 +1319,9 @@ Public Class Reverse_Grip_Barbell_Rows_Sheet
         Do While myReader.Read
 
             ' Rows after the third are still read but ignored. indexSet keeps counting without
-            ' affecting anything.
+            ' affecting anything. Reading stops at the first row of an older date.
+            If indexSet = 1 Then lastDate = myReader.Item("date")
+            If myReader.Item("date") <> lastDate Then Exit Do
             If indexSet = 1 Then
                 SET1 = myReader.Item("set_number")
                 WEIGHT1 = myReader.Item("weight")
@@ -1334,9 +1344,8 @@ Public Class Reverse_Grip_Barbell_Rows_Sheet
         myReader.Close()
         myConn.Close()
 
-        ' SET1 to SET3 are fields that are not reset in this method. A slot with no row keeps
-        ' whatever an earlier call stored, and a stored set number of 0 counts as empty here.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' indexSet is still 1 when no row was read.
+        If indexSet = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
