@@ -51,8 +51,7 @@ Public Class Reverse_Grip_Pull_Downs_Sheet
     ' Database variables
     Dim SET1 As Integer
     ''' <summary>
-    ''' Together with SET1, these hold the rows autofill reads. They are fields, so they keep their
-    ''' values between calls.
+    ''' Together with SET1, these hold the rows autofill reads. autofill resets them to 0 first.
     ''' </summary>
     Dim WEIGHT1 As Integer
     Dim REPS1 As Integer
@@ -1142,15 +1141,20 @@ Public Class Reverse_Grip_Pull_Downs_Sheet
                 TextBox9.Text = 0
             End If
             ''textbox values for workout form
-            textbox1Value = TextBox1.Text
-            textbox2Value = TextBox2.Text
-            textbox3Value = TextBox3.Text
-            textbox4bValue = TextBox4b.Text
-            textbox5Value = TextBox5.Text
-            textbox6Value = TextBox6.Text
-            textbox7bValue = TextBox7b.Text
-            textbox8Value = TextBox8.Text
-            textbox9Value = TextBox9.Text
+            Try
+                textbox1Value = TextBox1.Text
+                textbox2Value = TextBox2.Text
+                textbox3Value = TextBox3.Text
+                textbox4bValue = TextBox4b.Text
+                textbox5Value = TextBox5.Text
+                textbox6Value = TextBox6.Text
+                textbox7bValue = TextBox7b.Text
+                textbox8Value = TextBox8.Text
+                textbox9Value = TextBox9.Text
+            Catch
+                savecounter = 0
+                Throw
+            End Try
 
             'local variables
             exSet1 = textbox1Value
@@ -1246,7 +1250,9 @@ Public Class Reverse_Grip_Pull_Downs_Sheet
                 SQLCmd3.Parameters.Item("reps").Value = exReps3
                 SQLCmd3.ExecuteNonQuery()
             Catch ex As SqlCeException
-
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Closing in Finally releases the database file even when an insert throws. Only
                 ' SqlCeException is caught here.
@@ -1348,15 +1354,19 @@ Public Class Reverse_Grip_Pull_Downs_Sheet
         checkboxcounter = 0
     End Sub
     ''' <summary>
-    ''' Loads the three newest rows for this exercise into the nine boxes, one row per set line, and
-    ''' shows zero values as blanks.
+    ''' Loads the first three rows of the newest date for this exercise into the nine boxes, one
+    ''' row per set line, and shows zero values as blanks.
     ''' </summary>
     Sub autofill()
 
         Dim fillCheck As Integer = 1
+        Dim lastDate As Date
 
         ' This is the same exercise text the save uses; the query matches it exactly.
         thisexercise = "Reverse-Grip Pull Downs"
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         'clear textboxes
         TextBox1.Text = ""
         TextBox2.Text = ""
@@ -1376,13 +1386,12 @@ Public Class Reverse_Grip_Pull_Downs_Sheet
 
         myConn.Open()               'opens up database with necessary parameters 
         ' DISTINCT drops identical rows, so the same sets saved twice on one day appear once. Rows
-        ' come newest date first, then by set_number. The three rows taken below all come from the
-        ' latest day when that day has three or more; otherwise the remaining slots take rows from
-        ' earlier days. No user_name filter is applied.
+        ' come newest date first, then by set_number. The rows taken below all come from the
+        ' latest day; rows saved blank (0, 0, 0) are left out. No user_name filter is applied.
         Dim Select_statement As String = "SELECT DISTINCT date,set_number,weight,reps " & _
                                          "FROM workout_ppc WHERE "
 
-        Select_statement = Select_statement & "(exercise = ?"
+        Select_statement = Select_statement & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         Select_statement = Select_statement & ") " & _
                                            " ORDER BY date DESC,set_number"
         myCmd = New SqlCeCommand(Select_statement, myConn)
@@ -1396,7 +1405,9 @@ Public Class Reverse_Grip_Pull_Downs_Sheet
 
         While myReader.Read()
             ' Only the first three rows are used. fillCheck keeps counting past 3, but later rows
-            ' are ignored.
+            ' are ignored. Reading stops at the first row of an older date.
+            If fillCheck = 1 Then lastDate = myReader.Item("date")
+            If myReader.Item("date") <> lastDate Then Exit While
             If fillCheck = 1 Then
                 SET1 = CInt(myReader.Item("set_number"))
                 WEIGHT1 = CInt(myReader.Item("weight"))
@@ -1417,9 +1428,8 @@ Public Class Reverse_Grip_Pull_Downs_Sheet
         myReader.Close()
 
         myConn.Close()
-        ' A set number reads 0 when the row was saved with an empty set box, since saving stores
-        ' empty boxes as 0. It also reads 0 when nothing was read into that slot on a first call.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' fillCheck is still 1 when no row was read.
+        If fillCheck = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
         'set value to blank so that 0 is not displayed to user
