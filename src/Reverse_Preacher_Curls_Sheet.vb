@@ -1057,7 +1057,7 @@ Public Class Reverse_Preacher_Curls_Sheet
                 ' it was closed, and all three inserts run on this one open connection.
                 cnSdfDataSource.Open()
                 ' A SqlCeException from any insert skips the inserts after it. Rows already
-                ' inserted stay in the table, and the confirmation below is still shown.
+                ' inserted stay in the table, and the grid is kept so the user can try again.
                 cmdInsertNewEmployee.ExecuteNonQuery()
 
 
@@ -1100,7 +1100,9 @@ Public Class Reverse_Preacher_Curls_Sheet
                 cmdInsertNewEmployee3.ExecuteNonQuery()
 
             Catch ex As SqlCeException
-
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
 
                 ' The connection is closed whether or not an insert failed.
@@ -1202,13 +1204,17 @@ Public Class Reverse_Preacher_Curls_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the grid with the first three rows found for this exercise, newest date first. Only
+    ''' Fills the grid with the first three rows of the newest date found for this exercise. Only
     ''' the box text is set; the textboxNValue fields keep their old values.
     ''' </summary>
     Sub autofill()
         Dim counter As Integer = 1
+        Dim lastDate As Date
         ' Must equal the name saved in the save handler, since rows are found by this value.
         thisexercise = "Reverse Preacher Curls"
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         TextBox1.Text = ""
         TextBox2.Text = ""
@@ -1229,23 +1235,23 @@ Public Class Reverse_Preacher_Curls_Sheet
         cn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         cn.Open()
 
-        ' DISTINCT drops rows that match in date, set, weight and reps, so two empty rows saved as
-        ' zeros on one day come back as one row. Rows with set number 0 sort ahead of set 1 on the
-        ' same date. Example: saving only the first row stores (1,w,r), (0,0,0) and (0,0,0); the
-        ' lookup returns the zero row first, then set 1, then a row from an older date if there is
-        ' one. user_name is not part of the filter.
+        ' DISTINCT drops rows that match in date, set, weight and reps. Rows saved as zeros for
+        ' empty lines are left out. Example: saving only the first row stores (1,w,r), (0,0,0) and
+        ' (0,0,0); the lookup returns set 1 only. user_name is not part of the filter.
         sql = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sql = sql & "(exercise = ?"
+        sql = sql & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sql = sql & ")  ORDER BY date DESC,set_number"
         cmd = New SqlCeCommand(sql, cn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
         dtr = cmd.ExecuteReader()
 
-        ' Every row is read, but only the first three are kept, in slot order. Since the newest
-        ' date comes first, a newest date with fewer than three distinct rows leaves the remaining
-        ' slots filled from the next older date.
+        ' Only the first three rows are kept, in slot order. Reading stops at the first row of an
+        ' older date, so a newest date with fewer than three distinct rows leaves the remaining
+        ' slots at zero.
         While dtr.Read()
+            If counter = 1 Then lastDate = dtr("date")
+            If dtr("date") <> lastDate Then Exit While
             If counter = 1 Then
                 SET1 = dtr("set_number")
                 WEIGHT1 = dtr("weight")
@@ -1265,9 +1271,9 @@ Public Class Reverse_Preacher_Curls_Sheet
         dtr.Close()
         cn.Close()
 
-        ' All three set numbers at zero is taken to mean that no rows were found; the boxes are
-        ' still filled below and end up blank.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' counter is still 1 when no rows were found; the boxes are still filled below and end up
+        ' blank.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
