@@ -66,7 +66,7 @@ Public Class Rope_Crunches_Sheet
 
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Filled by autofill from the newest saved rows and kept between calls.
+    ''' Filled by autofill from the newest saved rows; autofill resets them to 0 first.
     ''' </summary>
     Private SET1 As Int32
     Private WEIGHT1 As Int32
@@ -1166,10 +1166,11 @@ Public Class Rope_Crunches_Sheet
             Dim workout_date As Date = Me.workout_date
 
             Dim conn As SqlCeConnection = Nothing
+            Dim tx As SqlCeTransaction = Nothing
 
-            ' The three inserts run in order on one connection with no transaction. A
-            ' SqlCeException in any of them skips the rest and is caught below. The confirmation
-            ' message is still shown afterwards.
+            ' The three inserts run in order on one connection in one transaction. A
+            ' SqlCeException in any of them skips the rest, is rolled back and is reported below;
+            ' the boxes keep their values.
             Try
 
                 '''''''''' here is set data and connection
@@ -1204,6 +1205,10 @@ Public Class Rope_Crunches_Sheet
                 ' The connection is opened once, just before the first insert, and the second and
                 ' third inserts reuse it.
                 conn.Open()
+                tx = conn.BeginTransaction()
+                comm1.Transaction = tx
+                comm2.Transaction = tx
+                comm3.Transaction = tx
                 comm1.ExecuteNonQuery()
 
                 comm2.CommandText = "Insert Into workout_ppc(user_name,date,exercise,set_number,weight,reps) Values (?,?,?,?,?,?)"
@@ -1241,8 +1246,15 @@ Public Class Rope_Crunches_Sheet
                 comm3.Parameters("reps").Value = exReps3
 
                 comm3.ExecuteNonQuery()
+                tx.Commit()
 
             Catch ex As SqlCeException
+                If tx IsNot Nothing Then
+                    tx.Rollback()
+                End If
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Return
             Finally
                 ' Closes only if Open was reached; an error before Open leaves the connection
                 ' closed.
@@ -1354,7 +1366,17 @@ Public Class Rope_Crunches_Sheet
     ''' </summary>
     Public Sub autofill()
         Dim counter As Int32 = 1
+        Dim lastDate As Date
         thisexercise = "Rope Crunches"
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""
@@ -1374,11 +1396,10 @@ Public Class Rope_Crunches_Sheet
         ' twice with the same figures on one day comes back once.
         sql = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
 
-        sql = sql + "(exercise = ?"
+        sql = sql + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
 
         ' Newest date first, then set number ascending within a date. Date.Today is stored without
-        ' a time, so every save on one day shares a date. A saved all-zero row has set_number 0
-        ' and sorts ahead of set 1 for that day.
+        ' a time, so every save on one day shares a date. Saved all-zero rows are left out.
         sql = sql + ")  ORDER BY date DESC,set_number"
         Dim cmd As SqlCeCommand = New SqlCeCommand(sql, cnn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1387,8 +1408,13 @@ Public Class Rope_Crunches_Sheet
         Dim dr As SqlCeDataReader = cmd.ExecuteReader
         While dr.Read
 
-            ' Only the first three rows are kept; later rows are read and ignored. If the newest
-            ' date has fewer than three rows, the remaining slots come from an older date.
+            ' Only the first three rows are kept; later rows are read and ignored. Rows from an
+            ' older date than the newest are not used.
+            If counter = 1 Then
+                lastDate = CDate(dr("date"))
+            ElseIf CDate(dr("date")) <> lastDate Then
+                Exit While
+            End If
             If counter = 1 Then
                 SET1 = CInt(dr("set_number"))
                 WEIGHT1 = CInt(dr("weight"))
@@ -1407,9 +1433,8 @@ Public Class Rope_Crunches_Sheet
         End While
         dr.Close()
         cnn.Close()
-        ' Only the set numbers are tested. SET1 to REPS3 are fields and are not cleared at the
-        ' start of this method, so an empty result leaves whatever an earlier call loaded.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' counter is still 1 when no row was read.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
