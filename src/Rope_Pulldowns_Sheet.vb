@@ -104,15 +104,19 @@ Partial Public Class Rope_Pulldowns_Sheet
 
 #Region " Populate worksheet"
     ''' <summary>
-    ''' Clears the nine boxes, then fills them from the most recent stored rows for this exercise.
+    ''' Clears the nine boxes, then fills them from the newest date's stored rows for this exercise.
     ''' </summary>
     Public Sub autofill()
         Dim cmd As SqlCeCommand
         Dim conn As SqlCeConnection
         Dim rdr As SqlCeDataReader
         Dim index As Integer = 1
+        Dim lastDate As Date
 
         thisexercise = "Rope Pull Downs"
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""
@@ -133,8 +137,9 @@ Partial Public Class Rope_Pulldowns_Sheet
 
         ' DISTINCT folds rows with identical date, set number, weight and reps into one. The
         ' ordering puts the newest date first and, within a date, the lowest set number first.
+        ' Rows saved from blank lines (0, 0, 0) are left out.
         sqlstr = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sqlstr &= "(exercise = ?"
+        sqlstr &= "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sqlstr &= ")  ORDER BY date DESC,set_number"
 
         cmd = New SqlCeCommand(sqlstr, conn)
@@ -143,10 +148,12 @@ Partial Public Class Rope_Pulldowns_Sheet
         cmd.Parameters("exercise").Value = thisexercise
         rdr = cmd.ExecuteReader
 
-        ' Every matching row is read, but only the first three in sort order are kept, one per
-        ' slot.
+        ' Only the first three rows of the newest date are kept, one per slot; reading stops at
+        ' the first row of an older date.
         While rdr.Read
 
+            If index = 1 Then lastDate = rdr("date")
+            If rdr("date") <> lastDate Then Exit While
             If index = 1 Then
                 SET1 = CInt(rdr("set_number"))
                 WEIGHT1 = CInt(rdr("weight"))
@@ -168,10 +175,8 @@ Partial Public Class Rope_Pulldowns_Sheet
         rdr.Close()
         conn.Close()
 
-        ' All three set numbers zero means either no rows came back or the latest rows were saved
-        ' with blank set boxes, since blanks are stored as 0. The boxes are still filled below
-        ' either way.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' index is still 1 when no rows came back. The boxes are still filled below either way.
+        If index = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
@@ -1342,7 +1347,9 @@ Partial Public Class Rope_Pulldowns_Sheet
                 cmdAddSet3.ExecuteNonQuery()
 
             Catch ex As SqlCeException
-
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Return
             Finally
                 ' The connection is closed only if Open succeeded.
                 If conn.State = ConnectionState.Open Then
