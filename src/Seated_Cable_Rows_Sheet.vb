@@ -1009,6 +1009,10 @@ Public Class Seated_Cable_Rows_Sheet
 
                 iCmd3.ExecuteNonQuery()
             Catch exc As SqlCeException
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + exc.Message, _
+                        vbOKOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 'finally to release database Resource even when error occurs
                 If conn.State = ConnectionState.Open Then
@@ -1122,12 +1126,23 @@ Public Class Seated_Cable_Rows_Sheet
 
     End Sub
     ''' <summary>
-    ''' Fills the nine boxes from the first three rows of a newest-first lookup for this exercise,
-    ''' and warns when none of them has a set number.
+    ''' Fills the nine boxes from the first three rows of the newest date for this exercise, and
+    ''' warns when there are none.
     ''' </summary>
     Public Sub autofill()
 
         Dim setcounter As Integer = 1
+        Dim lastdate As Date
+
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
 
         thisexercise = "Seated Cable Rows"
 
@@ -1156,10 +1171,10 @@ Public Class Seated_Cable_Rows_Sheet
 
         ' DISTINCT over date, set, weight and reps means a set saved twice on the same day with
         ' the same numbers comes back once. Rows come back newest date first, then by set number
-        ' within a date.
+        ' within a date. Rows saved from blank lines (0, 0, 0) are left out.
         Dim cmd_string As String = "SELECT DISTINCT date,set_number,weight,reps" + _
                             " FROM workout_ppc WHERE "
-        cmd_string = cmd_string + "(exercise = ?"
+        cmd_string = cmd_string + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         cmd_string = cmd_string + ") " + _
                             " ORDER BY date DESC,set_number"
         cmd = New SqlCeCommand( _
@@ -1176,6 +1191,9 @@ Public Class Seated_Cable_Rows_Sheet
 
         While reader.Read()
             'Iterate through result records.
+            If setcounter = 1 Then lastdate = CDate(reader("date"))
+            ' Only rows from the newest date are loaded.
+            If CDate(reader("date")) <> lastdate Then Exit While
 
             If setcounter = 1 Then
                 ' Only the first three rows are kept, in query order. setcounter keeps counting
@@ -1198,9 +1216,8 @@ Public Class Seated_Cable_Rows_Sheet
         reader.Close()
         conn.Close()
 
-        ' When all three set numbers are 0, the message appears, and the boxes below are then left
-        ' empty.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' When no row was read, the message appears, and the boxes below are then left empty.
+        If setcounter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", _
                     vbOKOnly, "Workout Wizard")
 
