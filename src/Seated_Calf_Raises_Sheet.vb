@@ -53,7 +53,7 @@ Public Class Seated_Calf_Raises_Sheet
    ''' </summary>
    Private checkboxcounter As Integer = 0
    ''' <summary>
-   ''' Values read by autofill. They are kept between calls.
+   ''' Values read by autofill, which resets them to 0 first.
    ''' </summary>
    Private SET1 As Integer
    Private WEIGHT1 As Integer
@@ -929,7 +929,9 @@ Public Class Seated_Calf_Raises_Sheet
          command3.ExecuteNonQuery()
 
       Catch ex As SqlServerCe.SqlCeException
-
+         MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+         savecounter = 0
+         Exit Sub
       Finally
          ' The state test lets the Finally run when the failure came before Open.
          If connection.State = ConnectionState.Open Then
@@ -1004,14 +1006,18 @@ Public Class Seated_Calf_Raises_Sheet
    End Sub
 
    ''' <summary>
-   ''' Loads the newest stored sets for this exercise into the nine boxes, in row order.
+   ''' Loads the sets of the newest stored date for this exercise into the nine boxes, in row order.
    ''' </summary>
    Sub autofill()
       'retrieves the last-performed workout that contains this exercise and puts it in the textboxes
 
       Dim reccntr As Integer = 1 'counter so application knows which variables to fill with the data retrieved
+      Dim lastDate As Date
       ' This is the same exercise string the save writes; the lookup is an exact match.
       thisexercise = "Seated Calf Raises"
+      SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+      SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+      SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
       TextBox1.Text = "" : TextBox2.Text = "" : TextBox3.Text = ""
       TextBox4b.Text = "" : TextBox5.Text = "" : TextBox6.Text = ""
       TextBox7b.Text = "" : TextBox8.Text = "" : TextBox9.Text = ""
@@ -1024,22 +1030,23 @@ Public Class Seated_Calf_Raises_Sheet
 
       Dim sql As String
 
-      ' Only the first three rows are used. Rows come newest date first, then by set number, so a
-      ' blank set saved as zeros sorts ahead of set 1. For example, if sets 1 and 2 were saved
-      ' with a blank third row, the rows come back as (0,0,0), (1,..), (2,..). The form then shows
-      ' an empty first row, with sets 1 and 2 below it. If the newest date holds fewer than three
-      ' rows, the rest come from an earlier date. DISTINCT drops only rows that match in all four
-      ' columns, so the same set saved twice on one day with the same numbers loads once.
+      ' Only the first three rows are used. Rows come newest date first, then by set number. A
+      ' blank set saved as zeros is left out. For example, if sets 1 and 2 were saved with a blank
+      ' third row, the rows come back as (1,..), (2,..). If the newest date holds fewer than three
+      ' rows, the rest stay empty. DISTINCT drops only rows that match in all four columns, so the
+      ' same set saved twice on one day with the same numbers loads once.
       sql = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-      sql = sql & "(exercise = ?"
+      sql = sql & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
       sql = sql & ")  ORDER BY date DESC,set_number"
       command = New SqlServerCe.SqlCeCommand(sql, connection)
       command.Parameters.Add(New SqlServerCe.SqlCeParameter("exercise", SqlDbType.NChar, 35))
       command.Parameters("exercise").Value = thisexercise
       dataReader = command.ExecuteReader()
 
-      ' Rows after the third are read and ignored.
+      ' Rows after the third are read and ignored; reading stops at the first row of an older date.
       While dataReader.Read()
+         If reccntr = 1 Then lastDate = dataReader("date")
+         If dataReader("date") <> lastDate Then Exit While
          If reccntr = 1 Then
             SET1 = dataReader("set_number")
             WEIGHT1 = dataReader("weight")
@@ -1059,8 +1066,8 @@ Public Class Seated_Calf_Raises_Sheet
       dataReader.Close()
       connection.Close()
 
-      ' This is also true when the loaded rows are blank sets that were saved as zeros.
-      If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+      ' reccntr is still 1 when no row was read.
+      If reccntr = 1 Then
          MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
       End If
 
