@@ -37,7 +37,7 @@ Public Class Seated_Dumbbell_Curls
 
     Private Sub menuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItem1a.Click
         If (viewcounter = 0) Then
-            animCtl.Location = New Point(58, 15)
+            animCtl.Location = New Point(5, 15)
             animCtl.StartAnimation(fw1, 300, 30)
         Else
             animCtl.Location = New Point(5, 15)
