@@ -31,8 +31,8 @@ Public Class Seated_Dumbbell_Curls_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' The last session's rows as read by autofill. They are not reset between calls, so a slot
-    ''' that a later query does not reach keeps its earlier value.
+    ''' The last session's rows as read by autofill. Each call resets them to 0 first, so a slot
+    ''' that the query does not reach stays 0.
     ''' </summary>
     Dim SET1, WEIGHT1, REPS1, SET2, WEIGHT2, REPS2, SET3, WEIGHT3, REPS3 As Integer
     Sub New()
@@ -859,7 +859,9 @@ Public Class Seated_Dumbbell_Curls_Sheet
                 myCommand3.ExecuteNonQuery()
 
             Catch myCeException As SqlCeException
-
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & myCeException.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
 
                 If myConnection.State = ConnectionState.Open Then
@@ -961,6 +963,7 @@ Public Class Seated_Dumbbell_Curls_Sheet
     Public Sub autofill()
 
         Dim exSet As Integer = 1
+        Dim lastdate As Date
         thisexercise = "Seated Dumbbell Curls"
 
         TextBox1.Text = ""
@@ -972,28 +975,36 @@ Public Class Seated_Dumbbell_Curls_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         Dim cn As SqlCeConnection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         cn.Open()
         Dim pocketWorkout2, strSearch As String
         ' Rows come newest date first, with set numbers ascending within a date, and only the
-        ' first three are used. If the latest date has fewer than three distinct rows, the rest
-        ' come from the date before: with two rows on the last day, set 3 shows the first row of
-        ' the previous session.
+        ' first three of the latest date are used. The all-zero rows that Save writes for blank
+        ' rows are left out.
         pocketWorkout2 = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        strSearch = "(exercise = ?"
+        strSearch = "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         ' DISTINCT folds identical rows saved twice on one day into one. When one day holds more
         ' than three rows, only the three lowest set numbers are shown.
         pocketWorkout2 += strSearch + ")  ORDER BY date DESC,set_number"
         Dim cm As SqlCeCommand = New SqlCeCommand(pocketWorkout2, cn)
         cm.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cm.Parameters.Item("exercise").Value = thisexercise
-        Dim dr As SqlCeDataReader
+        Dim dr As SqlCeDataReader = Nothing
 
+        Try
         dr = cm.ExecuteReader()
         While (dr.Read())
 
             ' exSet counts the rows read. Rows past the third are read and ignored.
+            If exSet = 1 Then
+                lastdate = CDate(dr.Item("date"))
+            ElseIf CDate(dr.Item("date")) <> lastdate Then
+                Exit While
+            End If
             If exSet = 1 Then
                 SET1 = dr.Item("set_number")
                 WEIGHT1 = dr.Item("weight")
@@ -1014,11 +1025,12 @@ Public Class Seated_Dumbbell_Curls_Sheet
             End If
             exSet = exSet + 1
         End While
-        dr.Close()
-        cn.Close()
-        ' Tested on set numbers only, so rows saved with blank set numbers count as no entries.
-        ' The fields are still filled below either way.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        Finally
+            If Not dr Is Nothing Then dr.Close()
+            cn.Close()
+        End Try
+        ' Shown when no row was read. The fields are still filled below either way.
+        If exSet = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
         ' A stored 0, which Save writes for a blank field, is shown as an empty field again.
