@@ -1066,7 +1066,9 @@ Public Class Seated_Leg_Tucks_Sheet
 
 
             Catch ex As SqlCeException
-
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' The connection is closed only if it reached the open state.
                 If (conn.State = ConnectionState.Open) Then
@@ -1170,6 +1172,7 @@ Public Class Seated_Leg_Tucks_Sheet
         ' latest date first
 
         Dim c As Integer = 1
+        Dim lastdate As Date
 
         ' This must equal the exercise name written by the save handler.
         thisexercise = "Seated Leg Tucks"
@@ -1185,6 +1188,9 @@ Public Class Seated_Leg_Tucks_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
 
         Dim mycmd As SqlCeCommand
@@ -1195,7 +1201,7 @@ Public Class Seated_Leg_Tucks_Sheet
         ' DISTINCT merges identical rows. If the same three sets are saved twice on one day, they
         ' appear once. Rows come newest date first and in set order within a date.
         Dim mytbl As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        mytbl += "(exercise = ?"
+        mytbl += "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         mytbl += ")  ORDER BY date DESC,set_number"
         mycmd = New SqlCeCommand(mytbl, myconn)
         mycmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1207,8 +1213,13 @@ Public Class Seated_Leg_Tucks_Sheet
         ' if a row is found then fill the variables:
 
         While myreader.Read()
-            ' Only the first three rows are used, in the order the query returns them. They fill
-            ' the first, second and third rows of boxes.
+            ' Only the first three rows of the newest date are used, in the order the query
+            ' returns them. They fill the first, second and third rows of boxes.
+            If c = 1 Then
+                lastdate = CDate(myreader.Item("date"))
+            ElseIf CDate(myreader.Item("date")) <> lastdate Then
+                Exit While
+            End If
             If c = 1 Then
 
                 ' variables for the first entry
@@ -1241,12 +1252,10 @@ Public Class Seated_Leg_Tucks_Sheet
         myreader.Close()
         myconn.Close()
 
-        ' If no entries were found and set values are all zero- 
+        ' If no entries were found
         ' display an error message: 
 
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
-            ' Only the set numbers are tested here. A row with a set number of 0 counts as no
-            ' entry, whatever its weight and reps.
+        If c = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
