@@ -36,8 +36,8 @@ Partial Public Class Side_Dumbbell_Raises_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Last-session values read by autofill. These are fields, not locals, so they keep their
-    ''' values between calls and between showings of the form.
+    ''' Last-session values read by autofill. These are fields, not locals; autofill sets them back
+    ''' to 0 at the start of each call.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1271,6 +1271,10 @@ Partial Public Class Side_Dumbbell_Raises_Sheet
                 ' Execute the command.
                 cmd3.ExecuteNonQuery()
             Catch oExcp As SqlCeException
+                ' The boxes keep their values so the sets can be saved again.
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & oExcp.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Return
             Finally
                 ' Closes the connection only if it is open, so the Finally does not try to close a
                 ' connection that never opened.
@@ -1383,6 +1387,16 @@ Partial Public Class Side_Dumbbell_Raises_Sheet
     Public Sub autofill()
         Dim counter As Integer
         counter = 1
+        Dim firstdate As Date
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
         ' Must match the exercise text written by the save handler.
         thisexercise = "Side Dumbbell Raises"
         TextBox1.Text = ""
@@ -1405,10 +1419,10 @@ Partial Public Class Side_Dumbbell_Raises_Sheet
 
         'build a SQLstring that will give you distinct the last session workout
         sSQL = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sSQL = sSQL & "(exercise = ?"
-        ' Newest date first, and within a date by ascending set number. If the newest date has
-        ' fewer than three rows, the remaining slots are taken from the next older date, starting
-        ' at its lowest set number.
+        sSQL = sSQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        ' Newest date first, and within a date by ascending set number. Rows saved from blank
+        ' boxes hold 0 in all three columns and are left out. Only rows of the newest date are
+        ' used; slots it does not fill stay empty.
         sSQL = sSQL & ")  ORDER BY date DESC,set_number" 'uses workout_ppc data table
 
         'Build a Command Object
@@ -1421,6 +1435,11 @@ Partial Public Class Side_Dumbbell_Raises_Sheet
 
         'Cycle through datareader putting field values in the right slots
         Do While objrs.Read
+            If counter = 1 Then
+                firstdate = CDate(objrs.Item("date"))
+            ElseIf CDate(objrs.Item("date")) <> firstdate Then
+                Exit Do
+            End If
             ' Only the first three rows are used. Later rows are read and ignored.
             If counter = 1 Then
 
@@ -1445,10 +1464,8 @@ Partial Public Class Side_Dumbbell_Raises_Sheet
         'clean up
         objrs.Close()
         conn.Close()
-        ' The message shows only when all three set numbers are 0. That happens when no row has
-        ' been read in this call or an earlier one, or when the stored set numbers themselves are
-        ' 0.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message shows only when no row has been read in this call.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
