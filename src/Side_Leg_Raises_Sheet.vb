@@ -1077,6 +1077,9 @@ Partial Public Class Side_Leg_Raises_Sheet
                 insertcmd3.Parameters("reps").Value = exReps3
                 insertcmd3.ExecuteNonQuery()
             Catch ex As SqlCeException
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' The connection is closed only if Open succeeded.
                 If SQLconn.State = ConnectionState.Open Then
@@ -1174,6 +1177,7 @@ Partial Public Class Side_Leg_Raises_Sheet
     ''' </summary>
     Sub autofill()
         Dim rowcnt As Integer = 1
+        Dim lastdate As Date
         ' Must match the exercise name written by save.
         thisexercise = "Side Leg Raises"
         TextBox1.Text = ""
@@ -1185,16 +1189,19 @@ Partial Public Class Side_Leg_Raises_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         Dim SQLconn As SqlCeConnection = _
        New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         SQLconn.Open()
         Dim cmdstring As String
         ' Rows come newest date first, then by set_number within a date, and only the first three
-        ' are used. For example, if the latest date holds sets 1 and 2, the third line shows the
-        ' lowest set of the next older date.
+        ' of the latest date are used. For example, if the latest date holds sets 1 and 2, the
+        ' third line stays empty. The all-zero rows saved for empty lines are left out.
         cmdstring = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
         ' Only the exercise is filtered; rows for every user_name are read.
-        cmdstring = cmdstring & "(exercise = ?"
+        cmdstring = cmdstring & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         cmdstring = cmdstring & ")  ORDER BY date DESC,set_number"
         Dim command As SqlCeCommand = New SqlCeCommand(cmdstring, SQLconn)
         command.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1203,6 +1210,11 @@ Partial Public Class Side_Leg_Raises_Sheet
 
         ' Rows after the third are read and skipped.
         While (reader.Read() = True)
+            If rowcnt = 1 Then
+                lastdate = CDate(reader.Item("date"))
+            ElseIf CDate(reader.Item("date")) <> lastdate Then
+                Exit While
+            End If
             If rowcnt = 1 Then
                 ' These columns must not be NULL, since converting DBNull to Integer throws.
                 SET1 = CType(reader.Item("set_number"), Integer)
@@ -1222,11 +1234,8 @@ Partial Public Class Side_Leg_Raises_Sheet
         ' The reader is closed before its connection.
         reader.Close()
         SQLconn.Close()
-        ' The message appears only when all three set numbers are 0; the fields below are filled
-        ' either way.
-        If SET1 = 0 And _
-    SET2 = 0 And _
-    SET3 = 0 Then
+        ' The message appears only when no row was read; the fields below are filled either way.
+        If rowcnt = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
         ' Assigning an Integer to Text stores its decimal string.
