@@ -1156,7 +1156,10 @@ Partial Public Class Smith_Bench_Press_Sheet
 
 
         Catch objException As System.Data.SqlServerCe.SqlCeException
-            ' SqlCeExceptions are ignored here.
+            ' A SqlCeException is reported and the handler ends without the saved prompt.
+            MsgBox("Your " + thisexercise + " sets could not be saved. " + objException.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+            savecounter = 0
+            Return
         Finally
             ' always close an open connection
             If clrconnection.State = ConnectionState.Open Then
@@ -1165,8 +1168,7 @@ Partial Public Class Smith_Bench_Press_Sheet
         End Try
 
 
-        ' This runs after the Try block, including when an insert raised a SqlCeException that was
-        ' caught above.
+        ' This runs after the Try block only when no insert raised a SqlCeException.
         response = MsgBox("Your " + thisexercise + " sets have been saved. Will you be adding more sets for this exercise?", MsgBoxStyle.YesNo, "Workout Wizard")
 
         ' Yes and No both empty all nine boxes and uncheck CheckBox1; only No hides the sheet.
@@ -1271,6 +1273,7 @@ Partial Public Class Smith_Bench_Press_Sheet
         Dim cmd As SqlCeCommand
         Dim reader As SqlCeDataReader
         Dim exCount As Integer = 1
+        Dim lastdate As Date
         thisexercise = "Smith Bench Press"
 
         'First, clear any existing data in the textboxes:
@@ -1285,6 +1288,9 @@ Partial Public Class Smith_Bench_Press_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
 
         'Open new SQLconnection
@@ -1296,8 +1302,9 @@ Partial Public Class Smith_Bench_Press_Sheet
         Dim str_Query As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
         ' DISTINCT drops rows whose date, set, weight and reps all match, for example the same set
         ' saved twice on one day. Rows come newest date first, then by set_number within a date.
-        ' The first three rows become the three rows of the sheet.
-        str_Query = str_Query & "(exercise = ?"
+        ' The all-zero rows saved for blank rows are left out. The first three rows of the newest
+        ' date become the three rows of the sheet.
+        str_Query = str_Query & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         str_Query = str_Query & ")  ORDER BY date DESC,set_number"
         cmd = New SqlCeCommand(str_Query, conn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1306,10 +1313,15 @@ Partial Public Class Smith_Bench_Press_Sheet
 
         'Load the table with data
         reader = cmd.ExecuteReader()
-        ' Only the first three rows are copied into fields; any later rows are read and counted
-        ' but not used. Fields past the number of rows returned are not assigned in this call.
+        ' Only the first three rows of the newest date are copied into fields; any later rows of
+        ' that date are read and counted but not used. Fields past the number of rows used stay 0.
         While reader.Read
 
+            If exCount = 1 Then
+                lastdate = CDate(reader.Item("date"))
+            ElseIf CDate(reader.Item("date")) <> lastdate Then
+                Exit While
+            End If
 
             If exCount = 1 Then
                 ' reader.Item returns Object and is converted to Integer implicitly. The save
@@ -1333,9 +1345,8 @@ Partial Public Class Smith_Bench_Press_Sheet
         conn.Close()
 
         'Catch a nada entry
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
-            ' Only the set numbers are tested, so rows saved with set 0 (a blank set box at save
-            ' time) also lead here. The boxes are still filled below.
+        If exCount = 1 Then
+            ' No row was read. The boxes are still filled below.
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
