@@ -46,7 +46,8 @@ Public Class Smith_Incline_Bench_Press_Sheet
     Dim exReps3 As Integer
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Values read back by autofill; they are class fields, so they persist between calls.
+    ''' Values read back by autofill; they are class fields, and autofill resets them to 0 before
+    ''' each read.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1104,12 +1105,14 @@ Public Class Smith_Incline_Bench_Press_Sheet
                 cmd3.ExecuteNonQuery()
 
             Catch ex As SqlCeException
-
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
 
                 ' Rows inserted before a failing command are kept, since no transaction wraps the
-                ' three inserts. A SqlCeException is caught here, and the message below is shown
-                ' in either case.
+                ' three inserts. A SqlCeException is reported in Catch and the save ends there;
+                ' otherwise the message below is shown.
                 If sqlConnection.State = ConnectionState.Open Then
                     sqlConnection.Close()
                 End If
@@ -1219,6 +1222,7 @@ Public Class Smith_Incline_Bench_Press_Sheet
         Dim sqlConnection As SqlCeConnection
         Dim dr As SqlCeDataReader
         Dim setcounter As Integer = 1
+        Dim lastdate As Date
         ' Must match the exercise name written by the save handler.
         thisexercise = "Smith Incline Bench Press"
 
@@ -1237,10 +1241,10 @@ Public Class Smith_Incline_Bench_Press_Sheet
         sqlConnection.Open()
         ' Rows come back newest date first and, within a date, by ascending set_number, so the
         ' first three rows fill the three entry rows. Example: saving 1/60/10 with the other two
-        ' rows empty stores 1/60/10, 0/0/0 and 0/0/0. DISTINCT folds the zero rows into one, so
-        ' slot 1 gets 0/0/0, slot 2 gets 1/60/10, and slot 3 comes from the previous date.
+        ' rows empty stores 1/60/10, 0/0/0 and 0/0/0. The zero rows are skipped and only rows of
+        ' the newest date are used, so slot 1 gets 1/60/10 and slots 2 and 3 stay empty.
         SelectSQL = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        SelectSQL = SelectSQL + "(exercise = ?"
+        SelectSQL = SelectSQL + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         SelectSQL = SelectSQL + ")  ORDER BY date DESC,set_number"
 
         cmd = New SqlCeCommand(SelectSQL, sqlConnection)
@@ -1248,10 +1252,23 @@ Public Class Smith_Incline_Bench_Press_Sheet
         cmd.Parameters.Item("exercise").Value = thisexercise
         ' The exercise parameter is nchar(35) like the column it is compared with.
         dr = cmd.ExecuteReader()
-        ' Only the first three rows are used; any later rows are read and ignored. When fewer than
-        ' three rows exist, the remaining SET/WEIGHT/REPS fields are not reset here and keep
-        ' whatever value they last held.
+        ' Only the first three rows of the newest date are used; any later rows are ignored. When
+        ' fewer than three such rows exist, the remaining SET/WEIGHT/REPS fields stay at 0.
+        SET1 = 0
+        WEIGHT1 = 0
+        REPS1 = 0
+        SET2 = 0
+        WEIGHT2 = 0
+        REPS2 = 0
+        SET3 = 0
+        WEIGHT3 = 0
+        REPS3 = 0
         While dr.Read()
+            If setcounter = 1 Then
+                lastdate = CDate(dr("date"))
+            ElseIf CDate(dr("date")) <> lastdate Then
+                Exit While
+            End If
             If setcounter = 1 Then
                 SET1 = CInt(dr("set_number"))
                 WEIGHT1 = CInt(dr("weight"))
@@ -1271,9 +1288,8 @@ Public Class Smith_Incline_Bench_Press_Sheet
         ' The reader is closed before the connection that it uses.
         dr.Close()
         sqlConnection.Close()
-        ' The message depends only on the three set numbers; weights and reps play no part. The
-        ' boxes are still filled below either way.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message shows when no row was read. The boxes are still filled below either way.
+        If setcounter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
         'Autofill entry data fields
