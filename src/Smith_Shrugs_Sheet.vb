@@ -929,14 +929,17 @@ Public Class Smith_Shrugs_Sheet
 
                 dbcmd3.ExecuteNonQuery()
             Catch myexcp As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & myexcp.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' This runs whether or not an insert failed, so the connection is not left open
                 ' after a caught exception.
                 If conn1.State = ConnectionState.Open Then conn1.Close()
             End Try
 
-            ' A caught SqlCeException takes no action, so execution reaches this message whether
-            ' or not all three rows were stored.
+            ' A caught SqlCeException ends the handler, so execution reaches this message only
+            ' when all three rows were stored.
             Dim myanswer As MsgBoxResult
             myanswer = MsgBox("Your " & thisexercise & " sets have been saved. Will you be adding more sets for this exercise?", MsgBoxStyle.YesNo, "Workout Wizard")
 
@@ -1006,6 +1009,7 @@ Public Class Smith_Shrugs_Sheet
     ''' </summary>
     Public Sub autofill()
         Dim mycounter As Integer = 1
+        Dim lastdate As Date
 
         ' Set here because autofill can run before any save has set thisexercise.
         thisexercise = "Smith Shrugs"
@@ -1019,18 +1023,21 @@ Public Class Smith_Shrugs_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         Dim conn1 As New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         conn1.Open()
 
         ' DISTINCT drops identical rows, such as the same set saved twice on one day. Rows come
-        ' newest date first and by set number within a date, so the first three are normally the
-        ' latest day's sets. If that day has fewer than three rows, the rest come from earlier
-        ' days. If it has more, only the three lowest set numbers are used. Rows saved from blank
-        ' lines have set_number 0 and sort first within their date.
+        ' newest date first and by set number within a date, and only the latest day's sets are
+        ' used. If that day has fewer than three rows, the rest stay blank. If it has more, only
+        ' the three lowest set numbers are used. Rows saved from blank lines hold 0 in set, weight
+        ' and reps and are left out.
         Dim mySqlStr As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
 
-        mySqlStr = mySqlStr & "(exercise = ?"
+        mySqlStr = mySqlStr & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
 
         mySqlStr = mySqlStr & ")  ORDER BY date DESC,set_number"
 
@@ -1043,9 +1050,13 @@ Public Class Smith_Shrugs_Sheet
         reader1 = conn1cmd.ExecuteReader()
 
 
-        ' SET1 to REPS3 keep their values between calls, and only rows actually read overwrite
-        ' them.
+        ' SET1 to REPS3 are set back to 0 above, and only rows actually read overwrite them.
         While reader1.Read
+            If mycounter = 1 Then
+                lastdate = CDate(reader1("date"))
+            ElseIf CDate(reader1("date")) <> lastdate Then
+                Exit While
+            End If
 
             ' Only the first three rows are kept; later rows are read and skipped.
             If mycounter = 1 Then
@@ -1068,9 +1079,8 @@ Public Class Smith_Shrugs_Sheet
         reader1.Close()
         conn1.Close()
 
-        ' This is true when every set number read is 0, or when no row has been read on a first
-        ' call. The boxes are still filled below either way.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' This is true when no row has been read. The boxes are still filled below either way.
+        If mycounter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
