@@ -50,8 +50,8 @@ Partial Public Class Smith_Squats_Sheet
     ''' </summary>
     Private checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Rows read by autofill, one group per recalled set. They are not reset between calls, so a
-    ''' slot that gets no row keeps what an earlier call loaded.
+    ''' Rows read by autofill, one group per recalled set. Each call resets them to 0 first, so a
+    ''' slot that gets no row stays 0.
     ''' </summary>
     Private SET1 As Integer
     Private WEIGHT1 As Integer
@@ -1089,8 +1089,10 @@ Partial Public Class Smith_Squats_Sheet
                 mycommand3.ExecuteNonQuery()
             Catch ex As System.Data.SqlServerCe.SqlCeException
                 ' On a SqlCeException the remaining inserts are skipped, while rows already
-                ' written stay in the table. The confirmation below is shown either way.
-                Exit Try
+                ' written stay in the table. The user is told and the sheet keeps its entries.
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Close only an opened connection. An exception before Open leaves it closed.
                 If (myconnection.State = ConnectionState.Open) Then
@@ -1190,7 +1192,7 @@ Partial Public Class Smith_Squats_Sheet
     ''' Fills the grid from the newest rows stored for Smith Squats. Rows are sorted newest date
     ''' first and by set number within a date. Only the first three are used, in order, for sets 1,
     ''' 2 and 3, and later rows are read and ignored. If the newest date has fewer than three rows,
-    ''' the remaining slots come from earlier dates.
+    ''' the remaining slots stay empty.
     ''' </summary>
     Public Sub autofill()
         Dim cmd As System.Data.SqlServerCe.SqlCeCommand
@@ -1198,6 +1200,7 @@ Partial Public Class Smith_Squats_Sheet
         Dim reader As System.Data.SqlServerCe.SqlCeDataReader
         ' i counts rows read. Only 1 to 3 pick a slot.
         Dim i As Integer = 1
+        Dim lastdate As Date
         thisexercise = "Smith Squats"
         TextBox1.Text = ""
         TextBox2.Text = ""
@@ -1208,21 +1211,27 @@ Partial Public Class Smith_Squats_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         con = New System.Data.SqlServerCe.SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         con.Open()
         Dim query As String
-        ' DISTINCT drops rows identical in date, set, weight and reps, such as the repeated
-        ' all-zero rows written for blank sets. Because set_number 0 sorts first, a day saved as
-        ' set 1 at 100 x 8 with two blank sets returns (0,0,0) and then (1,100,8). Slot 1 gets the
-        ' zeros, slot 2 gets set 1, and slot 3 comes from an earlier date.
+        ' DISTINCT drops rows identical in date, set, weight and reps. The all-zero rows written
+        ' for blank sets are skipped, so they never take a slot.
         query = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        query += "(exercise = @exercise)  ORDER BY date DESC,set_number"
+        query += "(exercise = @exercise) AND NOT (set_number = 0 AND weight = 0 AND reps = 0) ORDER BY date DESC,set_number"
         cmd = New System.Data.SqlServerCe.SqlCeCommand(query, con)
         ' Declared with the same type and length as the exercise parameter in the save inserts.
         cmd.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("@exercise", System.Data.SqlDbType.NChar, 35))
         cmd.Parameters("@exercise").Value = thisexercise
         reader = cmd.ExecuteReader()
         While reader.Read()
+            If i = 1 Then
+                lastdate = CDate(reader("date"))
+            ElseIf CDate(reader("date")) <> lastdate Then
+                Exit While
+            End If
             If i = 1 Then
                 SET1 = reader("set_number")
                 WEIGHT1 = reader("weight")
@@ -1240,9 +1249,8 @@ Partial Public Class Smith_Squats_Sheet
         End While
         reader.Close()
         con.Close()
-        ' Tested on the set numbers only, so a row with set_number 0 counts as no entry. Slots not
-        ' reached by this read still hold values from an earlier call.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' Shown when no row was read. Slots not reached by this read stay 0.
+        If i = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
         ' The text is compared as a number. A stored 0 is shown as an empty box, the same as a
