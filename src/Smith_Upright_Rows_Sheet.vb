@@ -1113,6 +1113,9 @@ Public Class Smith_Upright_Rows_Sheet
                 command3.ExecuteNonQuery()
 
             Catch ex As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' The close runs only when the connection reached the open state.
                 If connection.State = Data.ConnectionState.Open Then
@@ -1216,6 +1219,7 @@ Public Class Smith_Upright_Rows_Sheet
     ''' </summary>
     Public Sub autofill()
         Dim counter As Integer = 1
+        Dim lastdate As Date
         Dim selectString As String
         ' This must match the name written by the Save key, because it is the only filter on the
         ' query.
@@ -1229,6 +1233,9 @@ Public Class Smith_Upright_Rows_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         ' This uses the same database file as the Save key. The open is not inside a Try, so a
         ' missing file raises from this call.
         Dim c1 As New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf") 'change per file
@@ -1236,19 +1243,23 @@ Public Class Smith_Upright_Rows_Sheet
         ' DISTINCT drops rows that repeat the same date, set, weight and reps, for example the
         ' same sheet saved twice on one day.
         selectString = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        selectString = selectString & "(exercise = ?"
+        selectString = selectString & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         ' The newest date comes first, and rows within a date are sorted by set number. Two saves
         ' on one day with sets 1, 2, 3 each therefore return 1, 1, 2, 2, 3, 3, and the sheet takes
         ' the first three of those. If the latest date has fewer than three rows, the remaining
-        ' lines come from the next older date.
+        ' lines stay empty. The all-zero rows saved from empty lines are left out.
         selectString = selectString & ")  ORDER BY date DESC,set_number"
         Dim c2 As New SqlCeCommand(selectString, c1)
         c2.Parameters.Add(New SqlCeParameter("exercise", thisexercise))
         Dim r1 As SqlCeDataReader = c2.ExecuteReader()
-        ' Every row is read, but only the first three are kept. SET1 to REPS3 are not reset before
-        ' the loop, so a line the query does not reach keeps the values from an earlier recall on
-        ' this instance.
+        ' Only the first three rows of the latest date are kept. SET1 to REPS3 are reset above, so
+        ' a line the query does not reach stays empty.
         While r1.Read
+            If (counter = 1) Then
+                lastdate = CDate(r1("date"))
+            ElseIf CDate(r1("date")) <> lastdate Then
+                Exit While
+            End If
             If (counter = 1) Then
                 SET1 = r1("set_number")
                 WEIGHT1 = r1("weight")
@@ -1268,7 +1279,7 @@ Public Class Smith_Upright_Rows_Sheet
         c1.Close()
         ' The message is only a notice. The code still continues, and the boxes are filled below
         ' with zeros shown as blank.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        If counter = 1 Then
             Dim msg As MsgBoxResult
             msg = MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
