@@ -957,6 +957,7 @@ Public Class Squats_Sheet
         ' that starts while another is still running does nothing.
         If savecounter = 0 Then
             savecounter = 1
+            Try
 
             ' CInt throws on an empty string, so every blank box is first written as "0". A blank
             ' set, weight or reps is therefore stored as 0, and autofill turns 0 back into a blank
@@ -1144,6 +1145,8 @@ Public Class Squats_Sheet
 
                 rowsaffected = insert_cmd3.ExecuteNonQuery()
             Catch ex As SqlServerCe.SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                Return
             Finally
                 ' This runs whether or not an insert threw, so the connection is not left open
                 ' between saves.
@@ -1209,6 +1212,9 @@ Public Class Squats_Sheet
                 Me.Hide()
             End If
             savecounter = 0
+            Finally
+                savecounter = 0
+            End Try
         End If
     End Sub
 
@@ -1246,8 +1252,8 @@ Public Class Squats_Sheet
     End Sub
 
     ''' <summary>
-    ''' SET1 to REPS3 hold the first three rows read by autofill. As fields, they keep their values
-    ''' from one call to the next.
+    ''' SET1 to REPS3 hold the first three rows read by autofill. autofill resets them to 0 at the
+    ''' start of each call.
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     Dim SET1 As Integer
@@ -1262,6 +1268,7 @@ Public Class Squats_Sheet
 
     Sub autofill()
         Dim recordcounter As Integer = 1
+        Dim lastdate As Date
         Dim cmd As SqlServerCe.SqlCeCommand
         Dim con As SqlServerCe.SqlCeConnection
         Dim reader As SqlServerCe.SqlCeDataReader
@@ -1279,17 +1286,20 @@ Public Class Squats_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         ' This is the same database file the save handler writes to.
         con = New SqlServerCe.SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         con.Open()
 
-        ' DISTINCT collapses rows that match on date, set, weight and reps, such as two blank sets
-        ' saved in the same save. Ordering by date DESC then set_number puts the latest day first,
+        ' DISTINCT collapses rows that match on date, set, weight and reps. The all-zero rows of
+        ' blank sets are left out. Ordering by date DESC then set_number puts the latest day first,
         ' lowest set number first. No user_name filter is applied, so rows from every user are
         ' read.
         Dim queryString As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        queryString = queryString & "(exercise = ?"
+        queryString = queryString & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         queryString = queryString & ") "
         queryString = queryString & " ORDER BY date DESC,set_number"
 
@@ -1303,9 +1313,13 @@ Public Class Squats_Sheet
         reader = cmd.ExecuteReader()
         ' Only the first three rows are kept; later rows are read and dropped. If the latest day
         ' holds two saves with sets 1 to 3 each, the kept rows are both set-1 rows and one set-2
-        ' row. If DISTINCT leaves fewer than three rows for that day, the rest come from the day
-        ' before.
+        ' row. If DISTINCT leaves fewer than three rows for that day, the rest stay empty.
         Do While reader.Read
+            If recordcounter = 1 Then
+                lastdate = CDate(reader("date"))
+            ElseIf CDate(reader("date")) <> lastdate Then
+                Exit Do
+            End If
             If recordcounter = 1 Then
                 SET1 = CInt(reader("set_number"))
                 WEIGHT1 = CInt(reader("weight"))
@@ -1324,10 +1338,8 @@ Public Class Squats_Sheet
         reader.Close()
         con.Close()
 
-        ' Three zero set numbers are taken as no data. Rows saved with blank set numbers also read
-        ' back as 0, so this message can appear while the weight and reps boxes below are still
-        ' filled.
-        If (SET1 = 0 And SET2 = 0 And SET3 = 0) Then
+        ' The message appears when no row was read.
+        If (recordcounter = 1) Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
