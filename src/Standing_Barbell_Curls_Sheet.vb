@@ -54,7 +54,7 @@ Public Class Standing_Barbell_Curls_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Values read by autofill. They keep the last values read from one call to the next.
+    ''' Values read by autofill. Each call resets them to 0 before reading.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1415,6 +1415,9 @@ Public Class Standing_Barbell_Curls_Sheet
                 cmd3.ExecuteNonQuery()
 
             Catch c As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & c.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' The connection is closed only if the Open call was reached.
                 If cn.State = ConnectionState.Open Then
@@ -1533,11 +1536,12 @@ Public Class Standing_Barbell_Curls_Sheet
 
     End Sub
     ''' <summary>
-    ''' Loads up to three saved rows for this exercise into the boxes. SET1 to REPS3 are not reset
+    ''' Loads up to three saved rows for this exercise into the boxes. SET1 to REPS3 are reset to 0
     ''' here; only the rows read overwrite them.
     ''' </summary>
     Public Sub autofill()
         Dim count_entries As Integer = 1
+        Dim lastdate As Date
 
         thisexercise = "Standing Barbell Curls"
 
@@ -1551,6 +1555,9 @@ Public Class Standing_Barbell_Curls_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         Dim cmd As SqlCeCommand
         Dim cn As SqlCeConnection
@@ -1563,7 +1570,7 @@ Public Class Standing_Barbell_Curls_Sheet
         ' date, the lower set numbers first. Rows are chosen by exercise only, not by user name.
         Dim sqlCmd As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
 
-        sqlCmd = sqlCmd & ("(" & "exercise = ?")
+        sqlCmd = sqlCmd & ("(" & "exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)")
         sqlCmd = sqlCmd & (") " & " ORDER BY date DESC,set_number")
 
         cmd = New SqlCeCommand(sqlCmd, cn)
@@ -1572,14 +1579,19 @@ Public Class Standing_Barbell_Curls_Sheet
 
         rdr = cmd.ExecuteReader()
 
-        ' Only the first three rows are kept; later rows are read and ignored. If the newest date
-        ' has fewer than three distinct rows, the rest come from older dates. Rows saved with set
-        ' 0 from empty boxes sort ahead of real sets. For example, rows (1,50,10), (2,50,8) and
-        ' (0,0,0) on one date fill the sheet as (0,0,0), (1,50,10), (2,50,8), and the zeros show
-        ' as an empty first row.
+        ' Only the first three rows of the newest date are kept; later rows are read and ignored.
+        ' If the newest date has fewer than three distinct rows, the rest stay empty. Rows saved
+        ' as (0,0,0) from empty boxes are left out by the query. For example, rows (1,50,10),
+        ' (2,50,8) and (0,0,0) on one date fill the sheet as (1,50,10), (2,50,8) and an empty
+        ' third row.
         While rdr.Read()
 
             ' count_entries starts at 1 and counts the rows read so far.
+            If count_entries = 1 Then
+                lastdate = CDate(rdr("date"))
+            ElseIf CDate(rdr("date")) <> lastdate Then
+                Exit While
+            End If
             If count_entries = 1 Then
                 SET1 = CInt(rdr("set_number"))
                 WEIGHT1 = CInt(rdr("weight"))
@@ -1603,9 +1615,8 @@ Public Class Standing_Barbell_Curls_Sheet
         rdr.Close()
         cn.Close()
 
-        ' SET1 to SET3 start at 0 as Integer fields, so a query that returns no rows on the first
-        ' call leaves all three at 0.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message shows when the query returned no rows.
+        If count_entries = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
