@@ -38,7 +38,7 @@ Public Class Standing_Calf_Raises_Sheet
     Dim clrcounter As Integer = 0
     ''' <summary>
     ''' This is 1 while a save is running. A save tap that arrives then does nothing. It returns to
-    ''' 0 once the prompt after the save is answered.
+    ''' 0 once the prompt after the save is answered, or when the save fails.
     ''' </summary>
     Dim savecounter As Integer = 0
     Dim user_name As String
@@ -62,8 +62,8 @@ Public Class Standing_Calf_Raises_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' The rows read by autofill. They are not reset between calls, so a slot with no matching row
-    ''' keeps what an earlier call loaded. On the first call every slot starts at 0.
+    ''' The rows read by autofill. Each call resets them to 0 first, so a slot with no matching row
+    ''' stays 0.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1114,7 +1114,9 @@ Public Class Standing_Calf_Raises_Sheet
                 workoutCmd3.ExecuteNonQuery()
 
             Catch ex As SqlCeException
-
+                MsgBox("Your " + thisexercise + " sets could not be saved. " + ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
 
                 ' The connection is closed only if Open was reached.
@@ -1125,7 +1127,7 @@ Public Class Standing_Calf_Raises_Sheet
                 End If
             End Try
 
-            ' This prompt runs after the Try block whatever the inserts did.
+            ' This prompt runs after the Try block once the inserts have succeeded.
             answer = MsgBox("Your " + thisexercise + " sets have been saved. " + "Will you be adding more sets for this exercise?", MsgBoxStyle.YesNo, "Workout Wizard")
             If answer = MsgBoxResult.Yes Then
                 TextBox1.Text = ""
@@ -1228,6 +1230,7 @@ Public Class Standing_Calf_Raises_Sheet
         Dim reader1 As SqlCeDataReader
 
         Dim countit As Integer = 1
+        Dim lastdate As Date
         ' Must match the exercise text the save writes, or the query finds nothing.
         thisexercise = "Standing Calf Raises"
 
@@ -1251,6 +1254,9 @@ Public Class Standing_Calf_Raises_Sheet
         TextBox8.Text = ""
 
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
 
         ' Opens the same database file that the save uses.
@@ -1262,10 +1268,10 @@ Public Class Standing_Calf_Raises_Sheet
         ' Rows come out newest date first and by set number within a date. DISTINCT merges rows
         ' that are identical in all four columns, such as the same sets saved twice in one day.
         ' For example, if today has sets 1, 2 and 3 and an older day has 1, 2 and 3, the slots get
-        ' today's sets 1, 2 and 3. A row saved empty (set 0) sorts ahead of set 1 on its date. If
-        ' the newest date has fewer than three rows, older dates fill the remaining slots.
+        ' today's sets 1, 2 and 3. A row saved empty (0, 0, 0) is left out. If the newest date has
+        ' fewer than three rows, the remaining slots stay empty.
         selectstr = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        selectstr = selectstr + "(exercise = @exercise"
+        selectstr = selectstr + "(exercise = @exercise AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         selectstr = selectstr + ")  ORDER BY date DESC,set_number"
 
         myCmd = New SqlCeCommand(selectstr, myConnection)
@@ -1275,6 +1281,11 @@ Public Class Standing_Calf_Raises_Sheet
         reader1 = myCmd.ExecuteReader()
         ' countit keeps rising past 3, so later rows are read but ignored.
         While (reader1.Read())
+            If countit = 1 Then
+                lastdate = CDate(reader1.Item("date"))
+            ElseIf CDate(reader1.Item("date")) <> lastdate Then
+                Exit While
+            End If
             If countit = 1 Then
                 ' A NULL in any of these columns fails the conversion to Integer.
                 SET1 = reader1.Item("set_number")
@@ -1303,9 +1314,8 @@ Public Class Standing_Calf_Raises_Sheet
         End While
         reader1.Close()
         myConnection.Close()
-        ' All three set numbers are 0 both when no rows matched and when every matched row was
-        ' saved empty.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' Shown when no rows matched.
+        If countit = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
 
         End If
