@@ -50,7 +50,7 @@ Public Class Standing_Leg_Curls_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' The first three rows read by autofill. A set number of 0 stands for no row.
+    ''' The first three rows read by autofill. autofill resets them to 0 before reading.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1043,6 +1043,7 @@ Public Class Standing_Leg_Curls_Sheet
 
             Dim DidUserComplete As MsgBoxResult
             Dim connection As SqlCeConnection
+            Dim trans As SqlCeTransaction = Nothing
             user_name = "xxx"
             thisexercise = "Standing Leg Curls"
             connection = Nothing
@@ -1075,9 +1076,13 @@ Public Class Standing_Leg_Curls_Sheet
                 cmd1.Parameters("weight").Value = exWeight1
                 cmd1.Parameters("reps").Value = exReps1
 
-                ' All three inserts share this one open connection. No transaction wraps them, so
-                ' rows inserted before a failure remain in the table.
+                ' All three inserts share this one open connection and one transaction, so rows
+                ' inserted before a failure are rolled back.
                 connection.Open()
+                trans = connection.BeginTransaction()
+                cmd1.Transaction = trans
+                cmd2.Transaction = trans
+                cmd3.Transaction = trans
                 cmd1.ExecuteNonQuery()
 
                 ' Second set, using the same statement and parameter order as cmd1.
@@ -1114,9 +1119,14 @@ Public Class Standing_Leg_Curls_Sheet
                 cmd3.Parameters("reps").Value = exReps3
 
                 cmd3.ExecuteNonQuery()
+                trans.Commit()
 
 
             Catch SQLexc As SqlCeException
+                If trans IsNot Nothing Then trans.Rollback()
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & SQLexc.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' Runs whether or not the inserts succeeded.
                 If connection.State = ConnectionState.Open Then connection.Close()
@@ -1220,6 +1230,7 @@ Public Class Standing_Leg_Curls_Sheet
     ''' </summary>
     Public Sub autofill()
         Dim counter As Integer = 1
+        Dim lastdate As Date
         thisexercise = "Standing Leg Curls"
         TextBox1.Text = ""
         TextBox2.Text = ""
@@ -1230,26 +1241,35 @@ Public Class Standing_Leg_Curls_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         ' Opened here and closed once all rows have been read.
         Dim connection As New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         connection.Open()
         ' Dates are saved without a time of day, so all rows saved on one day sort together, and
         ' rows within a day are ordered by set_number. DISTINCT folds rows with the same date,
-        ' set, weight and reps, so sets saved twice on the same day show once.
+        ' set, weight and reps, so sets saved twice on the same day show once. The all-zero rows
+        ' saved for blank sets are left out.
         Dim selectStr As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        selectStr = selectStr & "(exercise = ?"
+        selectStr = selectStr & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         selectStr = selectStr & ")  ORDER BY date DESC,set_number"
         Dim command As New SqlCeCommand(selectStr, connection)
         command.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         command.Parameters("exercise").Value = thisexercise
         Dim reader As SqlCeDataReader = command.ExecuteReader
 
-        ' Every row is read, but only the first three are kept. If the latest day has fewer than
-        ' three distinct rows, the rest come from earlier days. If several saves were made that
-        ' day, their rows are mixed and ordered by set number.
+        ' Only the first three rows of the latest day are kept. If that day has fewer than three
+        ' distinct rows, the rest stay empty. If several saves were made that day, their rows are
+        ' mixed and ordered by set number.
         Do While reader.Read
 
+            If counter = 1 Then
+                lastdate = CDate(reader("date"))
+            ElseIf CDate(reader("date")) <> lastdate Then
+                Exit Do
+            End If
             If counter = 1 Then
                 SET1 = CInt(reader("set_number"))
                 WEIGHT1 = CInt(reader("weight"))
@@ -1270,9 +1290,8 @@ Public Class Standing_Leg_Curls_Sheet
         reader.Close()
         connection.Close()
 
-        ' A set number of 0 stands for no row read for that set. Because blank set fields are
-        ' saved as 0, such rows also count as empty here.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' Shown when no row was read.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
