@@ -52,7 +52,7 @@ Public Class Stiff_Legged_Deadlifts_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' These hold the first three rows read by autofill and keep their values between calls.
+    ''' These hold the first three rows read by autofill; each call resets them to 0 first.
     ''' </summary>
     Dim SET1, WEIGHT1, REPS1 As Integer
     Dim SET2, WEIGHT2, REPS2 As Integer
@@ -1730,7 +1730,8 @@ Public Class Stiff_Legged_Deadlifts_Sheet
             Dim cmdInsert3 As SqlCeCommand
 
             ' A SqlCeException stops the inserts at the failing row. Rows written before it stay
-            ' in the table, and the confirmation dialog below is still shown.
+            ' in the table, and the user is told the save did not complete instead of seeing the
+            ' confirmation dialog below.
             Try
                 DBconnection = New SqlCeConnection("Data Source =\My Documents\pww_dbase.sdf")
                 cmdInsert = DBconnection.CreateCommand
@@ -1791,7 +1792,9 @@ Public Class Stiff_Legged_Deadlifts_Sheet
                 cmdInsert3.ExecuteNonQuery()
 
             Catch myException As SqlCeException
-                'Do Nothing
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & myException.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 If (DBconnection.State = ConnectionState.Open) Then
                     DBconnection.Close()
@@ -1887,6 +1890,7 @@ Public Class Stiff_Legged_Deadlifts_Sheet
 
         ' Counts rows read, starting at 1 for the first row.
         Dim INCNo As Integer = 1
+        Dim lastdate As Date
 
 
 
@@ -1898,6 +1902,9 @@ Public Class Stiff_Legged_Deadlifts_Sheet
         TextBox1.Text = "" : TextBox2.Text = "" : TextBox3.Text = ""
         TextBox4b.Text = "" : TextBox5.Text = "" : TextBox6.Text = ""
         TextBox7b.Text = "" : TextBox8.Text = "" : TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         ' Connect to the database.
         conn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
@@ -1912,9 +1919,10 @@ Public Class Stiff_Legged_Deadlifts_Sheet
         ' values on one day. Rows come newest date first, then by set number ascending.
         ' workout_date holds only the day, so saves made on the same day are mixed together. For
         ' example, two saves that day, both numbered 1, 2, 3, come back as 1, 1, 2, 2, 3, 3. The
-        ' sheet then shows two rows numbered 1 and one numbered 2.
+        ' sheet then shows two rows numbered 1 and one numbered 2. The all-zero rows saved for
+        ' empty set boxes are left out.
         cmdstr = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE " & _
-         "(exercise = ?"
+         "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         cmdstr = cmdstr + ")  ORDER BY date DESC,set_number"
 
         cmdSelect = New SqlCeCommand(cmdstr, conn)
@@ -1924,8 +1932,14 @@ Public Class Stiff_Legged_Deadlifts_Sheet
 
         reader = cmdSelect.ExecuteReader
         Do While reader.Read
+            If (INCNo = 1) Then
+                lastdate = CDate(reader("date"))
+            ElseIf CDate(reader("date")) <> lastdate Then
+                Exit Do
+            End If
 
-            ' Only the first three rows are kept. Later rows are still read and then dropped.
+            ' Only the first three rows of the newest date are kept. Later rows of that date are
+            ' still read and then dropped.
             If (INCNo = 1) Then
                 SET1 = (CType(reader("set_number"), Integer))
                 WEIGHT1 = (CType(reader("weight"), Integer))
@@ -1950,10 +1964,8 @@ Public Class Stiff_Legged_Deadlifts_Sheet
         reader.Close()
         conn.Close()
 
-        ' "No entries" is judged by set numbers alone. A session saved with all set boxes empty,
-        ' stored as 0, counts as no entries. SET1 to SET3 are fields this method never resets, so
-        ' slots the reader does not reach keep values from an earlier call.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' "No entries" means that no row was read. Slots the reader does not reach stay 0.
+        If INCNo = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
