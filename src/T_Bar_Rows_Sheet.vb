@@ -43,7 +43,7 @@ Public Class T_Bar_Rows_Sheet
     ''' </summary>
     Private checkboxcounter As Integer = 0
     ''' <summary>
-    ''' The values autofill reads back from the database. They are not cleared between calls.
+    ''' The values autofill reads back from the database. Each call clears them to 0 first.
     ''' </summary>
     Private SET1 As Integer
     Private WEIGHT1 As Integer
@@ -1086,6 +1086,9 @@ Public Class T_Bar_Rows_Sheet
 
             Catch ex As System.Data.SqlServerCe.SqlCeException
                 'handle error
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' The connection is closed only if Open was reached. Exception types other than
                 ' SqlCeException still leave the handler after this block runs.
@@ -1189,6 +1192,7 @@ Public Class T_Bar_Rows_Sheet
     ''' </summary>
     Sub autofill()
         Dim counter As Integer = 1
+        Dim lastdate As Date
         thisexercise = "T-Bar Rows"
         TextBox1.Text = ""
         TextBox2.Text = ""
@@ -1199,14 +1203,16 @@ Public Class T_Bar_Rows_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         Dim conn As SqlCeConnection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         conn.Open()
         ' DISTINCT merges identical rows, so saving the same sets twice on one day recalls them
-        ' once. Example: a day saved as (1,100,10), (0,0,0), (0,0,0) gives only two distinct rows.
-        ' The zero row sorts first by set_number, and the third slot then comes from the previous
-        ' date.
+        ' once. Example: a day saved as (1,100,10), (0,0,0), (0,0,0) gives only (1,100,10), since
+        ' the zero rows are left out, and the other slots stay empty.
         Dim sql As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sql += "(exercise = ?"
+        sql += "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sql += ")  ORDER BY date DESC,set_number"
 
         Dim cmd As SqlCeCommand = New SqlCeCommand(sql, conn)
@@ -1214,8 +1220,13 @@ Public Class T_Bar_Rows_Sheet
         cmd.Parameters("exercise").Value = thisexercise
         Dim reader As SqlCeDataReader = cmd.ExecuteReader()
 
-        ' Only the first three rows are kept, but the reader still reads to the end.
+        ' Only the first three rows of the newest date are kept.
         While reader.Read()
+            If counter = 1 Then
+                lastdate = CDate(reader("date"))
+            ElseIf CDate(reader("date")) <> lastdate Then
+                Exit While
+            End If
             If counter = 1 Then
                 SET1 = reader("set_number")
                 WEIGHT1 = reader("weight")
@@ -1233,9 +1244,8 @@ Public Class T_Bar_Rows_Sheet
         End While
         reader.Close()
         conn.Close()
-        ' Only the set numbers are checked, so rows that exist but all have set number 0 also
-        ' produce this message.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message shows when no row was read.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
         ' A zero is shown as an empty box, so a stored zero and a missing row look the same on
