@@ -55,7 +55,7 @@ Public Class Tricep_bench_dips_Sheet
     Dim checkboxcounter As Integer = 0
 
     ''' <summary>
-    ''' Results of the last autofill, one triple per grid row.
+    ''' Results of the last autofill, one triple per grid row. autofill resets them to 0 first.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1456,14 +1456,16 @@ Public Class Tricep_bench_dips_Sheet
                 cmd3.ExecuteNonQuery()
 
             Catch sqlexception As SqlCeException
-
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & sqlexception.Message, , "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 If conn.State = ConnectionState.Open Then
                     conn.Close()
                 End If
             End Try
-            ' The SqlCeException caught above is not acted on, so this confirmation appears
-            ' whether or not the rows were written.
+            ' This confirmation appears only when the inserts ran without a SqlCeException; on
+            ' an error the handler above reports it and leaves the sheet as entered.
             Dim answer As MsgBoxResult
             answer = MsgBox("Your " & thisexercise & " sets have been saved. Will you be adding more sets for this exercise?", MsgBoxStyle.YesNo, "Workout Wizard")
             ' Yes keeps the sheet open for another round of three sets. Unchecking CheckBox1 below
@@ -1583,6 +1585,7 @@ Public Class Tricep_bench_dips_Sheet
     Sub autofill()
 
         Dim tempcounter As Integer = 1
+        Dim lastdate As Date
 
         thisexercise = "Tricep Bench Dips"
 
@@ -1596,11 +1599,15 @@ Public Class Tricep_bench_dips_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         Dim cmd4 As SqlCeCommand
         Dim conn4 As SqlCeConnection
-        Dim dr4 As SqlCeDataReader
+        Dim dr4 As SqlCeDataReader = Nothing
         conn4 = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
+        Try
         conn4.Open()
         Dim strsql As String
         ' DISTINCT over date, set number, weight and reps folds identical rows into one, such as
@@ -1608,7 +1615,7 @@ Public Class Tricep_bench_dips_Sheet
         ' same day interleave by set number. Example: two saves today, each with sets 1, 2, 3 at
         ' different weights, fill the three slots with set 1, set 1 and set 2.
         strsql = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        strsql = strsql & "(exercise = ?"
+        strsql = strsql & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         strsql = strsql & ")"
         strsql = strsql & "  ORDER BY date DESC,set_number"
 
@@ -1616,13 +1623,17 @@ Public Class Tricep_bench_dips_Sheet
         ' The value must equal the exercise string that the save path stores.
         cmd4.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35)).Value = thisexercise
         dr4 = cmd4.ExecuteReader()
-        ' Blank grid rows are saved as set 0, and set 0 sorts before set 1 on the same date.
-        ' Example: a save with only set 1 filled stores (1, w, r), (0, 0, 0) and (0, 0, 0).
-        ' DISTINCT folds the two zero rows into one, so slot 1 is blank, slot 2 holds set 1, and
-        ' slot 3 comes from an earlier date. Rows after the third are read but not used.
+        ' Blank grid rows are saved as (0, 0, 0), and the query leaves them out. Example: a save
+        ' with only set 1 filled stores (1, w, r), (0, 0, 0) and (0, 0, 0), so slot 1 holds set 1
+        ' and slots 2 and 3 stay blank. Only rows of the newest date are used, and rows after the
+        ' third are read but not used.
         While dr4.Read()
-            ' SET1 to REPS3 are fields and are not reset here. A slot the reader does not reach
-            ' keeps its value from an earlier call, or 0 on the first call.
+            ' SET1 to REPS3 are reset above. A slot the reader does not reach stays 0.
+            If tempcounter = 1 Then
+                lastdate = CDate(dr4("date"))
+            ElseIf CDate(dr4("date")) <> lastdate Then
+                Exit While
+            End If
             If tempcounter = 1 Then
                 SET1 = CType(dr4("set_number"), Integer)
                 WEIGHT1 = CType(dr4("weight"), Integer)
@@ -1639,12 +1650,15 @@ Public Class Tricep_bench_dips_Sheet
             tempcounter = tempcounter + 1
         End While
 
-        dr4.Close()
-        conn4.Close()
+        Finally
+            If dr4 IsNot Nothing Then
+                dr4.Close()
+            End If
+            conn4.Close()
+        End Try
 
-        ' Set number 0 counts as empty here, and that is what a blank saved row contains. A
-        ' history made only of blank rows therefore also gives this message.
-        If (SET1 = 0) And (SET2 = 0) And (SET3 = 0) Then
+        ' The message shows when no row was read.
+        If (tempcounter = 1) Then
             MsgBox("Sorry, There are no entries to display for this exercise.", , "Workout Wizard")
         End If
 
