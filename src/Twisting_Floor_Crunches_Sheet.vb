@@ -58,7 +58,7 @@ Public Class Twisting_Floor_Crunches_Sheet
     ''' </summary>
     Private checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Rows read by autofill. They keep their values between calls and start at 0.
+    ''' Rows read by autofill. Each call resets them to 0 before reading.
     ''' </summary>
     Private SET1, WEIGHT1, REPS1 As Integer
     Private SET2, WEIGHT2, REPS2 As Integer
@@ -912,6 +912,9 @@ Public Class Twisting_Floor_Crunches_Sheet
                 cmd3.ExecuteNonQuery()
 
             Catch ex As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' The connection is closed only if it reached the open state. A failure before
                 ' Open leaves nothing to close.
@@ -1019,6 +1022,7 @@ Public Class Twisting_Floor_Crunches_Sheet
         Dim objcmd As SqlCeCommand
         Dim objdreader As SqlCeDataReader
         Dim counter As Integer = 1
+        Dim lastdate As Date
 
         ' This must equal the exercise text written by the save handler, or the query finds no
         ' rows.
@@ -1032,6 +1036,9 @@ Public Class Twisting_Floor_Crunches_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         conn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         conn.Open()
@@ -1044,11 +1051,11 @@ Public Class Twisting_Floor_Crunches_Sheet
           "WHERE "
 
         sqlstr = sqlstr & "(exercise = ?"
+        sqlstr = sqlstr & " AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sqlstr = sqlstr & ") "
         ' The newest date comes first; within a date, rows run by set_number. Rows saved from
-        ' blank sets have set_number 0, so they sort ahead of set 1. For example, a save with only
-        ' set 1 filled yields a zero row (its two zero rows merged by DISTINCT) first, then the
-        ' set 1 row. The first three rows may also span more than one date.
+        ' blank sets are all zeros and are left out by the WHERE clause above. Only rows of the
+        ' newest date are used.
         sqlstr = sqlstr & " ORDER BY date DESC,set_number"
 
         objcmd = New SqlCeCommand(sqlstr, conn)
@@ -1057,6 +1064,11 @@ Public Class Twisting_Floor_Crunches_Sheet
         objdreader = objcmd.ExecuteReader()
         ' Only the first three rows are kept. Any later rows are read and ignored.
         Do While objdreader.Read()
+            If counter = 1 Then
+                lastdate = CDate(objdreader("date"))
+            ElseIf CDate(objdreader("date")) <> lastdate Then
+                Exit Do
+            End If
             If counter = 1 Then
                 SET1 = CInt(objdreader("set_number"))
                 WEIGHT1 = CInt(objdreader("weight"))
@@ -1075,9 +1087,8 @@ Public Class Twisting_Floor_Crunches_Sheet
         Loop
         objdreader.Close()
         conn.Close()
-        ' The message depends on the three set numbers being 0. On the first call with no matching
-        ' rows, they are still at their starting value of 0.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
+        ' The message shows when the query returned no rows.
+        If counter = 1 Then MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         ' Zeros are shown as blank boxes, so fields that were blank when saved come back blank.
         TextBox1.Text = SET1
         If TextBox1.Text = 0 Then TextBox1.Text = ""
