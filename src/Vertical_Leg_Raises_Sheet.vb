@@ -47,7 +47,8 @@ Public Class Vertical_Leg_Raises_Sheet
     Private checkboxcounter As Integer = 0
 
     ''' <summary>
-    ''' Values loaded by autofill from the first three result rows.
+    ''' Values loaded by autofill from the first three result rows. autofill resets them to 0
+    ''' first.
     ''' </summary>
     Private SET1 As Integer
     Private WEIGHT1 As Integer
@@ -1153,6 +1154,9 @@ Public Class Vertical_Leg_Raises_Sheet
 
 
             Catch ex As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, , "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' The state check is needed because Open may not have been reached. Close is only
                 ' called on a connection that actually opened.
@@ -1270,6 +1274,7 @@ Public Class Vertical_Leg_Raises_Sheet
         Dim conn As SqlCeConnection
         Dim reader As SqlCeDataReader
         Dim count As Integer = 1
+        Dim lastdate As Date
 
         ' This must equal the exercise text written by the save path, since it is the only filter.
         thisexercise = "Vertical Leg Raises"
@@ -1283,17 +1288,21 @@ Public Class Vertical_Leg_Raises_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
         conn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         conn.Open()
 
         ' DISTINCT collapses rows that match in date, set, weight and reps, such as the same sets
         ' saved twice on one day. Newest date comes first, and set numbers run upward within a
-        ' date.
+        ' date. The all-zero rows saved for empty lines are left out.
         Dim querystring As String = "SELECT DISTINCT date,set_number,weight,reps" & _
         " FROM workout_ppc WHERE "
 
         querystring = querystring & "(exercise = ?"
+        querystring = querystring & " AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
 
         querystring = querystring & ")" & " "
         querystring = querystring & " ORDER BY date DESC,set_number"
@@ -1307,10 +1316,15 @@ Public Class Vertical_Leg_Raises_Sheet
         reader = cmd.ExecuteReader
 
         ' Example: today holds (1,50,10) and (2,50,8), and yesterday holds (1,45,10). The first
-        ' two rows fill sets 1 and 2, and the third line takes yesterday's first set. Rows after
-        ' the third are read and ignored.
+        ' two rows fill sets 1 and 2, and the third line stays empty. Rows after the third are
+        ' read and ignored.
         While reader.Read()
 
+            If count = 1 Then
+                lastdate = CDate(reader.Item("date"))
+            ElseIf CDate(reader.Item("date")) <> lastdate Then
+                Exit While
+            End If
             If count = 1 Then
                 SET1 = CType((reader.Item("set_number")), Integer)
                 WEIGHT1 = CType((reader.Item("weight")), Integer)
@@ -1334,7 +1348,7 @@ Public Class Vertical_Leg_Raises_Sheet
         ' filled.
         reader.Close()
         conn.Close()
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        If count = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", , "Workout Wizard")
         End If
 
