@@ -1122,6 +1122,9 @@ Public Class WeightTrainingSheet
 
                 aDbCommand3.ExecuteNonQuery()
             Catch SqlCe_Exception As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & SqlCe_Exception.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
 
                 ' Closed here whether or not the inserts succeeded.
@@ -1233,7 +1236,7 @@ Public Class WeightTrainingSheet
     ''' <summary>
     ''' Fills the three rows with the most recent stored sets for the current exercise. For example,
     ''' rows dated today with sets 1, 2, 3 come back as rows one to three. If the latest day has
-    ''' only two sets, row three comes from the day before.
+    ''' only two sets, row three stays empty.
     ''' </summary>
     Sub autofill()
         Dim counter As Integer = 1
@@ -1262,17 +1265,22 @@ Public Class WeightTrainingSheet
         conn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         conn.Open()
         ' DISTINCT removes rows that are identical in date, set, weight and reps. This covers the
-        ' same sets saved twice on one day.
+        ' same sets saved twice on one day. The 0/0/0 rows stored for empty rows are left out.
         Dim sqlCommand As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sqlCommand = sqlCommand & "(exercise = ?"
+        sqlCommand = sqlCommand & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sqlCommand = sqlCommand & ")  ORDER BY date DESC,set_number"
         cmd = New SqlCeCommand(sqlCommand, conn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = Me.thisexercise
         reader = cmd.ExecuteReader
-        ' Every matching row is read, but only the first three in date-descending and set order
-        ' are kept.
+        ' Only the first three rows of the newest date are kept. A row from an older date ends the
+        ' loop, and further rows of the newest date are read and skipped.
+        Dim lastDate As Date
         Do While reader.Read()
+            If counter > 1 AndAlso CDate(reader("date")) <> lastDate Then
+                Exit Do
+            End If
+            lastDate = CDate(reader("date"))
             If counter = 1 Then
                 SET1 = reader("set_number")
                 WEIGHT1 = reader("weight")
@@ -1446,6 +1454,12 @@ Public Class WeightTrainingSheet
             textbox5Value = 0
             TextBox6.Text = ""
             textbox6Value = 0
+            TextBox7b.Text = ""
+            textbox7bValue = 0
+            TextBox8.Text = ""
+            textbox8Value = 0
+            TextBox9.Text = ""
+            textbox9Value = 0
             TextBox1.Focus()
         End If
     End Sub
@@ -1483,6 +1497,9 @@ Public Class WeightTrainingSheet
                 aDbCommand1.ExecuteNonQuery()
 
             Catch SqlCe_Exception As SqlCeException
+                MsgBox(newExercise & " could not be added to your exercise list. " & SqlCe_Exception.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
 
                 If aDbConnection.State = ConnectionState.Open Then
