@@ -49,7 +49,7 @@ Partial Public Class Wide_Grip_Chins_Sheet
     Private checkboxcounter As Integer = 0
     ''' <summary>
     ''' These hold the rows read by autofill. They are kept apart from exSet1 and the others, which
-    ''' hold the values being saved.
+    ''' hold the values being saved. autofill resets them to 0 before reading.
     ''' </summary>
     Private SET1 As Integer
     Private WEIGHT1 As Integer
@@ -1115,6 +1115,9 @@ Partial Public Class Wide_Grip_Chins_Sheet
 
             Catch ex As SqlCeException
                 ' Trap SQL Server CE Errors
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
 
             Finally
 
@@ -1123,7 +1126,7 @@ Partial Public Class Wide_Grip_Chins_Sheet
                 If conn.State = ConnectionState.Open Then conn.Close()
 
             End Try
-            ' The message is shown after the Try block, whether or not the inserts succeeded.
+            ' The message is shown after the Try block, only when the inserts succeeded.
             Dim answer As MsgBoxResult
             answer = MsgBox("Your " & thisexercise & " sets have been saved. Will you be adding more sets for this exercise?", MsgBoxStyle.YesNo, "Workout Wizard")
             ' Yes keeps the sheet open and empty for another round of sets under the same date.
@@ -1225,6 +1228,7 @@ Partial Public Class Wide_Grip_Chins_Sheet
     Public Sub autofill()
 
         Dim rowcount As Integer = 1
+        Dim lastdate As Date
         thisexercise = "Wide-Grip Chins"
 
         TextBox1.Text = ""
@@ -1236,6 +1240,9 @@ Partial Public Class Wide_Grip_Chins_Sheet
         TextBox7b.Text = ""
         TextBox8.Text = ""
         TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
 
 
         Dim conn2 As SqlCeConnection
@@ -1244,24 +1251,28 @@ Partial Public Class Wide_Grip_Chins_Sheet
 
 
         Dim cmd2 As SqlCeCommand
-        Dim myReader2 As SqlCeDataReader
+        Dim myReader2 As SqlCeDataReader = Nothing
         Dim SelectCommand2 As String
         ' DISTINCT merges rows that match in date, set, weight and reps, such as a set saved twice
-        ' on one day. Within a date, rows sort by set_number ascending, so a zero row saved from a
-        ' blank set sorts before set 1. For example, saving only set 1 gives (1,w,r) and two
-        ' (0,0,0) rows; DISTINCT leaves (0,0,0) then (1,w,r), so row one comes back blank and set
-        ' 1 shows in row two.
+        ' on one day. Within a date, rows sort by set_number ascending. All-zero rows, saved from
+        ' blank sets, are left out so that they do not sort before set 1 and show as blank rows.
         SelectCommand2 = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        SelectCommand2 = (SelectCommand2 & "(exercise = ?)  " & "ORDER BY date DESC,set_number")
+        SelectCommand2 = (SelectCommand2 & "(exercise = ?) AND NOT (set_number = 0 AND weight = 0 AND reps = 0) " & "ORDER BY date DESC,set_number")
         cmd2 = New SqlCeCommand(SelectCommand2, conn2)
         cmd2.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NVarChar, 35))
         cmd2.Parameters("exercise").Value = thisexercise
+        Try
         myReader2 = cmd2.ExecuteReader()
 
-        ' Only the first three rows are used, and the rest are read and ignored. If the newest
-        ' date has fewer than three rows, rows from older dates fill the remaining places. For
-        ' example, today's sets 1 and 2 followed by yesterday's set 1.
+        ' Only the first three rows of the newest date are used, and the rest of that date are
+        ' read and ignored. If the newest date has fewer than three rows, the remaining places
+        ' stay empty.
         While myReader2.Read()
+            If rowcount = 1 Then
+                lastdate = CDate(myReader2("date"))
+            ElseIf CDate(myReader2("date")) <> lastdate Then
+                Exit While
+            End If
             If rowcount = 1 Then
                 SET1 = CInt(myReader2("set_number"))
                 WEIGHT1 = CInt(myReader2("weight"))
@@ -1278,12 +1289,14 @@ Partial Public Class Wide_Grip_Chins_Sheet
             End If
             rowcount = rowcount + 1
         End While
-        myReader2.Close()
-        conn2.Close()
+        Finally
+            If myReader2 IsNot Nothing Then myReader2.Close()
+            conn2.Close()
+        End Try
 
-        ' The message appears when all three set numbers are zero. The fields below are still
-        ' written either way.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message appears when no row was read. The fields below are still written either
+        ' way.
+        If rowcount = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 
