@@ -237,7 +237,7 @@ Public Class aerobicJournal_EditEntry
     ''' cmbDate.Text.
     ''' </summary>
     Private Sub cmbDate_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbDate.SelectedIndexChanged
-        If cmbDate Is Nothing Then
+        If cmbDate.SelectedIndex = -1 Then
             lvwOrder.Items.Clear()
             cmbExercise.Items.Clear()
             TextBox1a.Text = " "
@@ -342,15 +342,19 @@ Public Class aerobicJournal_EditEntry
                 ' number rather than following a 0. The save turns blanks back into 0, so zero
                 ' values survive an edit unchanged.
                 If TextBox1.Text = 0 Then TextBox1.Text = ""
+                If TextBox1.Text.IndexOf(".") >= 0 Then decimalcounter1 = 1 Else decimalcounter1 = 0
                 'Speed
                 TextBox2.Text = speed
                 If TextBox2.Text = 0 Then TextBox2.Text = ""
+                If TextBox2.Text.IndexOf(".") >= 0 Then decimalcounter2 = 1 Else decimalcounter2 = 0
                 'Minutes
                 TextBox3.Text = duration
                 If TextBox3.Text = 0 Then TextBox3.Text = ""
+                If TextBox3.Text.IndexOf(".") >= 0 Then decimalcounter3 = 1 Else decimalcounter3 = 0
                 'Miles
                 TextBox4b.Text = distance
                 If TextBox4b.Text = 0 Then TextBox4b.Text = ""
+                If TextBox4b.Text.IndexOf(".") >= 0 Then decimalcounter4 = 1 Else decimalcounter4 = 0
                 'Heart Rate
                 TextBox5.Text = hr
                 If TextBox5.Text = 0 Then TextBox5.Text = ""
@@ -1287,6 +1291,7 @@ Public Class aerobicJournal_EditEntry
 
         'textbox 1
         If decimalcounter1 = 0 AndAlso TextBox1.Focused Then
+            If TextBox1.Text = "" Then TextBox1.Text = "0"
             TextBox1.Text = TextBox1.Text & "."
             textbox1Value2 = CInt(TextBox1.Text)
             ' One decimal point is allowed per field. The counter stays 1 until this field is
@@ -1297,6 +1302,7 @@ Public Class aerobicJournal_EditEntry
 
         'textbox 2
         If decimalcounter2 = 0 AndAlso TextBox2.Focused Then
+            If TextBox2.Text = "" Then TextBox2.Text = "0"
             TextBox2.Text = TextBox2.Text & "."
             textbox2Value2 = CInt(TextBox2.Text)
             decimalcounter2 = 1
@@ -1305,6 +1311,7 @@ Public Class aerobicJournal_EditEntry
 
         'textbox 3
         If decimalcounter3 = 0 AndAlso TextBox3.Focused Then
+            If TextBox3.Text = "" Then TextBox3.Text = "0"
             TextBox3.Text = TextBox3.Text & "."
             textbox3Value2 = CInt(TextBox3.Text)
             decimalcounter3 = 1
@@ -1313,6 +1320,7 @@ Public Class aerobicJournal_EditEntry
 
         'textbox 4b
         If decimalcounter4 = 0 AndAlso TextBox4b.Focused Then
+            If TextBox4b.Text = "" Then TextBox4b.Text = "0"
             TextBox4b.Text = TextBox4b.Text & "."
             textbox4bValue2 = CInt(TextBox4b.Text)
             decimalcounter4 = 1
@@ -1371,7 +1379,6 @@ Public Class aerobicJournal_EditEntry
         Dim cnn As SqlCeConnection
 
         cnn = New SqlCeConnection("Data Source=\My Documents\pww_cardio_dbase.sdf")
-        cnn.Open()
         Dim strSQL As String
         ' Saving is a delete followed by an insert. Every row with this date and exercise name is
         ' removed, then one row is written. If the day held several rows for the exercise, they
@@ -1383,9 +1390,6 @@ Public Class aerobicJournal_EditEntry
         cmd = New SqlCeCommand(strSQL, cnn)
         cmd.Parameters.Add("@date", SqlDbType.DateTime).Value = CDate(cmbDate.Text)
         cmd.Parameters.Add("@exercise", SqlDbType.NVarChar).Value = cmbExercise.Text
-        rdr = cmd.ExecuteReader
-        rdr.Close()
-        cnn.Close()
 
         ' Hits save twice.  Using a counter to fix bug.
         savecounter = 0
@@ -1433,11 +1437,11 @@ Public Class aerobicJournal_EditEntry
             ' add data to database
             Dim cmdInsert As SqlCeCommand
             Dim cnSQLMobile As SqlCeConnection = Nothing
+            Dim trans As SqlCeTransaction = Nothing
 
             Try
 
-                ' The insert opens its own connection. The delete's connection above is already
-                ' closed at this point.
+                ' The delete and the insert run on this connection, in one transaction.
                 cnSQLMobile = New SqlCeConnection( _
                           "Data Source =\My Documents\pww_cardio_dbase.sdf")
 
@@ -1477,9 +1481,19 @@ Public Class aerobicJournal_EditEntry
                 cmdInsert.Parameters("max_hr").Value = varHeartRate
                 cmdInsert.Parameters("cals_burned").Value = varCalsBurned
                 cnSQLMobile.Open()
+                trans = cnSQLMobile.BeginTransaction()
+                cmd.Connection = cnSQLMobile
+                cmd.Transaction = trans
+                rdr = cmd.ExecuteReader
+                rdr.Close()
+                cmdInsert.Transaction = trans
                 cmdInsert.ExecuteNonQuery()
+                trans.Commit()
 
             Catch ex As SqlCeException
+                If Not trans Is Nothing Then trans.Rollback()
+                MsgBox("Your " & thisexercise & " session could not be saved. " & ex.Message, vbOKOnly, "Workout Wizard")
+                Exit Sub
 
             Finally
                 ' Insure that the connection WILL get closed.
