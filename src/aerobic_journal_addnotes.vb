@@ -192,7 +192,7 @@ Public Class aerobic_journal_addnotes
         con1.Close()
     End Sub
     Private Sub cmbDate_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDate.SelectedIndexChanged
-        If cmbDate Is Nothing Then
+        If cmbDate.SelectedIndex = -1 Then
             lvwOrder.Items.Clear()
             TextBox1.Text = " "
 
@@ -246,6 +246,9 @@ Public Class aerobic_journal_addnotes
                 con1.Open()
                 cmd.ExecuteNonQuery()
             Catch oExp As SqlCeException
+                MsgBox("Sorry, your notes could not be saved. " & oExp.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 If con1.State = ConnectionState.Open Then
                     con1.Close()
