@@ -155,7 +155,7 @@ Public Class aerobic_journal_dates
     End Sub
 
     Private Sub cmbDate_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDate.SelectedIndexChanged
-        If cmbDate Is Nothing Then
+        If cmbDate.SelectedIndex = -1 Then
             lvwOrder.Items.Clear()
             TextBox1.Text = " "
         Else
