@@ -129,7 +129,7 @@ Public Class aerobic_journal_erase_entry
 
     Private Sub cmbDate_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDate.SelectedIndexChanged
 
-        If cmbDate Is Nothing Then
+        If cmbDate.SelectedIndex = -1 Then
             lvwOrder.Items.Clear()
             TextBox1.Text = " "
         Else
@@ -186,6 +186,10 @@ Public Class aerobic_journal_erase_entry
             myRdr.Close()
             myConn.Close()
 
+            LoadDate()
+            cmbDate.Text = ""
+            lvwOrder.Items.Clear()
+            TextBox1.Text = " "
             MsgBox("The page has been deleted.", MsgBoxStyle.OkOnly, "Workout Wizard")
 
         End If
