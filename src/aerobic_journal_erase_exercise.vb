@@ -190,7 +190,7 @@ Public Class aerobic_journal_erase_exercise
     Private Sub cmbDate_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDate.SelectedIndexChanged
         'a new selected index has been selected
 
-        If cmbDate Is Nothing Then
+        If cmbDate.SelectedIndex = -1 Then
             'clear the listview control
             lvwOrder.Items.Clear()
             cmbExercise.Items.Clear()
@@ -254,8 +254,7 @@ Public Class aerobic_journal_erase_exercise
                 sqlconnection1.Open()
 
                 ' This removes every row for that exercise on that date, not one selected list
-                ' row. The date and exercise combos keep their items afterwards until they are
-                ' reloaded.
+                ' row. The list and the exercise combo are reloaded afterwards.
                 sqlstring = "DELETE FROM cardioworkout_ppc WHERE "
                 sqlstring = sqlstring & "(date = @date"
                 sqlstring = sqlstring & ") AND "
@@ -275,6 +274,8 @@ Public Class aerobic_journal_erase_exercise
 
                 'release all connections
                 sqlconnection1.Close()
+                showDate()
+                LoadExercise()
                 '//************************************************************************************************
 
                 MsgBox("The entry has been deleted.", MsgBoxStyle.OkOnly + MsgBoxStyle.DefaultButton1, "Workout Wizard")
