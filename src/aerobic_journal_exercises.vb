@@ -38,12 +38,12 @@ Public Class aerobic_journal_exercises
     End Function
 
     Private Sub LoadDate()
-        Dim connection As New SqlCeConnection("Data Source=\My Documents\pww_cardio_dbase.sdf")
+        Using connection As New SqlCeConnection("Data Source=\My Documents\pww_cardio_dbase.sdf")
         connection.Open()
 
         ' DISTINCT lists each exercise once, sorted by name, for the combo box.
         Dim command As New SqlCeCommand("SELECT DISTINCT exercise FROM cardioworkout_ppc ORDER BY exercise ASC", connection)
-        Dim dataReader As SqlCeDataReader = command.ExecuteReader
+        Using dataReader As SqlCeDataReader = command.ExecuteReader
         ' The list is cleared first so that Refresh replaces the exercises instead of appending
         ' them again.
         cmbDate.Items.Clear()
@@ -55,7 +55,9 @@ Public Class aerobic_journal_exercises
         End While
 
         dataReader.Close()
+        End Using
         connection.Close()
+        End Using
     End Sub
 
     Private Sub FormatListView()
@@ -75,7 +77,7 @@ Public Class aerobic_journal_exercises
     End Sub
 
     Private Sub showDate()
-        Dim connection As New SqlCeConnection("Data Source=\My Documents\pww_cardio_dbase.sdf")
+        Using connection As New SqlCeConnection("Data Source=\My Documents\pww_cardio_dbase.sdf")
         connection.Open()
 
         Dim i, i2, i3 As Integer
@@ -89,7 +91,7 @@ Public Class aerobic_journal_exercises
         Dim command As New SqlCeCommand(query_string, connection)
         command.Parameters.AddWithValue("@exercise", cmbDate.Text)
 
-        Dim dataReader As SqlCeDataReader = command.ExecuteReader
+        Using dataReader As SqlCeDataReader = command.ExecuteReader
         ' Rows from the previously chosen exercise are removed before the new ones are read.
         lvwOrder.Items.Clear()
 
@@ -128,7 +130,9 @@ Public Class aerobic_journal_exercises
         End While
 
         dataReader.Close()
+        End Using
         connection.Close()
+        End Using
 
     End Sub
 
