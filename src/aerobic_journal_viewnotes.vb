@@ -86,13 +86,15 @@ Public Class aerobic_journal_viewnotes
         longDate = cmbDate.Text   ' This holds the misformatted date from cmbDate
         TextBox1.Text = longDate.ToLongDateString
 
-        ' Each row overwrites TextBox2. When a date has several notes, only the last one read is
-        ' shown. When it has none, the earlier text stays.
+        ' Every note for the date is shown in TextBox2, one per line. When it has none, the box
+        ' is left empty.
+        TextBox2.Text = ""
         While dataReader.Read
 
             Dim textConverter As String
             textConverter = dataReader("words")
-            TextBox2.Text = textConverter
+            If TextBox2.Text.Length > 0 Then TextBox2.Text = TextBox2.Text + Environment.NewLine
+            TextBox2.Text = TextBox2.Text + textConverter
 
         End While
 
@@ -107,7 +109,7 @@ Public Class aerobic_journal_viewnotes
 
     Private Sub cmbDate_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbDate.SelectedIndexChanged
 
-        If cmbDate Is Nothing Then
+        If cmbDate.SelectedIndex = -1 Then
             TextBox2.Text = " "
             TextBox1.Text = " "
         Else
