@@ -178,7 +178,7 @@ Public Class journal_addnotes
     End Sub
 
     Private Sub cmbDate_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDate.SelectedIndexChanged
-        If cmbDate Is Nothing Then
+        If cmbDate.SelectedIndex = -1 Then
             lvwOrder.Items.Clear()
             TextBox1.Text = " "
         Else
@@ -236,6 +236,14 @@ Public Class journal_addnotes
             sqlCmd.Parameters("words").Value = words
             sqlCmd.Parameters("date").Value = mydate
 
+            ' Existing notes for the date are updated; a new row is inserted only when none exist.
+            Dim updCmd As SqlCeCommand = sqlCn.CreateCommand()
+            updCmd.CommandText = "Update notes Set words = ? Where date = ?"
+            updCmd.Parameters.Add(New SqlCeParameter("words", SqlDbType.NChar, 255))
+            updCmd.Parameters.Add(New SqlCeParameter("date", SqlDbType.DateTime))
+            updCmd.Parameters("words").Value = words
+            updCmd.Parameters("date").Value = mydate
+
             'Open the SqlCeConnection
             sqlCn.Open()
 
@@ -243,8 +251,11 @@ Public Class journal_addnotes
             'NonQuery refers to MS-SQL commands we don't expect to return any records
             'For example INSERT, UPDATE, DELETE
             'If we were performing a QUERY for the purposes of reading data we would use the Reader.
-            sqlCmd.ExecuteNonQuery()
+            If updCmd.ExecuteNonQuery() = 0 Then sqlCmd.ExecuteNonQuery()
         Catch ex As SqlCeException
+            MsgBox("Sorry, your notes could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+            savecounter = 0
+            Exit Sub
 
         Finally
             If sqlCn.State = System.Data.ConnectionState.Open Then
