@@ -80,6 +80,10 @@ Partial Public Class journal_dates
 
     Private Sub showDate()
 
+        ' CDate throws if the combo text is not a date, for example when it is empty.
+        longDate = CDate(cmbDate.Text)      'change  the date format to long format
+        TextBox1.Text = longDate.ToLongDateString
+
         Dim pwwConnCE As System.Data.SqlServerCe.SqlCeConnection
         Dim pwwCmdCE As System.Data.SqlServerCe.SqlCeCommand
         pwwConnCE = New System.Data.SqlServerCe.SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
@@ -102,10 +106,6 @@ Partial Public Class journal_dates
         ' relies on that same text form.
         pwwCmdCE.Parameters.AddWithValue("@date", cmbDate.Text)
         drCe = pwwCmdCE.ExecuteReader                                        'sqlce command or datareader
-
-        ' CDate throws if the combo text is not a date, for example when it is empty.
-        longDate = CDate(cmbDate.Text)      'change  the date format to long format
-        TextBox1.Text = longDate.ToLongDateString
 
         lvwOrder.Items.Clear()
 
@@ -134,7 +134,7 @@ Partial Public Class journal_dates
 
     Private Sub cmbDate_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDate.SelectedIndexChanged
 
-        If cmbDate Is Nothing Then
+        If cmbDate.SelectedIndex = -1 Then
             lvwOrder.Items.Clear()
             TextBox1.Text = " "
         Else
