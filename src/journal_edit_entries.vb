@@ -150,7 +150,7 @@ Public Class journal_edit_entries
     ''' logged on that date.
     ''' </summary>
     Private Sub cmbDate_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbDate.SelectedIndexChanged
-        If cmbDate Is Nothing Then
+        If cmbDate.SelectedIndex = -1 Then
             lvwOrder.Items.Clear()
             cmbExercise.Items.Clear()
             TextBox1a.Text = " "
@@ -202,14 +202,27 @@ Public Class journal_edit_entries
                 conn.Open()
                 Dim queryString As String
                 Dim sCtr As Integer = 1
-                ' Unlike showDate, this query keeps set_number 0 rows and has no ORDER BY. Each
-                ' row takes the next slot in the order the reader returns it, so sCtr counts rows,
-                ' not set numbers. Rows past the twelfth are read and dropped.
+                SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+                SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+                SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
+                SET4 = 0 : WEIGHT4 = 0 : REPS4 = 0
+                SET5 = 0 : WEIGHT5 = 0 : REPS5 = 0
+                SET6 = 0 : WEIGHT6 = 0 : REPS6 = 0
+                SET7 = 0 : WEIGHT7 = 0 : REPS7 = 0
+                SET8 = 0 : WEIGHT8 = 0 : REPS8 = 0
+                SET9 = 0 : WEIGHT9 = 0 : REPS9 = 0
+                SET10 = 0 : WEIGHT10 = 0 : REPS10 = 0
+                SET11 = 0 : WEIGHT11 = 0 : REPS11 = 0
+                SET12 = 0 : WEIGHT12 = 0 : REPS12 = 0
+                ' Unlike showDate, this query keeps set_number 0 rows unless weight and reps are
+                ' 0 too (a blank line). Rows come back in set_number order and each takes the
+                ' next slot, so sCtr counts rows, not set numbers. Rows past the twelfth are read
+                ' and dropped.
                 queryString = "SELECT weight,set_number,reps FROM workout_ppc WHERE "
                 queryString = queryString & "(date = ?"
                 queryString = queryString & ") AND "
                 queryString = queryString & "(exercise = ?"
-                queryString = queryString & ")"
+                queryString = queryString & ") AND NOT (set_number = 0 AND weight = 0 AND reps = 0) ORDER BY set_number"
                 SelectCommand = New System.Data.SqlServerCe.SqlCeCommand(queryString, conn)
                 SelectCommand.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("date", cmbDate.Text))
                 SelectCommand.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("exercise", cmbExercise.Text))
@@ -1636,8 +1649,8 @@ Public Class journal_edit_entries
 
                 savecounter = 1
                 Dim myStr As String = ""
-                ' Blank lines are saved as zeros: set 0, weight 0, reps 0. showDate leaves out
-                ' set_number 0 rows, and the reload code shows 0 as a blank box, so an empty line
+                ' Blank lines are saved as zeros: set 0, weight 0, reps 0. showDate and Edit Entry
+                ' leave such rows out, and the reload code shows 0 as a blank box, so an empty line
                 ' stays empty after a save and reload.
                 If TextBox1.Text = "" Then
                     TextBox1.Text = 0
@@ -1776,6 +1789,9 @@ Public Class journal_edit_entries
                     cmd3.ExecuteNonQuery()
 
                 Catch exp As System.Data.SqlServerCe.SqlCeException
+                    MsgBox("Your " & thisexercise & " sets could not be saved. " & exp.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                    savecounter = 0
+                    Exit Sub
                 Finally
                     ' The state check covers a failure raised while building the commands, before
                     ' conn.Open ran.
@@ -2044,6 +2060,9 @@ Public Class journal_edit_entries
                         cmd3.ExecuteNonQuery()
 
                     Catch exp As System.Data.SqlServerCe.SqlCeException
+                        MsgBox("Your " & thisexercise & " sets could not be saved. " & exp.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                        savecounter = 0
+                        Exit Sub
                     Finally
                         If conn.State = ConnectionState.Open Then
                             conn.Close()
@@ -2293,6 +2312,9 @@ Public Class journal_edit_entries
                     cmd3.ExecuteNonQuery()
 
                 Catch exp As System.Data.SqlServerCe.SqlCeException
+                    MsgBox("Your " & thisexercise & " sets could not be saved. " & exp.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                    savecounter = 0
+                    Exit Sub
                 Finally
                     If conn.State = ConnectionState.Open Then
                         conn.Close()
@@ -2538,18 +2560,21 @@ Public Class journal_edit_entries
                     cmd3.ExecuteNonQuery()
 
                 Catch exp As System.Data.SqlServerCe.SqlCeException
+                    MsgBox("Your " & thisexercise & " sets could not be saved. " & exp.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                    savecounter = 0
+                    Exit Sub
                 Finally
                     If conn.State = ConnectionState.Open Then
                         conn.Close()
                     End If
                 End Try
 
-                ' Both answers reset to page 0, but only OK returns to the selection panel. After
-                ' Cancel the worksheet stays in front showing sets 10 to 12. The next save then
-                ' takes the page-0 path, which deletes and rewrites sets 1 to 3 from those boxes.
+                ' OK resets to page 0 and returns to the selection panel. After Cancel the
+                ' worksheet stays in front showing sets 10 to 12, and the next save rewrites
+                ' them again as sets 10 to 12.
                 response = MsgBox("Your " & thisexercise & " sets have been updated and saved. ", MsgBoxStyle.OkCancel, "Workout Wizard")
                 If response = MsgBoxResult.Cancel Then
-                    savemoresetscounter = 0 'SAVE MORE SET
+                    savemoresetscounter = 3 'SAVE MORE SET
                 End If
  
                 If response = MsgBoxResult.Ok Then
