@@ -87,6 +87,9 @@ Partial Class journal_erase_entry
         Dim repNow As Integer
         Dim weightNow As Integer
 
+        ' The combo text must parse as a date in the current culture, or CDate throws.
+        longDate = CDate(cmbDate.Text)
+
         Dim conn As New System.Data.SqlServerCe.SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         conn.Open()
 
@@ -96,9 +99,6 @@ Partial Class journal_erase_entry
         selectCmd.Parameters.AddWithValue("@date", cmbDate.Text)
         Dim MyReader As System.Data.SqlServerCe.SqlCeDataReader = selectCmd.ExecuteReader()
         Dim item_Exc As System.Windows.Forms.ListViewItem
-
-        ' The combo text must parse as a date in the current culture, or CDate throws.
-        longDate = CDate(cmbDate.Text)
 
         TextBox1.Text = longDate.ToLongDateString()
 
@@ -127,7 +127,7 @@ Partial Class journal_erase_entry
     End Sub
 
     Private Sub cmbDate_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDate.SelectedIndexChanged
-        If cmbDate Is Nothing Then
+        If cmbDate.SelectedIndex = -1 Then
             lvwOrder.Items.Clear()
             TextBox1.Text = Chr(32)
         Else
@@ -162,6 +162,7 @@ Partial Class journal_erase_entry
                 cmd = New System.Data.SqlServerCe.SqlCeCommand(tma, conn)
                 cmd.Parameters.AddWithValue("@date", cmbDate.Text)
                 MyReader = cmd.ExecuteReader()
+                MyReader.Close()
 
                 tma = "DELETE FROM notes WHERE "
                 tma = tma & "(date = @date"
@@ -172,6 +173,7 @@ Partial Class journal_erase_entry
 
                 MyReader.Close()
                 conn.Close()
+                LoadDate()
                 MsgBox("The page has been deleted.", MsgBoxStyle.OkOnly, "Workout Wizard")
             End If
         End If
