@@ -68,6 +68,10 @@ Public Class journal_erase_exercise
     Private Sub showDate()
         Dim cmd As SqlCeCommand
         Dim cn As New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
+        ' The implicit String-to-Date conversion uses the device culture and throws if the combo
+        ' text is not a date.
+        longDate = cmbDate.Text
+        TextBox1.Text = longDate.ToLongDateString
         cn.Open()
         Dim reader As SqlCeDataReader
         Dim lvwItem As ListViewItem
@@ -85,10 +89,6 @@ Public Class journal_erase_exercise
         cmd.Parameters.AddWithValue("@date", cmbDate.Text)
         reader = cmd.ExecuteReader
 
-        ' The implicit String-to-Date conversion uses the device culture and throws if the combo
-        ' text is not a date.
-        longDate = cmbDate.Text
-        TextBox1.Text = longDate.ToLongDateString
         lvwOrder.Items.Clear()
         Do While reader.Read()
             Dim TempString As String
@@ -109,7 +109,7 @@ Public Class journal_erase_exercise
     End Sub
 
     Private Sub cmbDate_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDate.SelectedIndexChanged
-        If cmbDate Is Nothing Then
+        If cmbDate.SelectedIndex = -1 Then
             lvwOrder.Items.Clear()
             cmbExercise.Items.Clear()
             TextBox1.Text = " "
@@ -158,6 +158,8 @@ Public Class journal_erase_exercise
                 reader = cmd.ExecuteReader
                 reader.Close()
                 cn.Close()
+                showDate()
+                LoadExercise()
                 MsgBox("The entry has been deleted.", MsgBoxStyle.OkOnly, "Workout Wizard")
             End If
         End If
