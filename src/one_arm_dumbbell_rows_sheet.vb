@@ -52,7 +52,8 @@ Public Class One_Arm_Dumbbell_Rows_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Rows read back by autofill, in the order the query returns them.
+    ''' Rows read back by autofill, in the order the query returns them. autofill resets them to 0
+    ''' before reading.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1095,6 +1096,9 @@ Public Class One_Arm_Dumbbell_Rows_Sheet
                 command3.Parameters("reps").Value = exReps3
                 command3.ExecuteNonQuery()
             Catch ex As SqlCeException
+                MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
+                Exit Sub
             Finally
                 ' The connection is closed only when it reached the open state.
                 If connection.State = ConnectionState.Open Then
@@ -1204,6 +1208,7 @@ Public Class One_Arm_Dumbbell_Rows_Sheet
     ''' </summary>
     Sub autofill()
         Dim initial_row As Integer = 1
+        Dim lastdate As Date
         Dim cmd As SqlCeCommand
         Dim cnn As SqlCeConnection
         'User has just checked the lastsession checkbox.
@@ -1219,9 +1224,14 @@ Public Class One_Arm_Dumbbell_Rows_Sheet
         Me.TextBox7b.Text = ""
         Me.TextBox8.Text = ""
         Me.TextBox9.Text = ""
+        SET1 = 0 : WEIGHT1 = 0 : REPS1 = 0
+        SET2 = 0 : WEIGHT2 = 0 : REPS2 = 0
+        SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         ' has to read last three rows from table and load into form.
         cnn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         cnn.Open()
+        Dim rdr As SqlCeDataReader = Nothing
+        Try
 
         ' DISTINCT collapses rows whose date, set, weight and reps all match. For example, saving
         ' the same three sets twice on one day reads back as three rows, not six. The filter is on
@@ -1229,18 +1239,23 @@ Public Class One_Arm_Dumbbell_Rows_Sheet
         Dim sqlstring As String = "SELECT DISTINCT date,set_number,weight,reps"
         sqlstring = sqlstring & " FROM workout_ppc"
         sqlstring = sqlstring & " WHERE "
-        sqlstring = sqlstring & "(exercise = ?"
+        sqlstring = sqlstring & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sqlstring = sqlstring & ") "
-        ' Newest date first, then by set number within a date. If the latest date has only two
-        ' rows, the third slot takes the first row of the next older date.
+        ' Newest date first, then by set number within a date. The all-zero rows saved for empty
+        ' lines are left out. If the latest date has only two rows, the third slot stays empty.
         sqlstring = sqlstring & " ORDER BY date DESC,set_number"
 
         cmd = New SqlCeCommand(sqlstring, cnn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", System.Data.SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
-        Dim rdr As SqlCeDataReader = cmd.ExecuteReader()
+        rdr = cmd.ExecuteReader()
         ' Rows after the third are read but ignored.
         While rdr.Read
+            If initial_row = 1 Then
+                lastdate = CDate(rdr("date"))
+            ElseIf CDate(rdr("date")) <> lastdate Then
+                Exit While
+            End If
             If initial_row = 1 Then
                 SET1 = CInt(rdr("set_number"))
                 WEIGHT1 = CInt(rdr("weight"))
@@ -1257,12 +1272,16 @@ Public Class One_Arm_Dumbbell_Rows_Sheet
             End If
             initial_row = initial_row + 1
         End While
-        rdr.Close()
-        cnn.Close()
+        Finally
+            If Not rdr Is Nothing Then
+                rdr.Close()
+            End If
+            cnn.Close()
+        End Try
 
-        ' The message appears only when all three set numbers are 0. The boxes are still filled
-        ' afterwards, and any 0 in them is shown as empty.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message appears only when no row was read. The boxes are still filled afterwards,
+        ' and any 0 in them is shown as empty.
+        If initial_row = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
 
         End If
