@@ -4,7 +4,8 @@ Public Class SqlCeCommand
     Private ReadOnly params As New SqlCeParameterCollection
     Private cmdText As String = ""
     Private cmdType As CommandType = CommandType.Text
-    Private ReadOnly conn As SqlCeConnection
+    Private conn As SqlCeConnection
+    Private trans As SqlCeTransaction
 
     Public Sub New(ByVal commandText As String, ByVal connection As SqlCeConnection)
         cmdText = commandText
@@ -26,6 +27,24 @@ Public Class SqlCeCommand
         End Get
         Set(ByVal value As CommandType)
             cmdType = value
+        End Set
+    End Property
+
+    Public Property Connection() As SqlCeConnection
+        Get
+            Return conn
+        End Get
+        Set(ByVal value As SqlCeConnection)
+            conn = value
+        End Set
+    End Property
+
+    Public Property Transaction() As SqlCeTransaction
+        Get
+            Return trans
+        End Get
+        Set(ByVal value As SqlCeTransaction)
+            trans = value
         End Set
     End Property
 
@@ -65,6 +84,8 @@ Public Class SqlCeCommand
         If conn Is Nothing OrElse conn.State <> ConnectionState.Open Then
             Throw New InvalidOperationException("The command needs an open connection.")
         End If
-        Return SqliteBridge.Translate(cmdText, params, conn.Inner)
+        Dim sqlite As Mono.Data.Sqlite.SqliteCommand = SqliteBridge.Translate(cmdText, params, conn.Inner)
+        If trans IsNot Nothing Then sqlite.Transaction = trans.Inner
+        Return sqlite
     End Function
 End Class

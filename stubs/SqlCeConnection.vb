@@ -1,6 +1,7 @@
 ' Stand-in for SQL Server Compact (System.Data.SqlServerCe) that hands the work to SQLite
 ' through Mono.Data.Sqlite: the connection opens the file named by "Data Source".
 Public Class SqlCeConnection
+    Implements IDisposable
     Private ReadOnly connString As String
     Friend Inner As Mono.Data.Sqlite.SqliteConnection
 
@@ -39,6 +40,14 @@ Public Class SqlCeConnection
             Inner = Nothing
         End If
     End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Close()
+    End Sub
+
+    Public Function BeginTransaction() As SqlCeTransaction
+        Return New SqlCeTransaction(Inner.BeginTransaction())
+    End Function
 
     Public Function CreateCommand() As SqlCeCommand
         Return New SqlCeCommand("", Me)

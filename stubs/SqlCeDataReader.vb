@@ -2,6 +2,7 @@
 ' through Mono.Data.Sqlite: the rows are read from SQLite when the command runs, typed by their
 ' columns' declared types, so that no reader keeps the file locked.
 Public Class SqlCeDataReader
+    Implements IDisposable
     Private ReadOnly names As New List(Of String)
     Private ReadOnly rows As New List(Of Object())
     Private current As Integer = -1
@@ -28,6 +29,10 @@ Public Class SqlCeDataReader
 
     Public Sub Close()
         closed = True
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Close()
     End Sub
 
     Default Public ReadOnly Property Item(ByVal name As String) As Object
