@@ -75,6 +75,11 @@ Public Class WeightJournalTests
         Assert.Equal({"Your Hammer Curls sets have been saved. Will you be adding more sets for this exercise?"}, Messages(Sub() Click(sheet.PictureBox13)))
         Assert.Empty(Messages(Sub() Click(sheet.CheckBox1)))
         Assert.Equal("1,30,12,2,35,10,3,40,8", Texts(sheet.TextBox1, sheet.TextBox2, sheet.TextBox3, sheet.TextBox4b, sheet.TextBox5, sheet.TextBox6, sheet.TextBox7b, sheet.TextBox8, sheet.TextBox9))
+        sheet.cmbExercise.SelectedItem = "Bench Press"
+        Keypad(sheet, "1", "100", "10")
+        Messages(Sub() Click(sheet.PictureBox13))
+        Assert.Empty(Messages(Sub() Click(sheet.CheckBox1)))
+        Assert.Equal("1,100,10,,,", Texts(sheet.TextBox1, sheet.TextBox2, sheet.TextBox3, sheet.TextBox4b, sheet.TextBox5, sheet.TextBox6))
 
         Click(sheet.PictureBox15)
         sheet.newEx.Text = "Cable Curls"
@@ -94,6 +99,11 @@ Public Class WeightJournalTests
         Assert.Equal({"Your notes for " & Date.Today & " have been saved. Would you like to add another note for a different date?"}, Messages(Sub() notes.Button2.PerformClick()))
         Assert.Equal("Felt strong", CStr(Scalar(Journal, "SELECT words AS n FROM notes")).Trim())
         Assert.Equal(Date.Today, CDate(Scalar(Journal, "SELECT date AS n FROM notes")))
+        notes.Worsheetbtn.PerformClick()
+        notes.TextBox2.Text = "Felt stronger"
+        Messages(Sub() notes.Button2.PerformClick())
+        Assert.Equal("Felt stronger", CStr(Scalar(Journal, "SELECT words AS n FROM notes")).Trim())
+        Assert.Equal(1, CInt(Scalar(Journal, "SELECT COUNT(*) AS n FROM notes")))
     End Sub
 
     <Fact>
@@ -133,6 +143,9 @@ Public Class WeightJournalTests
         Assert.Equal("1,150,8", Texts(edit.TextBox1, edit.TextBox2, edit.TextBox3))
         edit.TextBox2.Text = "160" : edit.TextBox3.Text = "9"
         Assert.Equal({"Your Squats sets have been updated and saved. Will you be editing more sets for this exercise?"}, Messages(Sub() Click(edit.PictureBox13)))
+        Click(edit.PictureBox15)
+        Messages(Sub() edit.Button2.PerformClick())
+        Assert.Equal("1,160,9", Texts(edit.TextBox1, edit.TextBox2, edit.TextBox3))
         dates.Button1.PerformClick()
         dates.cmbDate.SelectedIndex = 0
         Assert.Equal("Bench Press,1,100,10;Squats,1,160,9", Rows(dates.lvwOrder))
@@ -180,6 +193,26 @@ Public Class WeightJournalTests
         Assert.Equal({"Please select the exercise that you wish to edit."}, Messages(Sub() edit.Button2.PerformClick()))
         Assert.Equal({"Please select the exercise that you wish to delete."}, Messages(Sub() eraseEntry.Button2.PerformClick()))
         Assert.Equal(3, CInt(Scalar(Journal, "SELECT COUNT(*) AS n FROM workout_ppc")))
+    End Sub
+
+    <Fact>
+    Public Sub Edit_Entry_shows_only_the_chosen_exercise_sets_on_later_pages()
+        Dim pick As WeightJournalPick = WeightJournal()
+        SaveToday(pick, {"Squats", "150", "8"})
+        For n As Integer = 1 To 4
+            Run(Journal, "INSERT INTO workout_ppc (user_name, date, exercise, set_number, weight, reps) VALUES (?, ?, ?, ?, ?, ?)", "xxx", Date.Today, "Bench Press", n, 100, 10)
+        Next
+        Click(pick.PictureBox2)
+        formTracker.frmwts.Button6.PerformClick()
+        Dim edit As journal_edit_entries = formTracker.frmjournal_edit_entries
+        edit.cmbDate.SelectedIndex = 0
+        Choose(edit.cmbExercise, "Bench Press")
+        Messages(Sub() edit.Button2.PerformClick())
+        Click(edit.PictureBox15)
+        Choose(edit.cmbExercise, "Squats")
+        Messages(Sub() edit.Button2.PerformClick())
+        Messages(Sub() Click(edit.PictureBox13))
+        Assert.Equal(",,", Texts(edit.TextBox1, edit.TextBox2, edit.TextBox3))
     End Sub
 
     <Fact>
