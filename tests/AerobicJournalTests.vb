@@ -17,8 +17,17 @@ Public Class AerobicJournalTests
         Assert.Equal(Date.Today, CDate(Scalar(Cardio, "SELECT date AS n FROM cardioworkout_ppc WHERE exercise = 'Treadmill'")))
         Assert.Equal(6.25D, CDec(Scalar(Cardio, "SELECT speed AS n FROM cardioworkout_ppc WHERE exercise = 'Treadmill'")))
 
+        Keys(sheet, sheet.TextBox1, "4.5")
+        Click(sheet.PictureBox15)
+        sheet.cmbExercise.SelectedItem = "Cycling"
+        Keys(sheet, sheet.TextBox1, "1.5")
+        Assert.Equal("1.5", sheet.TextBox1.Text)
+        sheet.cmbExercise.SelectedItem = "Treadmill"
         Click(sheet.CheckBox1) ' Last Session
         Assert.Equal({"3.5", "6.25", "30", "2.75", "140", "300"}, {sheet.TextBox1.Text, sheet.TextBox2.Text, sheet.TextBox3.Text, sheet.TextBox4b.Text, sheet.TextBox5.Text, sheet.TextBox6.Text})
+        Keys(sheet, sheet.TextBox4b, ".5") ' the filled 2.75 keeps its one point
+        Messages(Sub() Click(sheet.PictureBox13))
+        Assert.Equal({3.5D, 2.755D}, {CDec(Scalar(Cardio, "SELECT MIN(level) AS n FROM cardioworkout_ppc")), CDec(Scalar(Cardio, "SELECT MAX(distance) AS n FROM cardioworkout_ppc"))})
 
         sheet.newEx.Text = "Rowing"
         Messages(Sub() sheet.Button1.PerformClick())
@@ -70,6 +79,11 @@ Public Class AerobicJournalTests
         Assert.Equal("2.5", edit.TextBox1.Text)
         Click(edit.PictureBox12)
         Keys(edit, edit.TextBox1, "7.5")
+        Keys(edit, edit.TextBox2, ".5") ' the loaded 6.25 keeps its one point
+        edit.TextBox3.Focus()
+        Click(edit.PictureBox12)
+        Keys(edit, edit.TextBox3, ".5")
+        Assert.Equal({"6.255", "0.5"}, {edit.TextBox2.Text, edit.TextBox3.Text})
         Messages(Sub() Click(edit.PictureBox13))
         Assert.Equal(7.5D, CDec(Scalar(Cardio, "SELECT level AS n FROM cardioworkout_ppc WHERE exercise = 'Treadmill' AND cals_burned = 200")))
 
@@ -85,6 +99,9 @@ Public Class AerobicJournalTests
         page.cmbDate.SelectedIndex = 1
         Messages(Sub() page.Button2.PerformClick())
         Assert.Equal(1, CInt(Scalar(Cardio, "SELECT COUNT(*) AS n FROM cardioworkout_ppc")))
+        Assert.Equal({Date.Today}, page.cmbDate.Items.Cast(Of String).Select(Function(d) CDate(d)))
+        Assert.Equal("", page.cmbDate.Text)
+        Assert.Empty(page.lvwOrder.Items)
         Assert.Equal(1, CInt(Scalar(Cardio, "SELECT COUNT(*) AS n FROM aerobic_notes")))
         Assert.Equal("Weights", Scalar("pww_dbase.sdf", "SELECT words AS n FROM notes"))
     End Sub
