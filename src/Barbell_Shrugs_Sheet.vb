@@ -881,47 +881,47 @@ Public Class Barbell_Shrugs_Sheet
 
 
     Private Sub PictureBox11_Clicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox11.Click
-        Dim newxif As Integer = 0 'used to throttle down the picture box presses processed.
+        Dim focusMoved As Integer = 0 'used to throttle down the picture box presses processed.
 
-        ' Without newxif, focusing TextBox2 would make the next check true as well, and the chain
+        ' Without focusMoved, focusing TextBox2 would make the next check true as well, and the chain
         ' would run through every box. Starting from TextBox1 it would end back on TextBox1. The
         ' order goes row by row through set, weight and reps, and TextBox9 wraps to TextBox1. If
         ' no grid box has focus, nothing moves.
-        If TextBox1.Focused And newxif = 0 Then
+        If TextBox1.Focused And focusMoved = 0 Then
             TextBox2.Focus()
-            newxif = 1
+            focusMoved = 1
         End If
-        If TextBox2.Focused And newxif = 0 Then
+        If TextBox2.Focused And focusMoved = 0 Then
             TextBox3.Focus()
-            newxif = 1
+            focusMoved = 1
         End If
-        If TextBox3.Focused And newxif = 0 Then
+        If TextBox3.Focused And focusMoved = 0 Then
             TextBox4b.Focus()
-            newxif = 1
+            focusMoved = 1
         End If
-        If TextBox4b.Focused And newxif = 0 Then
+        If TextBox4b.Focused And focusMoved = 0 Then
             TextBox5.Focus()
-            newxif = 1
+            focusMoved = 1
         End If
-        If TextBox5.Focused And newxif = 0 Then
+        If TextBox5.Focused And focusMoved = 0 Then
             TextBox6.Focus()
-            newxif = 1
+            focusMoved = 1
         End If
-        If TextBox6.Focused And newxif = 0 Then
+        If TextBox6.Focused And focusMoved = 0 Then
             TextBox7b.Focus()
-            newxif = 1
+            focusMoved = 1
         End If
-        If TextBox7b.Focused And newxif = 0 Then
+        If TextBox7b.Focused And focusMoved = 0 Then
             TextBox8.Focus()
-            newxif = 1
+            focusMoved = 1
         End If
-        If TextBox8.Focused And newxif = 0 Then
+        If TextBox8.Focused And focusMoved = 0 Then
             TextBox9.Focus()
-            newxif = 1
+            focusMoved = 1
         End If
-        If TextBox9.Focused And newxif = 0 Then
+        If TextBox9.Focused And focusMoved = 0 Then
             TextBox1.Focus()
-            newxif = 1
+            focusMoved = 1
         End If
 
     End Sub
@@ -1218,32 +1218,32 @@ Public Class Barbell_Shrugs_Sheet
         ' The single ? marker binds by position to this parameter.
         cmmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmmd.Parameters("exercise").Value = thisexercise
-        Dim dtarzr As SqlCeDataReader = cmmd.ExecuteReader
+        Dim reader As SqlCeDataReader = cmmd.ExecuteReader
         ' setcounter picks the grid row for each result. Rows after the third are read but not
         ' used, and a row of an earlier date ends the loop.
         Dim lastDate As Date
-        Do While dtarzr.Read
-            If setcounter > 1 AndAlso CType(dtarzr("date"), Date) <> lastDate Then Exit Do
+        Do While reader.Read
+            If setcounter > 1 AndAlso CType(reader("date"), Date) <> lastDate Then Exit Do
             If setcounter = 1 Then
-                lastDate = CType(dtarzr("date"), Date)
-                SET1 = CType(dtarzr("set_number"), Integer)
-                WEIGHT1 = CType(dtarzr("weight"), Integer)
-                REPS1 = CType(dtarzr("reps"), Integer)
+                lastDate = CType(reader("date"), Date)
+                SET1 = CType(reader("set_number"), Integer)
+                WEIGHT1 = CType(reader("weight"), Integer)
+                REPS1 = CType(reader("reps"), Integer)
 
             ElseIf setcounter = 2 Then
-                SET2 = CType(dtarzr("set_number"), Integer)
-                WEIGHT2 = CType(dtarzr("weight"), Integer)
-                REPS2 = CType(dtarzr("reps"), Integer)
+                SET2 = CType(reader("set_number"), Integer)
+                WEIGHT2 = CType(reader("weight"), Integer)
+                REPS2 = CType(reader("reps"), Integer)
 
             ElseIf setcounter = 3 Then
-                SET3 = CType(dtarzr("set_number"), Integer)
-                WEIGHT3 = CType(dtarzr("weight"), Integer)
-                REPS3 = CType(dtarzr("reps"), Integer)
+                SET3 = CType(reader("set_number"), Integer)
+                WEIGHT3 = CType(reader("weight"), Integer)
+                REPS3 = CType(reader("reps"), Integer)
             End If
             setcounter = setcounter + 1
 
         Loop
-        dtarzr.Close()
+        reader.Close()
         connx.Close()
 
         ' No row read is taken as no history. The boxes stay blank below.

@@ -796,42 +796,42 @@ Partial Public Class Hack_Squats_Sheet
         ' The flag allows one focus move per tap. Without it, each later If would see the box just
         ' focused and keep moving on to the end. The order runs row by row and wraps from TextBox9
         ' back to TextBox1.
-        Dim shitstwo As Integer = 0
-        If TextBox1.Focused = True And shitstwo = 0 Then
+        Dim focusMoved As Integer = 0
+        If TextBox1.Focused = True And focusMoved = 0 Then
             TextBox2.Focus()
-            shitstwo = 1
+            focusMoved = 1
         End If
-        If TextBox2.Focused = True And shitstwo = 0 Then
+        If TextBox2.Focused = True And focusMoved = 0 Then
             TextBox3.Focus()
-            shitstwo = 1
+            focusMoved = 1
         End If
-        If TextBox3.Focused = True And shitstwo = 0 Then
+        If TextBox3.Focused = True And focusMoved = 0 Then
             TextBox4b.Focus()
-            shitstwo = 1
+            focusMoved = 1
         End If
-        If TextBox4b.Focused = True And shitstwo = 0 Then
+        If TextBox4b.Focused = True And focusMoved = 0 Then
             TextBox5.Focus()
-            shitstwo = 1
+            focusMoved = 1
         End If
-        If TextBox5.Focused = True And shitstwo = 0 Then
+        If TextBox5.Focused = True And focusMoved = 0 Then
             TextBox6.Focus()
-            shitstwo = 1
+            focusMoved = 1
         End If
-        If TextBox6.Focused = True And shitstwo = 0 Then
+        If TextBox6.Focused = True And focusMoved = 0 Then
             TextBox7b.Focus()
-            shitstwo = 1
+            focusMoved = 1
         End If
-        If TextBox7b.Focused = True And shitstwo = 0 Then
+        If TextBox7b.Focused = True And focusMoved = 0 Then
             TextBox8.Focus()
-            shitstwo = 1
+            focusMoved = 1
         End If
-        If TextBox8.Focused = True And shitstwo = 0 Then
+        If TextBox8.Focused = True And focusMoved = 0 Then
             TextBox9.Focus()
-            shitstwo = 1
+            focusMoved = 1
         End If
-        If TextBox9.Focused = True And shitstwo = 0 Then
+        If TextBox9.Focused = True And focusMoved = 0 Then
             TextBox1.Focus()
-            shitstwo = 1
+            focusMoved = 1
         End If
     End Sub
 

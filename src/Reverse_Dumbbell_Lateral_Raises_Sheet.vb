@@ -878,53 +878,53 @@ Public Class Reverse_Dumbbell_Lateral_Raises_Sheet
     ''' 3. From the last reps field it wraps to the first. If no field has focus, nothing moves.
     ''' </summary>
     Private Sub PictureBox11_Clicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox11.Click
-        Dim voodoo As Integer = 0
+        Dim focusMoved As Integer = 0
 
-        ' voodoo allows only one move per click. Focus() takes effect at once, so without it each
+        ' focusMoved allows only one move per click. Focus() takes effect at once, so without it each
         ' following If would see the newly focused field as Focused and move focus again.
-        If TextBox1.Focused And voodoo = 0 Then
+        If TextBox1.Focused And focusMoved = 0 Then
             TextBox2.Focus()
-            voodoo = 1
+            focusMoved = 1
         End If
 
-        If TextBox2.Focused And voodoo = 0 Then
+        If TextBox2.Focused And focusMoved = 0 Then
             TextBox3.Focus()
-            voodoo = 1
+            focusMoved = 1
         End If
 
-        If TextBox3.Focused And voodoo = 0 Then
+        If TextBox3.Focused And focusMoved = 0 Then
             TextBox4b.Focus()
-            voodoo = 1
+            focusMoved = 1
         End If
 
-        If TextBox4b.Focused And voodoo = 0 Then
+        If TextBox4b.Focused And focusMoved = 0 Then
             TextBox5.Focus()
-            voodoo = 1
+            focusMoved = 1
         End If
 
-        If TextBox5.Focused And voodoo = 0 Then
+        If TextBox5.Focused And focusMoved = 0 Then
             TextBox6.Focus()
-            voodoo = 1
+            focusMoved = 1
         End If
 
-        If TextBox6.Focused And voodoo = 0 Then
+        If TextBox6.Focused And focusMoved = 0 Then
             TextBox7b.Focus()
-            voodoo = 1
+            focusMoved = 1
         End If
 
-        If TextBox7b.Focused And voodoo = 0 Then
+        If TextBox7b.Focused And focusMoved = 0 Then
             TextBox8.Focus()
-            voodoo = 1
+            focusMoved = 1
         End If
 
-        If TextBox8.Focused And voodoo = 0 Then
+        If TextBox8.Focused And focusMoved = 0 Then
             TextBox9.Focus()
-            voodoo = 1
+            focusMoved = 1
         End If
 
-        If TextBox9.Focused And voodoo = 0 Then
+        If TextBox9.Focused And focusMoved = 0 Then
             TextBox1.Focus()
-            voodoo = 1
+            focusMoved = 1
         End If
     End Sub
 
