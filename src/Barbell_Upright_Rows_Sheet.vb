@@ -1126,7 +1126,7 @@ Partial Public Class Barbell_Upright_Rows_Sheet
             workout_date = DateTime.Today
             ''read result from message box to navigate user from excercise save to add existing or new excercise, 
             ''or no more workout on quit
-            Dim usefulsavevariable As MsgBoxResult
+            Dim result As MsgBoxResult
 
             Dim date1 As DateTime = workout_date
             user_name = "xxx"
@@ -1215,9 +1215,9 @@ Partial Public Class Barbell_Upright_Rows_Sheet
 
             ' The message box is modal, so the handler waits here for Yes or No before clearing
             ' the boxes.
-            usefulsavevariable = MsgBox("Your " & thisexercise & " sets have been saved. Will you be adding more sets for this exercise?", MsgBoxStyle.YesNo, "Workout Wizard")
+            result = MsgBox("Your " & thisexercise & " sets have been saved. Will you be adding more sets for this exercise?", MsgBoxStyle.YesNo, "Workout Wizard")
 
-            If usefulsavevariable = MsgBoxResult.Yes Then
+            If result = MsgBoxResult.Yes Then
                 'return back to entering sets for this session of the query in set form
                 TextBox1.Text = ""
                 textbox1Value = 0
@@ -1246,7 +1246,7 @@ Partial Public Class Barbell_Upright_Rows_Sheet
 
             ' The No answer clears the boxes the same way as Yes, but then hides the sheet instead
             ' of refocusing TextBox1.
-            If usefulsavevariable = MsgBoxResult.No Then
+            If result = MsgBoxResult.No Then
                 'return to selecting next exercise type (excercise type picker)
                 TextBox1.Text = ""
                 textbox1Value = 0
@@ -1331,7 +1331,7 @@ Partial Public Class Barbell_Upright_Rows_Sheet
         Dim rdr As SqlCeDataReader
         ' Rows beyond the third still increment this counter but match no branch, so they change
         ' nothing.
-        Dim focuscuratorCount As Integer = 1 'set the initial state of the counter to keep track of number of sets being written out
+        Dim setcounter As Integer = 1 'set the initial state of the counter to keep track of number of sets being written out
 
         ' Filters the recall query; it must stay identical to the name used by the save.
         thisexercise = "Barbell Upright Rows"
@@ -1372,29 +1372,29 @@ Partial Public Class Barbell_Upright_Rows_Sheet
         Dim lastDate As Date
 
         While rdr.Read()
-            If focuscuratorCount > 1 AndAlso CDate(rdr("date")) <> lastDate Then Exit While
-            If focuscuratorCount = 1 Then
+            If setcounter > 1 AndAlso CDate(rdr("date")) <> lastDate Then Exit While
+            If setcounter = 1 Then
                 lastDate = CDate(rdr("date"))
                 SET1 = rdr("set_number")
                 WEIGHT1 = rdr("weight")
                 REPS1 = rdr("reps")
-            ElseIf focuscuratorCount = 2 Then
+            ElseIf setcounter = 2 Then
                 SET2 = rdr("set_number")
                 WEIGHT2 = rdr("weight")
                 REPS2 = rdr("reps")
-            ElseIf focuscuratorCount = 3 Then
+            ElseIf setcounter = 3 Then
                 SET3 = rdr("set_number")
                 WEIGHT3 = rdr("weight")
                 REPS3 = rdr("reps")
             End If
             ' Every row read moves the counter on, so the order of the query decides which row
             ' fills which set.
-            focuscuratorCount = focuscuratorCount + 1
+            setcounter = setcounter + 1
         End While
         rdr.Close()
         con.Close()
         ' The message shows only when no row was read, and the boxes then stay blank.
-        If focuscuratorCount = 1 Then
+        If setcounter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", _
             MsgBoxStyle.OkOnly, "Workout Wizard")
 

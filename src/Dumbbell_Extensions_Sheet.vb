@@ -1180,7 +1180,7 @@ Public Class Dumbbell_Extensions_Sheet
             ' recall query then cannot tell those saves apart by date.
             workout_date = Date.Today
 
-            Dim respnose_n As MsgBoxResult
+            Dim response As MsgBoxResult
             Dim mycon As SqlCeConnection
             Dim wktoday As Date = workout_date
 
@@ -1265,8 +1265,8 @@ Public Class Dumbbell_Extensions_Sheet
             ' Both answers clear the boxes and the recall check box. Yes keeps the form for
             ' another round. No hides the form rather than closing it, so the field values here
             ' survive if it is shown again.
-            respnose_n = MsgBox("Your " & thisexercise & " sets have been saved. Will you be adding more sets for this exercise?", MsgBoxStyle.YesNo, "Workout Wizard")
-            If respnose_n = MsgBoxResult.Yes Then
+            response = MsgBox("Your " & thisexercise & " sets have been saved. Will you be adding more sets for this exercise?", MsgBoxStyle.YesNo, "Workout Wizard")
+            If response = MsgBoxResult.Yes Then
                 TextBox1.Text = ""
                 textbox1Value = 0
                 TextBox2.Text = ""
@@ -1291,7 +1291,7 @@ Public Class Dumbbell_Extensions_Sheet
                 CheckBox1.CheckState = CheckState.Unchecked
                 TextBox1.Focus()
             End If
-            If respnose_n = MsgBoxResult.No Then
+            If response = MsgBoxResult.No Then
                 TextBox1.Text = ""
                 textbox1Value = 0
                 TextBox2.Text = ""

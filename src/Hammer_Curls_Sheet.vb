@@ -1084,7 +1084,7 @@ Public Class Hammer_Curls_Sheet
             ' Date.Today has no time part, so every save made on one day carries the same date.
             ' Autofill sorts on this column, so all saves from one day count as one session.
             workout_date = Date.Today
-            Dim strCmdText As MsgBoxResult
+            Dim response As MsgBoxResult
             user_name = "xxx"
             thisexercise = "Hammer Curls"
             Dim sqlConn As SqlServerCe.SqlCeConnection = Nothing
@@ -1188,8 +1188,8 @@ Public Class Hammer_Curls_Sheet
 
             ' Yes keeps the sheet open for another round of sets; No clears it and hides the form.
             ' Either way the boxes are emptied and Last Session is unticked.
-            strCmdText = MsgBox("Your " & thisexercise & " sets have been saved. Will you be adding more sets for this exercise?", MsgBoxStyle.YesNo, "Workout Wizard")
-            If strCmdText = vbYes Then
+            response = MsgBox("Your " & thisexercise & " sets have been saved. Will you be adding more sets for this exercise?", MsgBoxStyle.YesNo, "Workout Wizard")
+            If response = vbYes Then
                 TextBox1.Text = ""
                 textbox1Value = 0
                 TextBox2.Text = ""
@@ -1215,7 +1215,7 @@ Public Class Hammer_Curls_Sheet
                 TextBox1.Focus()
 
             End If
-            If strCmdText = vbNo Then
+            If response = vbNo Then
                 TextBox1.Text = ""
                 textbox1Value = 0
                 TextBox2.Text = ""

@@ -1061,74 +1061,74 @@ Partial Public Class Incline_Dumbbell_Bench_Press_Sheet
             ' This text must match the text autofill filters on, and it must fit the 35-character
             ' exercise column.
             thisexercise = "Incline Dumbbell Bench Press"
-            Dim two As SqlCeConnection = Nothing
+            Dim conn As SqlCeConnection = Nothing
             Try
-                two = New SqlCeConnection("Data Source =\My Documents\pww_dbase.sdf")
+                conn = New SqlCeConnection("Data Source =\My Documents\pww_dbase.sdf")
 
                 'Create a command object
-                Dim one As SqlCeCommand = two.CreateCommand()
-                Dim thr As SqlCeCommand = two.CreateCommand()
-                Dim fou As SqlCeCommand = two.CreateCommand()
+                Dim cmd1 As SqlCeCommand = conn.CreateCommand()
+                Dim cmd2 As SqlCeCommand = conn.CreateCommand()
+                Dim cmd3 As SqlCeCommand = conn.CreateCommand()
 
 
                 'Use a parameterized query to prevent SQL injection attacks
-                one.CommandText = "Insert Into workout_ppc(user_name,date,exercise,set_number,weight,reps) Values (?,?,?,?,?,?)"
+                cmd1.CommandText = "Insert Into workout_ppc(user_name,date,exercise,set_number,weight,reps) Values (?,?,?,?,?,?)"
                 ' The ? markers are positional, so the parameters must be added in the same order
                 ' as the column list. The names are used only for the Item lookups below. The
                 ' sizes 30 and 35 match the nchar(30) and nchar(35) columns.
-                one.Parameters.Add(New SqlCeParameter("user_name", SqlDbType.NChar, 30))
-                one.Parameters.Add(New SqlCeParameter("date", SqlDbType.DateTime))
-                one.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
-                one.Parameters.Add(New SqlCeParameter("set_number", SqlDbType.Int))
-                one.Parameters.Add(New SqlCeParameter("weight", SqlDbType.Int))
-                one.Parameters.Add(New SqlCeParameter("reps", SqlDbType.Int))
+                cmd1.Parameters.Add(New SqlCeParameter("user_name", SqlDbType.NChar, 30))
+                cmd1.Parameters.Add(New SqlCeParameter("date", SqlDbType.DateTime))
+                cmd1.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
+                cmd1.Parameters.Add(New SqlCeParameter("set_number", SqlDbType.Int))
+                cmd1.Parameters.Add(New SqlCeParameter("weight", SqlDbType.Int))
+                cmd1.Parameters.Add(New SqlCeParameter("reps", SqlDbType.Int))
 
-                one.Parameters.Item("user_name").Value = user_name
-                one.Parameters.Item("date").Value = workout_date
-                one.Parameters.Item("exercise").Value = thisexercise
-                one.Parameters.Item("set_number").Value = exSet1
-                one.Parameters.Item("weight").Value = exWeight1
-                one.Parameters.Item("reps").Value = exReps1
+                cmd1.Parameters.Item("user_name").Value = user_name
+                cmd1.Parameters.Item("date").Value = workout_date
+                cmd1.Parameters.Item("exercise").Value = thisexercise
+                cmd1.Parameters.Item("set_number").Value = exSet1
+                cmd1.Parameters.Item("weight").Value = exWeight1
+                cmd1.Parameters.Item("reps").Value = exReps1
 
                 ' The connection is opened once, after the first command is built, and all three
                 ' inserts then run on it in turn.
-                two.Open()
+                conn.Open()
                 ' The three inserts are separate statements with no transaction around them. Rows
                 ' written before a failing insert stay in the table.
-                one.ExecuteNonQuery()
+                cmd1.ExecuteNonQuery()
 
-                thr.CommandText = "Insert Into workout_ppc(user_name,date,exercise,set_number,weight,reps) Values (?,?,?,?,?,?)"
-                thr.Parameters.Add(New SqlCeParameter("user_name", SqlDbType.NChar, 30))
-                thr.Parameters.Add(New SqlCeParameter("date", SqlDbType.DateTime))
-                thr.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
-                thr.Parameters.Add(New SqlCeParameter("set_number", SqlDbType.Int))
-                thr.Parameters.Add(New SqlCeParameter("weight", SqlDbType.Int))
-                thr.Parameters.Add(New SqlCeParameter("reps", SqlDbType.Int))
+                cmd2.CommandText = "Insert Into workout_ppc(user_name,date,exercise,set_number,weight,reps) Values (?,?,?,?,?,?)"
+                cmd2.Parameters.Add(New SqlCeParameter("user_name", SqlDbType.NChar, 30))
+                cmd2.Parameters.Add(New SqlCeParameter("date", SqlDbType.DateTime))
+                cmd2.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
+                cmd2.Parameters.Add(New SqlCeParameter("set_number", SqlDbType.Int))
+                cmd2.Parameters.Add(New SqlCeParameter("weight", SqlDbType.Int))
+                cmd2.Parameters.Add(New SqlCeParameter("reps", SqlDbType.Int))
 
-                thr.Parameters.Item("user_name").Value = user_name
-                thr.Parameters.Item("date").Value = workout_date
-                thr.Parameters.Item("exercise").Value = thisexercise
-                thr.Parameters.Item("set_number").Value = exSet2
-                thr.Parameters.Item("weight").Value = exWeight2
-                thr.Parameters.Item("reps").Value = exReps2
+                cmd2.Parameters.Item("user_name").Value = user_name
+                cmd2.Parameters.Item("date").Value = workout_date
+                cmd2.Parameters.Item("exercise").Value = thisexercise
+                cmd2.Parameters.Item("set_number").Value = exSet2
+                cmd2.Parameters.Item("weight").Value = exWeight2
+                cmd2.Parameters.Item("reps").Value = exReps2
 
-                thr.ExecuteNonQuery()
+                cmd2.ExecuteNonQuery()
 
-                fou.CommandText = "Insert Into workout_ppc(user_name,date,exercise,set_number,weight,reps) Values (?,?,?,?,?,?)"
-                fou.Parameters.Add(New SqlCeParameter("user_name", SqlDbType.NChar, 30))
-                fou.Parameters.Add(New SqlCeParameter("date", SqlDbType.DateTime))
-                fou.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
-                fou.Parameters.Add(New SqlCeParameter("set_number", SqlDbType.Int))
-                fou.Parameters.Add(New SqlCeParameter("weight", SqlDbType.Int))
-                fou.Parameters.Add(New SqlCeParameter("reps", SqlDbType.Int))
+                cmd3.CommandText = "Insert Into workout_ppc(user_name,date,exercise,set_number,weight,reps) Values (?,?,?,?,?,?)"
+                cmd3.Parameters.Add(New SqlCeParameter("user_name", SqlDbType.NChar, 30))
+                cmd3.Parameters.Add(New SqlCeParameter("date", SqlDbType.DateTime))
+                cmd3.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
+                cmd3.Parameters.Add(New SqlCeParameter("set_number", SqlDbType.Int))
+                cmd3.Parameters.Add(New SqlCeParameter("weight", SqlDbType.Int))
+                cmd3.Parameters.Add(New SqlCeParameter("reps", SqlDbType.Int))
 
-                fou.Parameters.Item("user_name").Value = user_name
-                fou.Parameters.Item("date").Value = workout_date
-                fou.Parameters.Item("exercise").Value = thisexercise
-                fou.Parameters.Item("set_number").Value = exSet3
-                fou.Parameters.Item("weight").Value = exWeight3
-                fou.Parameters.Item("reps").Value = exReps3
-                fou.ExecuteNonQuery()
+                cmd3.Parameters.Item("user_name").Value = user_name
+                cmd3.Parameters.Item("date").Value = workout_date
+                cmd3.Parameters.Item("exercise").Value = thisexercise
+                cmd3.Parameters.Item("set_number").Value = exSet3
+                cmd3.Parameters.Item("weight").Value = exWeight3
+                cmd3.Parameters.Item("reps").Value = exReps3
+                cmd3.ExecuteNonQuery()
 
 
             Catch ex As SqlCeException
@@ -1137,8 +1137,8 @@ Partial Public Class Incline_Dumbbell_Bench_Press_Sheet
                 Exit Sub
             Finally
                 ' Closes the connection whether or not the inserts succeeded.
-                If two.State = ConnectionState.Open Then
-                    two.Close()
+                If conn.State = ConnectionState.Open Then
+                    conn.Close()
                 End If
             End Try
             Dim end_session As MsgBoxResult

@@ -1138,7 +1138,7 @@ Public Class Reverse_Crunches_Sheet
     ''' </summary>
     Public Sub autofill()
         Dim x As Integer
-        Dim madeit As String
+        Dim sql As String
         Dim cmd As SqlCeCommand
         Dim conn As SqlCeConnection
         Dim reader As SqlCeDataReader
@@ -1163,13 +1163,13 @@ Public Class Reverse_Crunches_Sheet
         conn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         conn.Open()
         ' Get row from workout table
-        madeit = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        madeit = madeit + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        madeit += ")  ORDER BY date DESC,set_number"
+        sql = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sql = sql + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        sql += ")  ORDER BY date DESC,set_number"
         ' DISTINCT drops identical rows, so a set saved twice with the same values on one day is
         ' listed once. Two saves in one day, each with sets 1, 2 and 3 but different weights, give
         ' six rows ordered 1, 1, 2, 2, 3, 3; the boxes get both set-1 rows and one set-2 row.
-        cmd = New SqlCeCommand(madeit, conn)
+        cmd = New SqlCeCommand(sql, conn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
         reader = cmd.ExecuteReader()

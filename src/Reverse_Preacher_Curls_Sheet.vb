@@ -1027,77 +1027,77 @@ Public Class Reverse_Preacher_Curls_Sheet
             Try
                 cnSdfDataSource = New SqlCeConnection("Data Source =\My Documents\pww_dbase.sdf")
 
-                Dim cmdInsertNewEmployee As SqlCeCommand = cnSdfDataSource.CreateCommand
-                Dim cmdInsertNewEmployee2 As SqlCeCommand = cnSdfDataSource.CreateCommand
-                Dim cmdInsertNewEmployee3 As SqlCeCommand = cnSdfDataSource.CreateCommand
+                Dim insertCmd1 As SqlCeCommand = cnSdfDataSource.CreateCommand
+                Dim insertCmd2 As SqlCeCommand = cnSdfDataSource.CreateCommand
+                Dim insertCmd3 As SqlCeCommand = cnSdfDataSource.CreateCommand
 
                 ' The ? placeholders are bound by position, so the Add calls below must stay in
                 ' the same order as the column list; the names only serve to set the values.
-                cmdInsertNewEmployee.CommandText = _
+                insertCmd1.CommandText = _
                 "Insert Into workout_ppc(user_name,date,exercise,set_number,weight,reps) Values (?,?,?,?,?,?)"
                 ' Declare the parameters to be used in the query.
-                cmdInsertNewEmployee.Parameters.Add(New SqlCeParameter("user_name", SqlDbType.NChar, 30))
-                cmdInsertNewEmployee.Parameters.Add(New SqlCeParameter("date", SqlDbType.DateTime))
-                cmdInsertNewEmployee.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
-                cmdInsertNewEmployee.Parameters.Add(New SqlCeParameter("set_number", SqlDbType.Int))
-                cmdInsertNewEmployee.Parameters.Add(New SqlCeParameter("weight", SqlDbType.Int))
-                cmdInsertNewEmployee.Parameters.Add(New SqlCeParameter("reps", SqlDbType.Int))
+                insertCmd1.Parameters.Add(New SqlCeParameter("user_name", SqlDbType.NChar, 30))
+                insertCmd1.Parameters.Add(New SqlCeParameter("date", SqlDbType.DateTime))
+                insertCmd1.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
+                insertCmd1.Parameters.Add(New SqlCeParameter("set_number", SqlDbType.Int))
+                insertCmd1.Parameters.Add(New SqlCeParameter("weight", SqlDbType.Int))
+                insertCmd1.Parameters.Add(New SqlCeParameter("reps", SqlDbType.Int))
 
-                cmdInsertNewEmployee.Parameters("user_name").Value = user_name
-                cmdInsertNewEmployee.Parameters("date").Value = workout_date
+                insertCmd1.Parameters("user_name").Value = user_name
+                insertCmd1.Parameters("date").Value = workout_date
                 ' The exercise name must equal the one autofill filters on, since the lookup
                 ' matches it by equality. "Reverse Preacher Curls" is 22 characters, within the 35
                 ' declared.
-                cmdInsertNewEmployee.Parameters("exercise").Value = thisexercise
-                cmdInsertNewEmployee.Parameters("set_number").Value = exSet1
-                cmdInsertNewEmployee.Parameters("weight").Value = exWeight1
-                cmdInsertNewEmployee.Parameters("reps").Value = exReps1
+                insertCmd1.Parameters("exercise").Value = thisexercise
+                insertCmd1.Parameters("set_number").Value = exSet1
+                insertCmd1.Parameters("weight").Value = exWeight1
+                insertCmd1.Parameters("reps").Value = exReps1
 
                 ' The connection is opened only here. The three commands were created on it while
                 ' it was closed, and all three inserts run on this one open connection.
                 cnSdfDataSource.Open()
                 ' A SqlCeException from any insert skips the inserts after it. Rows already
                 ' inserted stay in the table, and the grid is kept so the user can try again.
-                cmdInsertNewEmployee.ExecuteNonQuery()
+                insertCmd1.ExecuteNonQuery()
 
 
-                cmdInsertNewEmployee2.CommandText = _
+                insertCmd2.CommandText = _
                 "Insert Into workout_ppc(user_name,date,exercise,set_number,weight,reps) Values (?,?,?,?,?,?)"
                 ' Declare the parameters to be used in the query.
-                cmdInsertNewEmployee2.Parameters.Add(New SqlCeParameter("user_name", SqlDbType.NChar, 30))
-                cmdInsertNewEmployee2.Parameters.Add(New SqlCeParameter("date", SqlDbType.DateTime))
-                cmdInsertNewEmployee2.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
-                cmdInsertNewEmployee2.Parameters.Add(New SqlCeParameter("set_number", SqlDbType.Int))
-                cmdInsertNewEmployee2.Parameters.Add(New SqlCeParameter("weight", SqlDbType.Int))
-                cmdInsertNewEmployee2.Parameters.Add(New SqlCeParameter("reps", SqlDbType.Int))
+                insertCmd2.Parameters.Add(New SqlCeParameter("user_name", SqlDbType.NChar, 30))
+                insertCmd2.Parameters.Add(New SqlCeParameter("date", SqlDbType.DateTime))
+                insertCmd2.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
+                insertCmd2.Parameters.Add(New SqlCeParameter("set_number", SqlDbType.Int))
+                insertCmd2.Parameters.Add(New SqlCeParameter("weight", SqlDbType.Int))
+                insertCmd2.Parameters.Add(New SqlCeParameter("reps", SqlDbType.Int))
 
-                cmdInsertNewEmployee2.Parameters("user_name").Value = user_name
-                cmdInsertNewEmployee2.Parameters("date").Value = workout_date
-                cmdInsertNewEmployee2.Parameters("exercise").Value = thisexercise
-                cmdInsertNewEmployee2.Parameters("set_number").Value = exSet2
-                cmdInsertNewEmployee2.Parameters("weight").Value = exWeight2
-                cmdInsertNewEmployee2.Parameters("reps").Value = exReps2
+                insertCmd2.Parameters("user_name").Value = user_name
+                insertCmd2.Parameters("date").Value = workout_date
+                insertCmd2.Parameters("exercise").Value = thisexercise
+                insertCmd2.Parameters("set_number").Value = exSet2
+                insertCmd2.Parameters("weight").Value = exWeight2
+                insertCmd2.Parameters("reps").Value = exReps2
 
-                cmdInsertNewEmployee2.ExecuteNonQuery()
+                insertCmd2.ExecuteNonQuery()
 
-                cmdInsertNewEmployee3.CommandText = _
+                insertCmd3.CommandText = _
                 "Insert Into workout_ppc(user_name,date,exercise,set_number,weight,reps) Values (?,?,?,?,?,?)"
                 ' Declare the parameters to be used in the query.
-                cmdInsertNewEmployee3.Parameters.Add(New SqlCeParameter("user_name", SqlDbType.NChar, 30))
-                cmdInsertNewEmployee3.Parameters.Add(New SqlCeParameter("date", SqlDbType.DateTime))
-                cmdInsertNewEmployee3.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
-                cmdInsertNewEmployee3.Parameters.Add(New SqlCeParameter("set_number", SqlDbType.Int))
-                cmdInsertNewEmployee3.Parameters.Add(New SqlCeParameter("weight", SqlDbType.Int))
-                cmdInsertNewEmployee3.Parameters.Add(New SqlCeParameter("reps", SqlDbType.Int))
+                insertCmd3.Parameters.Add(New SqlCeParameter("user_name", SqlDbType.NChar, 30))
+                insertCmd3.Parameters.Add(New SqlCeParameter("date", SqlDbType.DateTime))
+                insertCmd3.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
+                insertCmd3.Parameters.Add(New SqlCeParameter("set_number", SqlDbType.Int))
+                insertCmd3.Parameters.Add(New SqlCeParameter("weight", SqlDbType.Int))
+                insertCmd3.Parameters.Add(New SqlCeParameter("reps", SqlDbType.Int))
 
-                cmdInsertNewEmployee3.Parameters("user_name").Value = user_name
-                cmdInsertNewEmployee3.Parameters("date").Value = workout_date
-                cmdInsertNewEmployee3.Parameters("exercise").Value = thisexercise
-                cmdInsertNewEmployee3.Parameters("set_number").Value = exSet3
-                cmdInsertNewEmployee3.Parameters("weight").Value = exWeight3
-                cmdInsertNewEmployee3.Parameters("reps").Value = exReps3
+                insertCmd3.Parameters("user_name").Value = user_name
+                insertCmd3.Parameters("date").Value = workout_date
+                insertCmd3.Parameters("exercise").Value = thisexercise
+                insertCmd3.Parameters("set_number").Value = exSet3
+                insertCmd3.Parameters("weight").Value = exWeight3
+                insertCmd3.Parameters("reps").Value = exReps3
 
-                cmdInsertNewEmployee3.ExecuteNonQuery()
+                insertCmd3.ExecuteNonQuery()
 
             Catch ex As SqlCeException
                 MsgBox("Your " + thisexercise + " sets could not be saved. " + ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")

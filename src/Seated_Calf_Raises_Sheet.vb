@@ -941,9 +941,9 @@ Public Class Seated_Calf_Raises_Sheet
 
       ' The handler waits here until the user answers. savecounter stays 1 meanwhile, so any
       ' further save tap returns at once.
-      Dim resu As MsgBoxResult
-      resu = MsgBox("Your " & thisexercise & " sets have been saved." & " " & "Will you be adding more sets for this exercise?", MsgBoxStyle.YesNo, "Workout Wizard")
-      If resu = MsgBoxResult.Yes Then
+      Dim result As MsgBoxResult
+      result = MsgBox("Your " & thisexercise & " sets have been saved." & " " & "Will you be adding more sets for this exercise?", MsgBoxStyle.YesNo, "Workout Wizard")
+      If result = MsgBoxResult.Yes Then
          TextBox1.Text = "" : textbox1Value = 0
          TextBox2.Text = "" : textbox2Value = 0
          TextBox3.Text = "" : textbox3Value = 0
@@ -959,7 +959,7 @@ Public Class Seated_Calf_Raises_Sheet
          CheckBox1.CheckState = CheckState.Unchecked
          TextBox1.Focus()
       End If
-      If resu = MsgBoxResult.No Then
+      If result = MsgBoxResult.No Then
          TextBox1.Text = "" : textbox1Value = 0
          TextBox2.Text = "" : textbox2Value = 0
          TextBox3.Text = "" : textbox3Value = 0

@@ -153,21 +153,21 @@ Partial Class journal_erase_entry
                 conn = New System.Data.SqlServerCe.SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
                 conn.Open()
 
-                Dim tma As String
+                Dim sql As String
                 ' Workout rows are deleted before notes, both matched on the exact date text shown
                 ' in the combo.
-                tma = "DELETE FROM workout_ppc WHERE "
-                tma = tma & "(date = @date"
-                tma = tma & ") "
-                cmd = New System.Data.SqlServerCe.SqlCeCommand(tma, conn)
+                sql = "DELETE FROM workout_ppc WHERE "
+                sql = sql & "(date = @date"
+                sql = sql & ") "
+                cmd = New System.Data.SqlServerCe.SqlCeCommand(sql, conn)
                 cmd.Parameters.AddWithValue("@date", cmbDate.Text)
                 MyReader = cmd.ExecuteReader()
                 MyReader.Close()
 
-                tma = "DELETE FROM notes WHERE "
-                tma = tma & "(date = @date"
-                tma = tma & ") "
-                cmd = New System.Data.SqlServerCe.SqlCeCommand(tma, conn)
+                sql = "DELETE FROM notes WHERE "
+                sql = sql & "(date = @date"
+                sql = sql & ") "
+                cmd = New System.Data.SqlServerCe.SqlCeCommand(sql, conn)
                 cmd.Parameters.AddWithValue("@date", cmbDate.Text)
                 MyReader = cmd.ExecuteReader()
 
