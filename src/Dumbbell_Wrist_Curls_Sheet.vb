@@ -964,12 +964,9 @@ Public Class Dumbbell_Wrist_Curls_Sheet
 #Region " picture box13 Clicking SAVE"
     Private Sub PictureBox13_Clicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox13.Click
 
-        ' savecounter stays 1 from here to the end of the handler, including while the
-        ' confirmation box is open, so a Save tap in that time is ignored. If an exception other
-        ' than SqlCeException leaves the handler after the box values are read, savecounter stays
-        ' 1 and later Save taps do nothing.
+        ' savecounter is 1 from the reading of the box values to the end of the handler,
+        ' including while the confirmation box is open, so a Save tap in that time is ignored.
         If savecounter = 0 Then
-            savecounter = 1
             'set the fields to 0 for blank fields in the worksheet
             If TextBox1.Text = "" Then
                 ' Assigning 0 stores the text "0". Without it, converting an empty box to Integer
@@ -1004,20 +1001,16 @@ Public Class Dumbbell_Wrist_Curls_Sheet
 
 
             'set the field values for this worksheet
-            Try
-                textbox1Value = TextBox1.Text
-                textbox2Value = TextBox2.Text
-                textbox3Value = TextBox3.Text
-                textbox4bValue = TextBox4b.Text
-                textbox5Value = TextBox5.Text
-                textbox6Value = TextBox6.Text
-                textbox7bValue = TextBox7b.Text
-                textbox8Value = TextBox8.Text
-                textbox9Value = TextBox9.Text
-            Catch ex As Exception
-                savecounter = 0
-                Throw
-            End Try
+            textbox1Value = TextBox1.Text
+            textbox2Value = TextBox2.Text
+            textbox3Value = TextBox3.Text
+            textbox4bValue = TextBox4b.Text
+            textbox5Value = TextBox5.Text
+            textbox6Value = TextBox6.Text
+            textbox7bValue = TextBox7b.Text
+            textbox8Value = TextBox8.Text
+            textbox9Value = TextBox9.Text
+            savecounter = 1
 
             'set the local vars
             exSet1 = textbox1Value

@@ -988,7 +988,6 @@ Public Class Floor_Crunches_Sheet
         ' the database. The counter is needed to keep this subroutine from being run
         ' multiple times due to a touch screen bug.
         If savecounter = 0 Then
-            savecounter = 1                                  ' Keep counter from being incremented.
 
             '------ Next 27 lines Test Textboxes for contents --- And if empty place "0"
             '------ into the textbox. 
@@ -1026,20 +1025,16 @@ Public Class Floor_Crunches_Sheet
             ' The values are read again from the text rather than from the keypad fields. Text can
             ' also arrive by recall or by direct typing, and neither of those updates the
             ' textboxNValue fields.
-            Try
-                textbox1Value = TextBox1.Text
-                textbox2Value = TextBox2.Text
-                textbox3Value = TextBox3.Text
-                textbox4bValue = TextBox4b.Text
-                textbox5Value = TextBox5.Text
-                textbox6Value = TextBox6.Text
-                textbox7bValue = TextBox7b.Text
-                textbox8Value = TextBox8.Text
-                textbox9Value = TextBox9.Text
-            Catch ex As Exception
-                savecounter = 0
-                Throw
-            End Try
+            textbox1Value = TextBox1.Text
+            textbox2Value = TextBox2.Text
+            textbox3Value = TextBox3.Text
+            textbox4bValue = TextBox4b.Text
+            textbox5Value = TextBox5.Text
+            textbox6Value = TextBox6.Text
+            textbox7bValue = TextBox7b.Text
+            textbox8Value = TextBox8.Text
+            textbox9Value = TextBox9.Text
+            savecounter = 1                                  ' Keep counter from being incremented.
 
             '   Section Begins setting form values to variables for entry into the database.
 

@@ -838,7 +838,6 @@ Partial Public Class Hack_Squats_Sheet
     Private Sub PictureBox13_Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox13.Click
         ' Everything below runs only when no save is already in progress.
         If savecounter = 0 Then
-            savecounter = 1
             ' An empty string cannot convert to Integer, so blanks are saved as 0. autofill turns
             ' a stored 0 back into a blank box.
             If TextBox1.Text = "" Then TextBox1.Text = 0
@@ -852,20 +851,16 @@ Partial Public Class Hack_Squats_Sheet
             If TextBox9.Text = "" Then TextBox9.Text = 0
 
             ' Implicit String to Integer conversion. Text like "05" becomes 5.
-            Try
-                textbox1Value = TextBox1.Text
-                textbox2Value = TextBox2.Text
-                textbox3Value = TextBox3.Text
-                textbox4bValue = TextBox4b.Text
-                textbox5Value = TextBox5.Text
-                textbox6Value = TextBox6.Text
-                textbox7bValue = TextBox7b.Text
-                textbox8Value = TextBox8.Text
-                textbox9Value = TextBox9.Text
-            Catch ex As Exception
-                savecounter = 0
-                Throw
-            End Try
+            textbox1Value = TextBox1.Text
+            textbox2Value = TextBox2.Text
+            textbox3Value = TextBox3.Text
+            textbox4bValue = TextBox4b.Text
+            textbox5Value = TextBox5.Text
+            textbox6Value = TextBox6.Text
+            textbox7bValue = TextBox7b.Text
+            textbox8Value = TextBox8.Text
+            textbox9Value = TextBox9.Text
+            savecounter = 1
 
 
             ' Row 1 becomes set 1, row 2 becomes set 2 and row 3 becomes set 3, each as set

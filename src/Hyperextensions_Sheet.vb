@@ -967,11 +967,10 @@ Public Class Hyperextensions_Sheet
     End Sub
 
     Private Sub PictureBox13_Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox13.Click
-        ' savecounter is 1 only while a save is running, and a Click raised while it is 1 does
-        ' nothing. Both message box answers lead to the reset at the end.
+        ' savecounter is 1 only while a save is running, from the reading of the boxes on, and a
+        ' Click raised while it is 1 does nothing. Both message box answers lead to the reset at
+        ' the end.
         If savecounter = 0 Then
-            savecounter = 1
-            Try
             ' Blank boxes are set to "0" before the Integer conversions below, which would throw
             ' on an empty string. A blank set row is therefore saved as a row of zeros, not
             ' skipped.
@@ -1012,6 +1011,7 @@ Public Class Hyperextensions_Sheet
             textbox7bValue = TextBox7b.Text
             textbox8Value = TextBox8.Text
             textbox9Value = TextBox9.Text
+            savecounter = 1
             exSet1 = textbox1Value
             exWeight1 = textbox2Value
             exReps1 = textbox3Value
@@ -1109,6 +1109,7 @@ Public Class Hyperextensions_Sheet
                 command3.ExecuteNonQuery()
             Catch sqlError As SqlCeException
                 MsgBox("Your " & thisexercise & " sets could not be saved. " & sqlError.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
                 Exit Sub
             Finally
                 ' The connection is closed only if it reached the Open state.
@@ -1171,9 +1172,7 @@ Public Class Hyperextensions_Sheet
                 ' Hide keeps the instance and its field values; the form is not closed.
                 Me.Hide()
             End If
-            Finally
-                savecounter = 0
-            End Try
+            savecounter = 0
         End If
     End Sub
 

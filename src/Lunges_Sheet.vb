@@ -950,9 +950,6 @@ Public Class Lunges_Sheet
         'This is my save button code
         'When save button is clicked we do the following
         If savecounter = 0 Then
-            ' Set first and cleared at the end, so a save click arriving while this one is still
-            ' running does nothing.
-            savecounter = 1
             'Set = 0 for all empty set boxes
             If TextBox1.Text = "" Then
                 ' Assigning the Integer 0 stores the text "0", so the CInt calls below never see
@@ -984,20 +981,18 @@ Public Class Lunges_Sheet
                 TextBox9.Text = 0
             End If
             'Integerize all text box values
-            Try
-                textbox1Value = CInt(TextBox1.Text)
-                textbox2Value = CInt(TextBox2.Text)
-                textbox3Value = CInt(TextBox3.Text)
-                textbox4bValue = CInt(TextBox4b.Text)
-                textbox5Value = CInt(TextBox5.Text)
-                textbox6Value = CInt(TextBox6.Text)
-                textbox7bValue = CInt(TextBox7b.Text)
-                textbox8Value = CInt(TextBox8.Text)
-                textbox9Value = CInt(TextBox9.Text)
-            Catch
-                savecounter = 0
-                Throw
-            End Try
+            textbox1Value = CInt(TextBox1.Text)
+            textbox2Value = CInt(TextBox2.Text)
+            textbox3Value = CInt(TextBox3.Text)
+            textbox4bValue = CInt(TextBox4b.Text)
+            textbox5Value = CInt(TextBox5.Text)
+            textbox6Value = CInt(TextBox6.Text)
+            textbox7bValue = CInt(TextBox7b.Text)
+            textbox8Value = CInt(TextBox8.Text)
+            textbox9Value = CInt(TextBox9.Text)
+            ' Set once the boxes are read and cleared at the end, so a save click arriving while
+            ' this one is still running does nothing.
+            savecounter = 1
             'Assign values of text boxes to the set variables. 
             exSet1 = textbox1Value
             exWeight1 = textbox2Value

@@ -916,7 +916,6 @@ Public Class Reverse_Crunches_Sheet
         ' savecounter stays 1 until the whole save has finished, message box included, so a second
         ' click arriving in that time does nothing.
         If savecounter = 0 Then
-            savecounter = 1
             ' Blank boxes become "0" so the Integer conversions below succeed, and an unused set
             ' is stored as a row of zeros. A box holding anything but digits makes the conversion
             ' throw before any row is written.
@@ -931,20 +930,16 @@ Public Class Reverse_Crunches_Sheet
             If TextBox9.Text = "" Then TextBox9.Text = 0
             ' Text is read again because digits typed on a keyboard change Text without updating
             ' the textboxNValue fields.
-            Try
-                textbox1Value = TextBox1.Text
-                textbox2Value = TextBox2.Text
-                textbox3Value = TextBox3.Text
-                textbox4bValue = TextBox4b.Text
-                textbox5Value = TextBox5.Text
-                textbox6Value = TextBox6.Text
-                textbox7bValue = TextBox7b.Text
-                textbox8Value = TextBox8.Text
-                textbox9Value = TextBox9.Text
-            Catch
-                savecounter = 0
-                Throw
-            End Try
+            textbox1Value = TextBox1.Text
+            textbox2Value = TextBox2.Text
+            textbox3Value = TextBox3.Text
+            textbox4bValue = TextBox4b.Text
+            textbox5Value = TextBox5.Text
+            textbox6Value = TextBox6.Text
+            textbox7bValue = TextBox7b.Text
+            textbox8Value = TextBox8.Text
+            textbox9Value = TextBox9.Text
+            savecounter = 1
             exSet1 = textbox1Value
             exWeight1 = textbox2Value
             exReps1 = textbox3Value

@@ -1107,7 +1107,6 @@ Public Class Reverse_Grip_Pull_Downs_Sheet
         Dim result As MsgBoxResult
         ' savecounter stops a second save from starting until this handler reaches its end.
         If savecounter = 0 Then
-            savecounter = 1
 
             'load up values
             'check fields for null values
@@ -1141,20 +1140,16 @@ Public Class Reverse_Grip_Pull_Downs_Sheet
                 TextBox9.Text = 0
             End If
             ''textbox values for workout form
-            Try
-                textbox1Value = TextBox1.Text
-                textbox2Value = TextBox2.Text
-                textbox3Value = TextBox3.Text
-                textbox4bValue = TextBox4b.Text
-                textbox5Value = TextBox5.Text
-                textbox6Value = TextBox6.Text
-                textbox7bValue = TextBox7b.Text
-                textbox8Value = TextBox8.Text
-                textbox9Value = TextBox9.Text
-            Catch
-                savecounter = 0
-                Throw
-            End Try
+            textbox1Value = TextBox1.Text
+            textbox2Value = TextBox2.Text
+            textbox3Value = TextBox3.Text
+            textbox4bValue = TextBox4b.Text
+            textbox5Value = TextBox5.Text
+            textbox6Value = TextBox6.Text
+            textbox7bValue = TextBox7b.Text
+            textbox8Value = TextBox8.Text
+            textbox9Value = TextBox9.Text
+            savecounter = 1
 
             'local variables
             exSet1 = textbox1Value

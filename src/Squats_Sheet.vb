@@ -953,11 +953,9 @@ Public Class Squats_Sheet
 
     Private Sub PictureBox13_Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox13.Click
 
-        ' savecounter is 1 only while this block runs and goes back to 0 at its end, so a save
-        ' that starts while another is still running does nothing.
+        ' savecounter is 1 from the reading of the boxes to the end of this block and goes back
+        ' to 0 there, so a save that starts while another is still running does nothing.
         If savecounter = 0 Then
-            savecounter = 1
-            Try
 
             ' CInt throws on an empty string, so every blank box is first written as "0". A blank
             ' set, weight or reps is therefore stored as 0, and autofill turns 0 back into a blank
@@ -1001,6 +999,7 @@ Public Class Squats_Sheet
             textbox7bValue = CInt(TextBox7b.Text)
             textbox8Value = CInt(TextBox8.Text)
             textbox9Value = CInt(TextBox9.Text)
+            savecounter = 1
 
             exSet1 = textbox1Value
             exWeight1 = textbox2Value
@@ -1146,6 +1145,7 @@ Public Class Squats_Sheet
                 rowsaffected = insert_cmd3.ExecuteNonQuery()
             Catch ex As SqlServerCe.SqlCeException
                 MsgBox("Your " & thisexercise & " sets could not be saved. " & ex.Message, MsgBoxStyle.OkOnly, "Workout Wizard")
+                savecounter = 0
                 Return
             Finally
                 ' This runs whether or not an insert threw, so the connection is not left open
@@ -1212,9 +1212,6 @@ Public Class Squats_Sheet
                 Me.Hide()
             End If
             savecounter = 0
-            Finally
-                savecounter = 0
-            End Try
         End If
     End Sub
 
