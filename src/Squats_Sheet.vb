@@ -1249,8 +1249,8 @@ Public Class Squats_Sheet
     End Sub
 
     ''' <summary>
-    ''' SET1 to REPS3 hold the first three rows read by autofill. autofill resets them to 0 at the
-    ''' start of each call.
+    ''' SET1 to REPS3 hold the three lines of the last save, as autofill reads them. autofill
+    ''' resets them to 0 at the start of each call.
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     Dim SET1 As Integer
@@ -1291,14 +1291,14 @@ Public Class Squats_Sheet
         con = New SqlServerCe.SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         con.Open()
 
-        ' DISTINCT collapses rows that match on date, set, weight and reps. The all-zero rows of
-        ' blank sets are left out. Ordering by date DESC then set_number puts the latest day first,
-        ' lowest set number first. No user_name filter is applied, so rows from every user are
-        ' read.
-        Dim queryString As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        queryString = queryString & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        ' Ordering by date DESC then exercise_id DESC puts the latest day first and, within it, the
+        ' rows of the last save first, its third line first. Each save writes its three lines,
+        ' blank ones as zeros, so the first three rows are the last save. No user_name filter is
+        ' applied, so rows from every user are read.
+        Dim queryString As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        queryString = queryString & "(exercise = ?"
         queryString = queryString & ") "
-        queryString = queryString & " ORDER BY date DESC,set_number"
+        queryString = queryString & " ORDER BY date DESC,exercise_id DESC"
 
         cmd = New SqlServerCe.SqlCeCommand(queryString, con)
         ' The size 35 matches the exercise parameter in the save handler. The value must equal
@@ -1308,16 +1308,15 @@ Public Class Squats_Sheet
 
         ' Execute the statement
         reader = cmd.ExecuteReader()
-        ' Only the first three rows are kept; later rows are read and dropped. If the latest day
-        ' holds two saves with sets 1 to 3 each, the kept rows are both set-1 rows and one set-2
-        ' row. If DISTINCT leaves fewer than three rows for that day, the rest stay empty.
+        ' Only the first three rows are kept, the third line of the save first; later rows are
+        ' read and dropped.
         Do While reader.Read
             If recordcounter = 1 Then
                 lastdate = CDate(reader("date"))
             ElseIf CDate(reader("date")) <> lastdate Then
                 Exit Do
             End If
-            If recordcounter = 1 Then
+            If recordcounter = 3 Then
                 SET1 = CInt(reader("set_number"))
                 WEIGHT1 = CInt(reader("weight"))
                 REPS1 = CInt(reader("reps"))
@@ -1325,7 +1324,7 @@ Public Class Squats_Sheet
                 SET2 = CInt(reader("set_number"))
                 WEIGHT2 = CInt(reader("weight"))
                 REPS2 = CInt(reader("reps"))
-            ElseIf recordcounter = 3 Then
+            ElseIf recordcounter = 1 Then
                 SET3 = CInt(reader("set_number"))
                 WEIGHT3 = CInt(reader("weight"))
                 REPS3 = CInt(reader("reps"))

@@ -64,6 +64,14 @@ Public Class WeightJournalTests
 
         Assert.Empty(Messages(Sub() Click(sheet.CheckBox1)))
         Assert.Equal("1,100,10,2,110,8,3,120,6", Texts(sheet.TextBox1, sheet.TextBox2, sheet.TextBox3, sheet.TextBox4b, sheet.TextBox5, sheet.TextBox6, sheet.TextBox7b, sheet.TextBox8, sheet.TextBox9))
+
+        ' A second save the same day, its first line blank: Last Session shows that save alone.
+        Click(sheet.CheckBox1)
+        sheet.TextBox4b.Focus()
+        Keypad(sheet, "1", "90", "12", "2", "95", "11")
+        Messages(Sub() Click(sheet.PictureBox13))
+        Click(sheet.CheckBox1)
+        Assert.Equal(",,,1,90,12,2,95,11", Texts(sheet.TextBox1, sheet.TextBox2, sheet.TextBox3, sheet.TextBox4b, sheet.TextBox5, sheet.TextBox6, sheet.TextBox7b, sheet.TextBox8, sheet.TextBox9))
     End Sub
 
     <Fact>
