@@ -1145,12 +1145,11 @@ Public Class Aerobics_Sheet
         Dim dbReader2 As System.Data.SqlServerCe.SqlCeDataReader
         dbConnection2 = New System.Data.SqlServerCe.SqlCeConnection("Data Source=\My Documents\pww_cardio_dbase.sdf") 'setup a connection to the database
         dbConnection2.Open() 'open the connection
-        ' DISTINCT covers every selected column, so identical sessions on the same date collapse
-        ' into one row. Dates carry no time of day, so sessions on the same day have no set order
-        ' and any of them may come first.
-        Dim sqlCommand As String = "SELECT DISTINCT date,level,speed,duration,distance,max_hr,cals_burned FROM cardioworkout_ppc WHERE "  'beginning of sql command
+        ' Dates carry no time of day, so sessions on the same day are ordered by exercise_id,
+        ' which grows with each save: the last session saved comes first.
+        Dim sqlCommand As String = "SELECT date,level,speed,duration,distance,max_hr,cals_burned FROM cardioworkout_ppc WHERE "  'beginning of sql command
         sqlCommand = sqlCommand & "(exercise = ?" 'filter on the exercise name
-        sqlCommand = sqlCommand & ")  ORDER BY date DESC" 'newest entry first
+        sqlCommand = sqlCommand & ")  ORDER BY date DESC,exercise_id DESC" 'newest entry first
         'create a process to query against the database according to the sql command
         dbCommand2 = New SqlCeCommand(sqlCommand, dbConnection2)
         dbCommand2.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))

@@ -28,6 +28,9 @@ Public Class AerobicJournalTests
         Keys(sheet, sheet.TextBox4b, ".5") ' the filled 2.75 keeps its one point
         Messages(Sub() Click(sheet.PictureBox13))
         Assert.Equal({3.5D, 2.755D}, {CDec(Scalar(Cardio, "SELECT MIN(level) AS n FROM cardioworkout_ppc")), CDec(Scalar(Cardio, "SELECT MAX(distance) AS n FROM cardioworkout_ppc"))})
+        Click(sheet.CheckBox1)
+        Click(sheet.CheckBox1) ' Last Session gives the second session of the day
+        Assert.Equal("2.755", sheet.TextBox4b.Text)
 
         sheet.newEx.Text = "Rowing"
         Messages(Sub() sheet.Button1.PerformClick())
