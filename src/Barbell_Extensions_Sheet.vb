@@ -62,7 +62,7 @@ Partial Public Class Barbell_Extensions_Sheet
     Dim checkboxcounter As Integer = 0
 
     ''' <summary>
-    ''' These hold what autofill read, with slot 1 taking the first row the query returned.
+    ''' These hold what autofill read, with slot 1 taking the first line of the last save.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1023,7 +1023,7 @@ Partial Public Class Barbell_Extensions_Sheet
 
             Dim mydate As Date
             ' Today carries no time of day, so every save on the same day gets the same date
-            ' value. autofill's ORDER BY date treats those rows as one session.
+            ' value. autofill tells those saves apart by exercise_id.
             mydate = Today
             workout_date = mydate
 
@@ -1212,7 +1212,7 @@ Partial Public Class Barbell_Extensions_Sheet
     End Sub
 
     ''' <summary>
-    ''' This fills the grid with up to three rows from the latest session of thisexercise. If no
+    ''' This fills the grid with the three lines of the last save of thisexercise. If no
     ''' row is found, the user gets a message and the boxes stay blank.
     ''' </summary>
     Public Sub autofill()
@@ -1245,22 +1245,21 @@ Partial Public Class Barbell_Extensions_Sheet
         ' it.
         Dim sqlConn As New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         sqlConn.Open()
-        ' This query picks the latest session for the exercise. Rows sort newest date first, then
-        ' by set number, and the loop below keeps only the first three rows of the newest date.
-        ' DISTINCT folds identical rows into one, such as the same sets saved twice on one day.
-        ' The 0/0/0 rows stored for unused sets are left out. Example: today set 1 is saved with
+        ' This query picks the last save for the exercise. Rows sort newest date first, then
+        ' newest row first, and the loop below keeps only the first three rows of the newest date.
+        ' Each save writes its three lines, blank ones as 0/0/0. Example: today set 1 is saved with
         ' weight 50 and reps 8, and sets 2 and 3 are left blank, which stores (1,50,8), (0,0,0)
-        ' and (0,0,0). The query then returns (1,50,8), then the rows of the previous date.
-        Dim sql As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sql = sql & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        sql = sql & ")  ORDER BY date DESC,set_number"
+        ' and (0,0,0). The query then returns (0,0,0), (0,0,0), (1,50,8), then older rows.
+        Dim sql As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sql = sql & "(exercise = ?"
+        sql = sql & ")  ORDER BY date DESC,exercise_id DESC"
 
         Dim cmd As New SqlCeCommand(sql, sqlConn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters.Item("exercise").Value = thisexercise
         Dim datareader As SqlCeDataReader = cmd.ExecuteReader
-        ' Only the first three rows fill slots. A row from an older date ends the loop, and any
-        ' further rows of the newest date are read and skipped.
+        ' Only the first three rows fill slots, the third line first. A row from an older date
+        ' ends the loop, and any further rows of the newest date are read and skipped.
         Dim lastDate As Date
         Do While datareader.Read
             If counter = 1 Then
@@ -1268,7 +1267,7 @@ Partial Public Class Barbell_Extensions_Sheet
             ElseIf CDate(datareader.Item("date")) <> lastDate Then
                 Exit Do
             End If
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = datareader.Item("set_number")
                 WEIGHT1 = datareader.Item("weight")
                 REPS1 = datareader.Item("reps")
@@ -1276,7 +1275,7 @@ Partial Public Class Barbell_Extensions_Sheet
                 SET2 = datareader.Item("set_number")
                 WEIGHT2 = datareader.Item("weight")
                 REPS2 = datareader.Item("reps")
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = datareader.Item("set_number")
                 WEIGHT3 = datareader.Item("weight")
                 REPS3 = datareader.Item("reps")

@@ -986,7 +986,7 @@ Public Class Barbell_Press_Sheet
 
 
             ' Date.Today has no time part, so every save on one day stores the same date value.
-            ' Autofill can then only order that day's rows by set number.
+            ' Autofill tells that day's saves apart by exercise_id.
             workout_date = Date.Today            ' enters todays's date into vairiable so to prepare for insertion into the data table
             Dim thisdate As Date = workout_date
 
@@ -1192,23 +1192,21 @@ Public Class Barbell_Press_Sheet
         Dim cn As New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         cn.Open()
         ' coammand to fetch three records associated with the desired exercise
-        Dim sCmd As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        ' Only exercise is filtered, so rows for every user_name are read. DISTINCT merges rows
-        ' that match on date, set, weight and reps, so saving the same set twice in one day shows
-        ' it once. The 0/0/0 rows that the save stores for blank grid rows are left out.
-        sCmd = sCmd & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        sCmd = sCmd & ")  ORDER BY date DESC,set_number"
+        Dim sCmd As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        ' Only exercise is filtered, so rows for every user_name are read. The 0/0/0 rows that
+        ' the save stores for blank grid rows are read too, so blank lines come back blank.
+        sCmd = sCmd & "(exercise = ?"
+        sCmd = sCmd & ")  ORDER BY date DESC,exercise_id DESC"
         Dim cmd As SqlCeCommand = New SqlCeCommand(sCmd, cn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", thisexercise))
-        ' Newest date first, then by ascending set number. Only rows of the newest date fill
-        ' slots; a row of an earlier date ends the loop.
+        ' Newest date first, then newest row first, so the last save's third line comes first.
+        ' Only rows of the newest date fill slots; a row of an earlier date ends the loop.
         Dim reader As SqlCeDataReader = cmd.ExecuteReader()
         Dim lastDate As Date
 
         Do While (reader.Read)
             If counter > 1 AndAlso CDate(reader.Item("date")) <> lastDate Then Exit Do
-            If counter = 1 Then
-                lastDate = CDate(reader.Item("date"))
+            If counter = 3 Then
                 ' reader.Item returns Object, and the assignment converts it to Integer. This
                 ' relies on set_number, weight and reps holding numbers.
                 SET1 = reader.Item("set_number")
@@ -1218,7 +1216,8 @@ Public Class Barbell_Press_Sheet
                 SET2 = reader.Item("set_number")
                 WEIGHT2 = reader.Item("weight")
                 REPS2 = reader.Item("reps")
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
+                lastDate = CDate(reader.Item("date"))
                 SET3 = reader.Item("set_number")
                 WEIGHT3 = reader.Item("weight")
                 REPS3 = reader.Item("reps")

@@ -1206,14 +1206,13 @@ Public Class Barbell_Shrugs_Sheet
         ' The reader needs the connection open for every Read, so the connection is closed only
         ' after the reader.
         connx.Open()
-        ' DISTINCT merges identical rows, so the same three sets saved twice on one day come back
-        ' once. Rows sort newest date first, then by set number within a date. Only the first
-        ' three rows of the latest date fill the grid. A row saved blank (0,0,0) is left out.
-        ' Example: one day saved as 1/100/10 with rows 2 and 3 blank gives the one row
-        ' (1,100,10), shown in grid row 1. The query has no user_name filter.
-        Dim sql As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sql = sql + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        sql = sql + ") " & " ORDER BY date DESC,set_number"
+        ' Rows sort newest date first, then newest row first, so the first three rows are the
+        ' last save, its third grid row first. A row saved blank (0,0,0) is read too.
+        ' Example: one day saved as 1/100/10 with rows 2 and 3 blank gives (0,0,0), (0,0,0),
+        ' (1,100,10), shown in grid rows 3, 2 and 1. The query has no user_name filter.
+        Dim sql As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sql = sql + "(exercise = ?"
+        sql = sql + ") " & " ORDER BY date DESC,exercise_id DESC"
         Dim cmmd As New SqlCeCommand(sql, connx)
         ' The single ? marker binds by position to this parameter.
         cmmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1224,8 +1223,7 @@ Public Class Barbell_Shrugs_Sheet
         Dim lastDate As Date
         Do While reader.Read
             If setcounter > 1 AndAlso CType(reader("date"), Date) <> lastDate Then Exit Do
-            If setcounter = 1 Then
-                lastDate = CType(reader("date"), Date)
+            If setcounter = 3 Then
                 SET1 = CType(reader("set_number"), Integer)
                 WEIGHT1 = CType(reader("weight"), Integer)
                 REPS1 = CType(reader("reps"), Integer)
@@ -1235,7 +1233,8 @@ Public Class Barbell_Shrugs_Sheet
                 WEIGHT2 = CType(reader("weight"), Integer)
                 REPS2 = CType(reader("reps"), Integer)
 
-            ElseIf setcounter = 3 Then
+            ElseIf setcounter = 1 Then
+                lastDate = CType(reader("date"), Date)
                 SET3 = CType(reader("set_number"), Integer)
                 WEIGHT3 = CType(reader("weight"), Integer)
                 REPS3 = CType(reader("reps"), Integer)

@@ -1121,8 +1121,7 @@ Partial Public Class Barbell_Upright_Rows_Sheet
             exWeight3 = textbox8Value
             exReps3 = textbox9Value
             ' DateTime.Today has no time of day, so every save made on the same day gets the same
-            ' date value. Autofill orders only by date and set_number, so it cannot tell two
-            ' same-day sessions apart.
+            ' date value. Autofill tells two same-day saves apart by exercise_id.
             workout_date = DateTime.Today
             ''read result from message box to navigate user from excercise save to add existing or new excercise, 
             ''or no more workout on quit
@@ -1316,15 +1315,13 @@ Partial Public Class Barbell_Upright_Rows_Sheet
 
     End Sub
     ''' <summary>
-    ''' Recalls rows for this exercise into the three sets. Rows come newest date first, then by
-    ''' set_number ascending within that date. Only the first three rows of the newest date are
-    ''' used; a row of an earlier date ends the reading. The 0/0/0 rows stored for blank sets are
-    ''' left out. DISTINCT merges rows with the same date, set, weight and reps, so a
-    ''' set saved twice on one day with the same numbers shows once.
+    ''' Recalls rows for this exercise into the three sets. Rows come newest date first, then
+    ''' newest row first, so the first three rows are the last save, its third set first; a row
+    ''' of an earlier date ends the reading. The 0/0/0 rows stored for blank sets are read too.
     ''' </summary>
     Sub autofill()
         'this handles auto-fill functionality that allows prior historical input data to be reviewed by the user.
-        'the latest data is displayed; the first three rows returned fill the three sets.
+        'the latest data is displayed; the first three rows returned fill sets 3, 2 and 1.
 
         Dim cmds As SqlCeCommand
         Dim con As SqlCeConnection
@@ -1358,9 +1355,9 @@ Partial Public Class Barbell_Upright_Rows_Sheet
         ' CheckStateChanged handler, before checkboxcounter is incremented.
         con = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         con.Open()
-        Dim query As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        query = query & "(" & "exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        query = query & ")  ORDER BY date DESC,set_number"
+        Dim query As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        query = query & "(" & "exercise = ?"
+        query = query & ")  ORDER BY date DESC,exercise_id DESC"
 
 
         cmds = New SqlCeCommand(query, con)
@@ -1373,8 +1370,7 @@ Partial Public Class Barbell_Upright_Rows_Sheet
 
         While rdr.Read()
             If setcounter > 1 AndAlso CDate(rdr("date")) <> lastDate Then Exit While
-            If setcounter = 1 Then
-                lastDate = CDate(rdr("date"))
+            If setcounter = 3 Then
                 SET1 = rdr("set_number")
                 WEIGHT1 = rdr("weight")
                 REPS1 = rdr("reps")
@@ -1382,7 +1378,8 @@ Partial Public Class Barbell_Upright_Rows_Sheet
                 SET2 = rdr("set_number")
                 WEIGHT2 = rdr("weight")
                 REPS2 = rdr("reps")
-            ElseIf setcounter = 3 Then
+            ElseIf setcounter = 1 Then
+                lastDate = CDate(rdr("date"))
                 SET3 = rdr("set_number")
                 WEIGHT3 = rdr("weight")
                 REPS3 = rdr("reps")

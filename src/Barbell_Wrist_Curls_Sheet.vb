@@ -1656,12 +1656,12 @@ Public Class Barbell_Wrist_Curls_Sheet
     Dim GetResults As New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
     GetResults.Open()
 
-    ' DISTINCT collapses identical rows, for example the same set saved twice that day. Ordering
-    ' by date descending, then set_number ascending, puts the latest day first. The zero rows
-    ' stored for unused lines are left out.
-    Dim SQL As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-    SQL = SQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-    SQL = SQL & ") " & " ORDER BY date DESC,set_number"
+    ' Ordering by date descending, then exercise_id descending, puts the latest day first and
+    ' the last save's rows first, its third line first. The zero rows stored for unused lines
+    ' are read too.
+    Dim SQL As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+    SQL = SQL & "(exercise = ?"
+    SQL = SQL & ") " & " ORDER BY date DESC,exercise_id DESC"
     Dim Command1 As New SqlCeCommand(SQL, GetResults)
     Command1.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
     Command1.Parameters("exercise").Value = thisexercise
@@ -1672,8 +1672,7 @@ Public Class Barbell_Wrist_Curls_Sheet
     ' and skipped, and a row of an earlier date ends the loop.
     Do While datareader.Read()
       If Position > 1 AndAlso CType(datareader("date"), Date) <> LastDate Then Exit Do
-      If Position = 1 Then
-        LastDate = CType(datareader("date"), Date)
+      If Position = 3 Then
         SET1 = CType(datareader("set_number"), Integer)
         WEIGHT1 = CType(datareader("weight"), Integer)
         REPS1 = CType(datareader("reps"), Integer)
@@ -1681,7 +1680,8 @@ Public Class Barbell_Wrist_Curls_Sheet
         SET2 = CType(datareader("set_number"), Integer)
         WEIGHT2 = CType(datareader("weight"), Integer)
         REPS2 = CType(datareader("reps"), Integer)
-      ElseIf Position = 3 Then
+      ElseIf Position = 1 Then
+        LastDate = CType(datareader("date"), Date)
         SET3 = CType(datareader("set_number"), Integer)
         WEIGHT3 = CType(datareader("weight"), Integer)
         REPS3 = CType(datareader("reps"), Integer)

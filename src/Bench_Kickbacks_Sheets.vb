@@ -1688,14 +1688,13 @@ Public Class Bench_Kickbacks_Sheets
         Sqlconnect = New SqlServerCe.SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         Sqlconnect.Open()
 
-        ' Rows come newest date first, then by set number. Saves on the same day share one date,
-        ' so their rows interleave. Example: two same-day saves of sets 1, 2, 3 with different
-        ' weights come back as 1, 1, 2, 2, 3, 3, and the first three read are 1, 1, 2. DISTINCT
-        ' drops rows that are identical in all four columns. The 0/0/0 rows that the save stores
-        ' for blank rows are left out.
-        SQLquery = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        SQLquery = SQLquery & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        SQLquery = SQLquery & ")  ORDER BY date DESC,set_number"
+        ' Rows come newest date first, then newest row first. Saves on the same day share one
+        ' date, so exercise_id keeps them apart. Example: two same-day saves of sets 1, 2, 3 come
+        ' back as 3, 2, 1 of the second save, then 3, 2, 1 of the first. The 0/0/0 rows that the
+        ' save stores for blank rows are read too.
+        SQLquery = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        SQLquery = SQLquery & "(exercise = ?"
+        SQLquery = SQLquery & ")  ORDER BY date DESC,exercise_id DESC"
 
         Cmd = New SqlServerCe.SqlCeCommand(SQLquery, Sqlconnect)
         ' There is one positional ? in the query, so one parameter is bound.
@@ -1708,8 +1707,7 @@ Public Class Bench_Kickbacks_Sheets
             ' Only the first three rows of the newest date are kept. Later rows of that date are
             ' read and skipped, and a row of an earlier date ends the loop.
             If counter > 1 AndAlso CDate(dr.Item("date")) <> lastDate Then Exit While
-            If counter = 1 Then
-                lastDate = CDate(dr.Item("date"))
+            If counter = 3 Then
                 SET1 = dr.Item("set_number")
                 WEIGHT1 = dr.Item("weight")
                 REPS1 = dr.Item("reps")
@@ -1717,7 +1715,8 @@ Public Class Bench_Kickbacks_Sheets
                 SET2 = dr.Item("set_number")
                 WEIGHT2 = dr.Item("weight")
                 REPS2 = dr.Item("reps")
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
+                lastDate = CDate(dr.Item("date"))
                 SET3 = dr.Item("set_number")
                 WEIGHT3 = dr.Item("weight")
                 REPS3 = dr.Item("reps")

@@ -959,7 +959,7 @@ Public Class Bench_Press_Sheet
             savecounter = 1
 
             ' CInt below cannot convert an empty string, so empty boxes become "0" first. An empty
-            ' set number is stored as a row with set_number 0, which autofill's query leaves out.
+            ' set number is stored as a row with set_number 0, which autofill shows as blank.
             If TextBox1.Text = "" Then
                 TextBox1.Text = 0
             End If
@@ -1022,8 +1022,7 @@ Public Class Bench_Press_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today has no time part, so every save made on one day stores the same date
-            ' value. In autofill those rows sort together by set_number, and identical rows
-            ' collapse under DISTINCT.
+            ' value. In autofill exercise_id keeps those saves apart.
             workout_date = Date.Today
 
             Dim response As MsgBoxResult
@@ -1180,8 +1179,8 @@ Public Class Bench_Press_Sheet
     Dim checkboxcounter As Integer = 0
 
     ''' <summary>
-    ''' Rows read by autofill. Slots 1 to 3 hold the first three rows of the latest day of its
-    ''' query, as set number, weight and reps.
+    ''' Rows read by autofill. Slots 1 to 3 hold the three lines of the last save, as set number,
+    ''' weight and reps.
     ''' </summary>
     Dim SET1, WEIGHT1, REPS1, SET2, WEIGHT2, REPS2, SET3, WEIGHT3, REPS3 As Integer
 
@@ -1257,13 +1256,11 @@ Public Class Bench_Press_Sheet
         'Pull Data From Database and Assign it to Various Variables
         dbconnect = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         dbconnect.Open()
-        ' DISTINCT over date, set number, weight and reps merges rows saved more than once with
-        ' the same values on the same day. set_number!=0 skips the zero rows Save writes for empty
-        ' set boxes. Newest date comes first, then set number, so today's sets 1, 2, 3 come before
-        ' any earlier day.
-        Dim selectcmd As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
+        ' The zero rows Save writes for empty set boxes are read too. Newest date comes first,
+        ' then newest row first, so the last save's lines 3, 2, 1 come before any earlier save.
+        Dim selectcmd As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
         selectcmd &= "(exercise = ?"
-        selectcmd &= ") AND set_number!=0 ORDER BY date DESC,set_number"
+        selectcmd &= ") ORDER BY date DESC,exercise_id DESC"
         cmd = New SqlCeCommand(selectcmd, dbconnect)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
@@ -1275,8 +1272,7 @@ Public Class Bench_Press_Sheet
         Dim lastDate As Date
         While dbReader.Read()
             If counter > 1 AndAlso CDate(dbReader("date")) <> lastDate Then Exit While
-            If counter = 1 Then
-                lastDate = CDate(dbReader("date"))
+            If counter = 3 Then
                 SET1 = CInt(dbReader("set_number"))
                 WEIGHT1 = CInt(dbReader("weight"))
                 REPS1 = CInt(dbReader("reps"))
@@ -1284,7 +1280,8 @@ Public Class Bench_Press_Sheet
                 SET2 = CInt(dbReader("set_number"))
                 WEIGHT2 = CInt(dbReader("weight"))
                 REPS2 = CInt(dbReader("reps"))
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
+                lastDate = CDate(dbReader("date"))
                 SET3 = CInt(dbReader("set_number"))
                 WEIGHT3 = CInt(dbReader("weight"))
                 REPS3 = CInt(dbReader("reps"))
@@ -1295,9 +1292,8 @@ Public Class Bench_Press_Sheet
         dbReader.Close()
 
         dbconnect.Close()
-        ' The query never returns set number 0, and the slots start at 0. A zero in all three set
-        ' slots therefore means no row was read.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' counter is still 1 only when no row was read.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
         'Put the Variables in the Appropreiate Textboxes

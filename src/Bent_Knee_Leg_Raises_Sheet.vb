@@ -43,7 +43,7 @@ Public Class Bent_Knee_Leg_Raises_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Results of the autofill query, rows one to three in query order.
+    ''' Results of the autofill query, the three lines of the last save.
     ''' </summary>
     Dim SET1, WEIGHT1, REPS1 As Integer
     Dim SET2, WEIGHT2, REPS2 As Integer
@@ -1095,8 +1095,8 @@ Public Class Bent_Knee_Leg_Raises_Sheet
                 cmd1.Parameters.Add(New SqlCeParameter("reps", SqlDbType.Int))
                 cmd1.Parameters("user_name").Value = user_name
                 ' workout_date comes from Date.Today, which has no time part, so every save on one
-                ' day carries the same date. Autofill picks the last session by ordering on this
-                ' value.
+                ' day carries the same date. Autofill picks the last save by ordering on this
+                ' value, then on exercise_id.
                 cmd1.Parameters("date").Value = workout_date
                 cmd1.Parameters("exercise").Value = thisexercise
                 cmd1.Parameters("set_number").Value = exSet1
@@ -1246,7 +1246,7 @@ Public Class Bent_Knee_Leg_Raises_Sheet
         End If
     End Sub
     ''' <summary>
-    ''' Fills the nine boxes from the first three rows of the latest saved day for this exercise.
+    ''' Fills the nine boxes from the three lines of the last save for this exercise.
     ''' </summary>
     Sub autofill()
         ' open connection
@@ -1280,16 +1280,13 @@ Public Class Bent_Knee_Leg_Raises_Sheet
 
         ' define a query
         Dim myQuery As String = _
-          "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
+          "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
 
-        ' DISTINCT over date, set, weight and reps collapses identical sets saved more than once
-        ' on the same day, for example after two saves with the same values. The rows of zeros
-        ' saved for empty sets are left out.
-        myQuery = myQuery + "(exercise = ? AND (set_number <> 0 OR weight <> 0 OR reps <> 0)"
-        ' Rows come newest date first, then in ascending set number within that date. For example,
-        ' sets 1, 2 and 3 saved today and sets 1 and 2 saved yesterday give today's 1, 2 and 3. If
-        ' the newest date has only two distinct rows, the third slot stays empty.
-        myQuery = myQuery + ")  ORDER BY date DESC,set_number"
+        ' The rows of zeros saved for empty sets are read too.
+        myQuery = myQuery + "(exercise = ?"
+        ' Rows come newest date first, then newest row first. For example, sets 1, 2 and 3 saved
+        ' twice today give the second save's 3, 2 and 1, which fill slots 3, 2 and 1.
+        myQuery = myQuery + ")  ORDER BY date DESC,exercise_id DESC"
         ' Execute query
         Dim myCommand As New SqlCeCommand(myQuery, myConnection3)
         ' This has the same type and size as the exercise parameter used on insert.
@@ -1304,8 +1301,7 @@ Public Class Bent_Knee_Leg_Raises_Sheet
             ' Only the first three rows of the newest date are kept. Later rows of that date are
             ' read and ignored, and a row of an older date ends the loop.
             If count > 1 AndAlso CDate(myReader.Item("date")) <> lastDate Then Exit While
-            If count = 1 Then
-                lastDate = CDate(myReader.Item("date"))
+            If count = 3 Then
                 SET1 = myReader.Item("set_number")
                 WEIGHT1 = myReader.Item("weight")
                 REPS1 = myReader.Item("reps")
@@ -1313,7 +1309,8 @@ Public Class Bent_Knee_Leg_Raises_Sheet
                 SET2 = myReader.Item("set_number")
                 WEIGHT2 = myReader.Item("weight")
                 REPS2 = myReader.Item("reps")
-            ElseIf count = 3 Then
+            ElseIf count = 1 Then
+                lastDate = CDate(myReader.Item("date"))
                 SET3 = myReader.Item("set_number")
                 WEIGHT3 = myReader.Item("weight")
                 REPS3 = myReader.Item("reps")

@@ -1009,7 +1009,7 @@ Public Class Bent_Knee_Side_Leg_Raises_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today has no time part, so every save on one day carries the same date. The
-            ' autofill sort cannot tell two saves from the same day apart.
+            ' autofill sort tells two saves from the same day apart by exercise_id.
             workout_date = Date.Today
             user_name = "xxx"
             ' This name must match the one autofill searches for at 1375. Its 25 characters fit
@@ -1191,10 +1191,10 @@ Public Class Bent_Knee_Side_Leg_Raises_Sheet
         End If
     End Sub
     ''' <summary>
-    ''' Fills the nine boxes with the first three rows for this exercise. Rows are sorted newest
-    ''' date first, then by set number. If the newest date has more than three rows, its three
-    ''' lowest set numbers are used. If it has fewer, the remaining slots stay empty. The rows of
-    ''' zeros saved for empty sets are left out. Rows from every user_name are included.
+    ''' Fills the nine boxes with the three lines of the last save for this exercise. Rows are
+    ''' sorted newest date first, then newest row first, so the first three rows read fill lines
+    ''' 3, 2 and 1. The rows of zeros saved for empty sets are read too, and show as blank.
+    ''' Rows from every user_name are included.
     ''' </summary>
     Public Sub autofill()
         Dim counter As Integer = 1
@@ -1227,11 +1227,9 @@ Public Class Bent_Knee_Side_Leg_Raises_Sheet
         myReader = Nothing
         Try
         myconnection.Open()
-        ' DISTINCT drops repeated rows with the same date, set, weight and reps. For example,
-        ' saving the same three sets twice on one day yields three rows here, not six.
-        Dim SQLstring As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        SQLstring = SQLstring & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        SQLstring = SQLstring & ")  ORDER BY date DESC,set_number"
+        Dim SQLstring As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        SQLstring = SQLstring & "(exercise = ?"
+        SQLstring = SQLstring & ")  ORDER BY date DESC,exercise_id DESC"
         mycommand = New SqlCeCommand(SQLstring, myconnection)
         mycommand.Parameters.Add( _
           New System.Data.SqlServerCe.SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1243,8 +1241,7 @@ Public Class Bent_Knee_Side_Leg_Raises_Sheet
         Dim lastDate As Date
         While myReader.Read()
             If counter > 1 AndAlso CDate(myReader("date")) <> lastDate Then Exit While
-            If counter = 1 Then
-                lastDate = CDate(myReader("date"))
+            If counter = 3 Then
                 SET1 = myReader("set_number")
                 WEIGHT1 = myReader("weight")
                 REPS1 = myReader("reps")
@@ -1252,7 +1249,8 @@ Public Class Bent_Knee_Side_Leg_Raises_Sheet
                 SET2 = myReader("set_number")
                 WEIGHT2 = myReader("weight")
                 REPS2 = myReader("reps")
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
+                lastDate = CDate(myReader("date"))
                 SET3 = myReader("set_number")
                 WEIGHT3 = myReader("weight")
                 REPS3 = myReader("reps")

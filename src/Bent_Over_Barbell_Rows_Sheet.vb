@@ -1029,7 +1029,7 @@ Public Class Bent_Over_Barbell_Rows_Sheet
             exReps3 = Me.textbox9Value    ' in reps
 
             ' Date.Today carries no time of day. Every save made on the same day therefore gets
-            ' the same date value, and the recall query cannot tell those saves apart by date.
+            ' the same date value, and the recall query tells those saves apart by exercise_id.
             workout_date = Date.Today
             Dim dbParametersdate As Date = workout_date
             user_name = "xxx"
@@ -1219,8 +1219,8 @@ Public Class Bent_Over_Barbell_Rows_Sheet
     End Sub
 
     ''' <summary>
-    ''' Slots for the first three rows that autofill reads. autofill sets them to 0 first, so a
-    ''' slot with no row read stays 0.
+    ''' Slots for the three lines of the last save that autofill reads. autofill sets them to 0
+    ''' first, so a slot with no row read stays 0.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1235,8 +1235,8 @@ Public Class Bent_Over_Barbell_Rows_Sheet
     Dim REPS3 As Integer
 
     ''' <summary>
-    ''' Fills the nine boxes with the three earliest rows, ordered by set number, from the latest
-    ''' date saved for this exercise. A value of 0 is shown as a blank box.
+    ''' Fills the nine boxes with the three lines of the last save for this exercise. A value of
+    ''' 0 is shown as a blank box.
     ''' </summary>
     Public Sub autofill()
         Dim cmd As System.Data.SqlServerCe.SqlCeCommand
@@ -1244,7 +1244,7 @@ Public Class Bent_Over_Barbell_Rows_Sheet
         Dim ReadeR As System.Data.SqlServerCe.SqlCeDataReader
         Dim sql As String
         Dim count As Integer
-        ' Row counter: 1 fills the first slots, 2 the second, 3 the third.
+        ' Row counter: 1 fills the third slots, 2 the second, 3 the first.
         count = 1
         thisexercise = "Bent-Over Barbell Rows"
         SET1 = 0
@@ -1270,15 +1270,14 @@ Public Class Bent_Over_Barbell_Rows_Sheet
         local_connection = New System.Data.SqlServerCe.SqlCeConnection(connstr)
         local_connection.Open()
 
-        ' DISTINCT merges records that match in date, set, weight and reps. Sorting by date
-        ' descending and then by set number puts the latest day first. If two saves of sets 1, 2
-        ' and 3 happened on the same day with different weights, the order is 1, 1, 2, 2, 3, 3, so
-        ' the three slots get set 1, set 1 and set 2. The 0/0/0 rows saved for blank sets are
-        ' left out.
-        sql = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sql = sql + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        ' Sorting by date descending and then by exercise_id descending puts the latest day
+        ' first and the last save's rows first. If two saves of sets 1, 2 and 3 happened on the
+        ' same day, the order is 3, 2, 1 of the second save, then 3, 2, 1 of the first, so the
+        ' three slots get the second save. The 0/0/0 rows saved for blank sets are read too.
+        sql = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sql = sql + "(exercise = ?"
         sql = sql + ") "
-        sql = sql + " ORDER BY date DESC,set_number"
+        sql = sql + " ORDER BY date DESC,exercise_id DESC"
 
 
         cmd = New System.Data.SqlServerCe.SqlCeCommand(sql, local_connection)
@@ -1293,8 +1292,7 @@ Public Class Bent_Over_Barbell_Rows_Sheet
             ' Only the first three rows of the latest date are used. Later rows of that date are
             ' still read and skipped, and a row of an earlier date ends the loop.
             If (count > 1 AndAlso CDate(ReadeR("date")) <> lastDate) Then Exit While
-            If (count = 1) Then
-                lastDate = CDate(ReadeR("date"))
+            If (count = 3) Then
                 SET1 = ReadeR("set_number")
                 WEIGHT1 = ReadeR("weight")
                 REPS1 = ReadeR("reps")
@@ -1302,7 +1300,8 @@ Public Class Bent_Over_Barbell_Rows_Sheet
                 SET2 = ReadeR("set_number")
                 WEIGHT2 = ReadeR("weight")
                 REPS2 = ReadeR("reps")
-            ElseIf (count = 3) Then
+            ElseIf (count = 1) Then
+                lastDate = CDate(ReadeR("date"))
                 SET3 = ReadeR("set_number")
                 WEIGHT3 = ReadeR("weight")
                 REPS3 = ReadeR("reps")

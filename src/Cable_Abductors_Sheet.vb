@@ -1266,7 +1266,7 @@ Partial Public Class Cable_Abductors_Sheet
                 'set the values
                 cmd1.Parameters("user_name").Value = user_name
                 ' workout_date holds Today, so its time part is midnight. Every save made on one
-                ' day carries the same date, and autofill cannot tell two same-day sessions apart.
+                ' day carries the same date; autofill tells same-day saves apart by exercise_id.
                 cmd1.Parameters("date").Value = workout_date
                 cmd1.Parameters("exercise").Value = thisexercise
                 cmd1.Parameters("set_number").Value = exSet1
@@ -1474,7 +1474,7 @@ Partial Public Class Cable_Abductors_Sheet
     End Sub ' AutoFill last session
 
     ''' <summary>
-    ''' Fills the nine boxes from the first three rows of the latest date stored for this
+    ''' Fills the nine boxes from the three lines of the last save stored for this
     ''' exercise. Only the Text of each box is set; the textbox value fields keep what they held,
     ''' which is why save reads the text back. The database is opened without a Try, so an error here leaves this routine.
     ''' </summary>
@@ -1522,15 +1522,14 @@ Partial Public Class Cable_Abductors_Sheet
 
         Dim query As String
 
-        ' DISTINCT merges rows that repeat date, set, weight and reps exactly. Rows come newest
-        ' date first, then by set number within a date. There is no user_name filter, so every
-        ' user's rows for this exercise are considered. The 0/0/0 rows saved for empty sets are
-        ' left out.
-        query = ("SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE ")
+        ' Rows come newest date first, then newest row first within a date. There is no
+        ' user_name filter, so every user's rows for this exercise are considered. The 0/0/0 rows
+        ' saved for empty sets are read too.
+        query = ("SELECT date,set_number,weight,reps FROM workout_ppc WHERE ")
 
-        query += "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        query += "(exercise = ?"
 
-        query += ") " & " ORDER BY date DESC,set_number"
+        query += ") " & " ORDER BY date DESC,exercise_id DESC"
         cmd = New SqlCeCommand(query, myconnection)
         ' Same type and length as the exercise parameter used when saving.
         cmd.Parameters.Add(New SqlCeParameter("exercise", System.Data.SqlDbType.NChar, 35))
@@ -1538,16 +1537,13 @@ Partial Public Class Cable_Abductors_Sheet
 
         reader = cmd.ExecuteReader()
 
-        ' Only the first three rows of the newest date are used. If it holds fewer than three
-        ' sets, the rest stay empty. For example, two sets on the last day and three the day
-        ' before give set 1 and set 2 of the last day; the first row of the earlier day ends the
-        ' loop.
+        ' Only the first three rows of the newest date are used: the last save's lines 3, 2 and
+        ' 1. A row of an earlier day ends the loop.
         Dim lastDate As Date
         While reader.Read()
 
             If counter1 > 1 AndAlso CDate(reader("date")) <> lastDate Then Exit While
-            If counter1 = 1 Then
-                lastDate = CDate(reader("date"))
+            If counter1 = 3 Then
                 ' The column values are converted implicitly to Integer.
                 SET1 = reader("set_number")
                 WEIGHT1 = reader("weight")
@@ -1556,7 +1552,8 @@ Partial Public Class Cable_Abductors_Sheet
                 SET2 = reader("set_number")
                 WEIGHT2 = reader("weight")
                 REPS2 = reader("reps")
-            ElseIf counter1 = 3 Then
+            ElseIf counter1 = 1 Then
+                lastDate = CDate(reader("date"))
                 SET3 = reader("set_number")
                 WEIGHT3 = reader("weight")
                 REPS3 = reader("reps")

@@ -48,7 +48,7 @@ Public Class Cable_Adductors_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Last-session values filled by autofill from the first three rows its query returns.
+    ''' Last-session values filled by autofill with the three lines of the last save.
     ''' </summary>
     Dim SET1, WEIGHT1, REPS1 As Integer
     Dim SET2, WEIGHT2, REPS2 As Integer
@@ -1143,8 +1143,7 @@ Public Class Cable_Adductors_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today has no time part, so every save made on one day stores the same date
-            ' value. autofill's ORDER BY date therefore treats them as one session, and its
-            ' DISTINCT folds identical rows from that day into one.
+            ' value. autofill's ORDER BY therefore tells them apart by exercise_id.
             workout_date = Date.Today
             user_name = "xxx"
             thisexercise = "Cable Adductors"
@@ -1407,15 +1406,13 @@ Public Class Cable_Adductors_Sheet
         Dim conn2 As New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         conn2.Open()
 
-        ' Rows come newest date first, then in ascending set number within a date. Only the first
-        ' three rows of the newest date are used, so if it holds fewer than three distinct rows,
-        ' the rest stay empty. Example: today has two distinct rows, so the third slot is empty.
-        ' The 0/0/0 rows saved for empty sets are left out. DISTINCT covers date, set_number,
-        ' weight and reps but not user_name, so identical rows saved twice show once.
-        table_select = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        date_select = "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        ' Rows come newest date first, then newest row first within a date. Only the first
+        ' three rows of the newest date are used: the last save, its third line first. The 0/0/0
+        ' rows saved for empty sets are read too.
+        table_select = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        date_select = "(exercise = ?"
 
-        date_select &= ")  ORDER BY date DESC,set_number"
+        date_select &= ")  ORDER BY date DESC,exercise_id DESC"
 
         Dim myCommand As New  _
              SqlCeCommand((table_select & date_select), conn2)
@@ -1429,8 +1426,7 @@ Public Class Cable_Adductors_Sheet
         Dim lastDate As Date
         While myReader.Read()
             If setnumber > 1 AndAlso CDate(myReader("date")) <> lastDate Then Exit While
-            If setnumber = 1 Then
-                lastDate = CDate(myReader("date"))
+            If setnumber = 3 Then
                 SET1 = CInt(myReader("set_number"))
                 WEIGHT1 = CInt(myReader("weight"))
                 REPS1 = CInt(myReader("reps"))
@@ -1438,7 +1434,8 @@ Public Class Cable_Adductors_Sheet
                 SET2 = CInt(myReader("set_number"))
                 WEIGHT2 = CInt(myReader("weight"))
                 REPS2 = CInt(myReader("reps"))
-            ElseIf setnumber = 3 Then
+            ElseIf setnumber = 1 Then
+                lastDate = CDate(myReader("date"))
                 SET3 = CInt(myReader("set_number"))
                 WEIGHT3 = CInt(myReader("weight"))
                 REPS3 = CInt(myReader("reps"))

@@ -1075,8 +1075,7 @@ Partial Public Class Cable_Crossovers_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today has no time part, so every save on the same day stores the same date
-            ' value. Autofill orders only by date and then set number, so rows from several
-            ' same-day saves mix together.
+            ' value. Autofill orders by date and then exercise_id, so same-day saves stay apart.
             workout_date = Date.Today
             Dim answer As MsgBoxResult
             Dim exercise_date As Date
@@ -1277,14 +1276,13 @@ Partial Public Class Cable_Crossovers_Sheet
         ' path creates it.
         Dim queryConn As New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         queryConn.Open()
-        ' Rows come back newest date first, then by set number ascending, and the first three rows
-        ' of the newest date read fill the grid. If it has fewer than three distinct rows, the
-        ' rest stay blank. DISTINCT folds identical rows from one date, and the 0,0,0 rows stored
-        ' for blank form lines are left out. For example, a save with only the first line filled,
-        ' as set 1, stores (1,w,r) and two (0,0,0) rows, and set 1 comes back in row one.
-        Dim query As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        query &= "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        query &= ")  ORDER BY date DESC,set_number"
+        ' Rows come back newest date first, then newest row first, and the first three rows of
+        ' the newest date read fill the grid, the last save's third line first. The 0,0,0 rows
+        ' stored for blank form lines are read too. For example, a save with only the first line
+        ' filled, as set 1, stores (1,w,r) and two (0,0,0) rows, and set 1 comes back in row one.
+        Dim query As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        query &= "(exercise = ?"
+        query &= ")  ORDER BY date DESC,exercise_id DESC"
         Dim queryCmd As New SqlCeCommand(query, queryConn)
         queryCmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         queryCmd.Parameters("exercise").Value = thisexercise
@@ -1294,8 +1292,7 @@ Partial Public Class Cable_Crossovers_Sheet
         Dim lastDate As Date
         While readertwo.Read()
             If y > 1 AndAlso CDate(readertwo("date")) <> lastDate Then Exit While
-            If y = 1 Then
-                lastDate = CDate(readertwo("date"))
+            If y = 3 Then
                 SET1 = CInt((readertwo("set_number")))
                 WEIGHT1 = CInt((readertwo("weight")))
                 REPS1 = CInt((readertwo("reps")))
@@ -1303,7 +1300,8 @@ Partial Public Class Cable_Crossovers_Sheet
                 SET2 = CInt((readertwo("set_number")))
                 WEIGHT2 = CInt((readertwo("weight")))
                 REPS2 = CInt((readertwo("reps")))
-            ElseIf y = 3 Then
+            ElseIf y = 1 Then
+                lastDate = CDate(readertwo("date"))
                 SET3 = CInt((readertwo("set_number")))
                 WEIGHT3 = CInt((readertwo("weight")))
                 REPS3 = CInt((readertwo("reps")))

@@ -52,7 +52,7 @@ Public Class Chest_Dips_Sheet
     Dim checkboxcounter As Integer = 0
     ''' <summary>
     ''' autofill sets these to 0 and then fills only the slots for the rows it reads, so with fewer
-    ''' than three rows the later slots stay 0.
+    ''' than three rows the first slots stay 0.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1057,7 +1057,7 @@ Public Class Chest_Dips_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today has no time part, so all three rows and every save on the same day share
-            ' one date value. autofill cannot tell those saves apart by date.
+            ' one date value. autofill tells those saves apart by exercise_id.
             workout_date = Date.Today
 
             Dim r As MsgBoxResult
@@ -1269,9 +1269,9 @@ Public Class Chest_Dips_Sheet
     End Sub
 
     ''' <summary>
-    ''' Loads up to three rows of the newest date for this exercise into the boxes, by set_number.
-    ''' Two saves on the same day with sets 1, 2, 3 at different weights come back as 1, 1, 2, 2,
-    ''' 3, 3, so the boxes get both set 1 rows and the first set 2 row.
+    ''' Loads the three lines of the last save for this exercise into the boxes. Two saves on the
+    ''' same day with sets 1, 2, 3 come back as 3, 2, 1 of the second save, then of the first, so
+    ''' the boxes get the second save.
     ''' </summary>
     Public Sub autofill()
         Dim cmd As SqlServerCe.SqlCeCommand
@@ -1305,13 +1305,11 @@ Public Class Chest_Dips_Sheet
         conn = New SqlServerCe.SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         conn.Open()
 
-        ' DISTINCT drops rows that match in all four columns, such as the same set with the same
-        ' weight and reps saved twice on one day. The 0, 0, 0 rows stored for unused sets are
-        ' left out.
-        sqlText = "SELECT DISTINCT date,set_number,weight,reps "
+        ' The 0, 0, 0 rows stored for unused sets are read too.
+        sqlText = "SELECT date,set_number,weight,reps "
         sqlText += "FROM workout_ppc WHERE "
-        sqlText += "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        sqlText += ")  ORDER BY date DESC,set_number"
+        sqlText += "(exercise = ?"
+        sqlText += ")  ORDER BY date DESC,exercise_id DESC"
         cmd = New SqlServerCe.SqlCeCommand(sqlText, conn)
         cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("exercise", _
             SqlDbType.NChar, 35))
@@ -1322,8 +1320,7 @@ Public Class Chest_Dips_Sheet
         Dim lastDate As Date
         While dataReader.Read()
             If pointer > 1 AndAlso CDate(dataReader.Item("date")) <> lastDate Then Exit While
-            If pointer = 1 Then
-                lastDate = CDate(dataReader.Item("date"))
+            If pointer = 3 Then
                 SET1 = dataReader.Item("set_number")
                 WEIGHT1 = dataReader.Item("weight")
                 REPS1 = dataReader.Item("reps")
@@ -1331,7 +1328,8 @@ Public Class Chest_Dips_Sheet
                 SET2 = dataReader.Item("set_number")
                 WEIGHT2 = dataReader.Item("weight")
                 REPS2 = dataReader.Item("reps")
-            ElseIf pointer = 3 Then
+            ElseIf pointer = 1 Then
+                lastDate = CDate(dataReader.Item("date"))
                 SET3 = dataReader.Item("set_number")
                 WEIGHT3 = dataReader.Item("weight")
                 REPS3 = dataReader.Item("reps")

@@ -1001,7 +1001,7 @@ Public Class Chins_Sheet
             exWeight3 = textbox8Value
             exReps3 = textbox9Value
             ' Date.Today has no time part. Every save made on the same day carries the same date,
-            ' and autofill cannot tell those saves apart.
+            ' and autofill tells those saves apart by exercise_id.
             workout_date = Date.Today
             del_date = workout_date
             ' Every row is stored under this fixed user_name, and the exercise is always Chins for
@@ -1199,15 +1199,13 @@ Public Class Chins_Sheet
         dataReader = Nothing
         Try
         connection.Open()
-        ' DISTINCT drops rows that match on all four columns, such as the same set saved twice on
-        ' one day. Rows come newest date first, then by set_number ascending. date holds
-        ' Date.Today with no time part, so every save on one day shares a date and set_number
-        ' alone orders them. If that day has more than three rows, the lowest set numbers win. If
-        ' it has fewer than three distinct rows, the remaining slots stay empty. The 0, 0, 0 rows
-        ' saved for unused sets are left out.
-        sqlCommand = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sqlCommand = sqlCommand & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        sqlCommand = sqlCommand & ") " & " ORDER BY date DESC,set_number"
+        ' Rows come newest date first, then by exercise_id descending. date holds Date.Today
+        ' with no time part, so every save on one day shares a date and exercise_id orders them:
+        ' the first three rows are the last save, its third set first. The 0, 0, 0 rows saved for
+        ' unused sets are read too.
+        sqlCommand = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sqlCommand = sqlCommand & "(exercise = ?"
+        sqlCommand = sqlCommand & ") " & " ORDER BY date DESC,exercise_id DESC"
         cmd = New SqlCeCommand(sqlCommand, connection)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
@@ -1217,8 +1215,7 @@ Public Class Chins_Sheet
         Dim lastDate As Date
         Do While dataReader.Read()
             If holder > 1 AndAlso CDate(dataReader.Item("date")) <> lastDate Then Exit Do
-            If holder = 1 Then
-                lastDate = CDate(dataReader.Item("date"))
+            If holder = 3 Then
                 SET1 = dataReader.Item("set_number")
                 WEIGHT1 = dataReader.Item("weight")
                 REPS1 = dataReader.Item("reps")
@@ -1226,7 +1223,8 @@ Public Class Chins_Sheet
                 SET2 = dataReader.Item("set_number")
                 WEIGHT2 = dataReader.Item("weight")
                 REPS2 = dataReader.Item("reps")
-            ElseIf holder = 3 Then
+            ElseIf holder = 1 Then
+                lastDate = CDate(dataReader.Item("date"))
                 SET3 = dataReader.Item("set_number")
                 WEIGHT3 = dataReader.Item("weight")
                 REPS3 = dataReader.Item("reps")

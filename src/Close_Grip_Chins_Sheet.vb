@@ -1451,15 +1451,13 @@ Partial Public Class Close_Grip_Chins_Sheet
         Dim dbCommand As SqlCeCommand
         dbConnection.Open()
 
-        ' DISTINCT drops rows that repeat the same date, set, weight and reps, such as the same
-        ' sets saved twice in one day. Sorting newest date first and then by set number puts the
-        ' latest day's lowest-numbered sets first. The 0, 0, 0 rows stored for blank rows are left
-        ' out.
-        strCommand = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
+        ' Sorting newest date first and then by exercise_id descending puts the last save's rows
+        ' first, its third row first. The 0, 0, 0 rows stored for blank rows are read too.
+        strCommand = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
 
-        strCommand = strCommand & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        strCommand = strCommand & "(exercise = ?"
 
-        strCommand = strCommand & ")  ORDER BY date DESC,set_number"
+        strCommand = strCommand & ")  ORDER BY date DESC,exercise_id DESC"
 
 
         dbCommand = New SqlCeCommand(strCommand, dbConnection)
@@ -1477,8 +1475,7 @@ Partial Public Class Close_Grip_Chins_Sheet
 
             ' rdrColumnCount counts rows read, starting at 1.
             If rdrColumnCount > 1 AndAlso CDate(dbDataReader("date")) <> lastDate Then Exit Do
-            If rdrColumnCount = 1 Then
-                lastDate = CDate(dbDataReader("date"))
+            If rdrColumnCount = 3 Then
 
                 SET1 = dbDataReader("set_number")
                 WEIGHT1 = dbDataReader("weight")
@@ -1490,7 +1487,8 @@ Partial Public Class Close_Grip_Chins_Sheet
                 WEIGHT2 = dbDataReader("weight")
                 REPS2 = dbDataReader("reps")
 
-            ElseIf rdrColumnCount = 3 Then
+            ElseIf rdrColumnCount = 1 Then
+                lastDate = CDate(dbDataReader("date"))
 
                 SET3 = dbDataReader("set_number")
                 WEIGHT3 = dbDataReader("weight")

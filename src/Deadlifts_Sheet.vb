@@ -1025,7 +1025,7 @@ Public Class Deadlifts_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today has no time part. Every row saved on the same day carries the same date
-            ' value, so autofill's ORDER BY date treats all of that day's saves as one session.
+            ' value, so autofill's ORDER BY tells that day's saves apart by exercise_id.
             workout_date = Date.Today
 
             Dim msgresult As MsgBoxResult
@@ -1266,14 +1266,12 @@ Public Class Deadlifts_Sheet
 
         Dim dbasequery As String
         ' Only the exercise is filtered, so rows of every user_name match. The 0, 0, 0 rows stored
-        ' for rows left empty are skipped. DISTINCT drops rows identical in all four
-        ' columns, so the same set saved twice with the same values on one day counts once. Rows
-        ' come newest date first and, within a date, by set number. Only rows of the latest date
-        ' are used. If one day holds two saves, each with set numbers 1, 2 and 3, the three slots
-        ' get set 1, set 1 and set 2.
-        dbasequery = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        dbasequery = dbasequery + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        dbasequery = dbasequery + ")  ORDER BY date DESC,set_number"
+        ' for rows left empty are read too. Rows come newest date first and, within a date, newest
+        ' row first. Only rows of the latest date are used. If one day holds two saves, each with
+        ' set numbers 1, 2 and 3, the three slots get the second save's sets 1, 2 and 3.
+        dbasequery = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        dbasequery = dbasequery + "(exercise = ?"
+        dbasequery = dbasequery + ")  ORDER BY date DESC,exercise_id DESC"
 
         cmd = New SqlCeCommand(dbasequery, sqlcon)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1288,7 +1286,7 @@ Public Class Deadlifts_Sheet
             ElseIf Not lastdate.Equals(mydatareader.Item("date")) Then
                 Exit Do
             End If
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = mydatareader.Item("set_number")
                 WEIGHT1 = mydatareader.Item("weight")
                 REPS1 = mydatareader.Item("reps")
@@ -1296,7 +1294,7 @@ Public Class Deadlifts_Sheet
                 SET2 = mydatareader.Item("set_number")
                 WEIGHT2 = mydatareader.Item("weight")
                 REPS2 = mydatareader.Item("reps")
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = mydatareader.Item("set_number")
                 WEIGHT3 = mydatareader.Item("weight")
                 REPS3 = mydatareader.Item("reps")
@@ -1366,7 +1364,7 @@ Public Class Deadlifts_Sheet
 
 
     ''' <summary>
-    ''' Slots for the first three rows read by autofill, in the same row order as the grid.
+    ''' Slots for the three lines of the last save read by autofill, in the grid's row order.
     ''' autofill sets them to 0 before it reads.
     ''' </summary>
     Dim SET1, WEIGHT1, REPS1 As Integer

@@ -1197,7 +1197,7 @@ Partial Public Class Decline_Bench_Press_Sheet
 
 
             ' Date.Today has no time part, so every save on one day stores the same date. Autofill
-            ' then orders that day's rows by set number alone.
+            ' then orders that day's rows by exercise_id.
             workout_date = Date.Today
 
             Dim Result As MsgBoxResult
@@ -1379,7 +1379,7 @@ Partial Public Class Decline_Bench_Press_Sheet
 
 
     ''' <summary>
-    ''' Fills the three set lines from the first three rows of the newest date for this exercise.
+    ''' Fills the three set lines from the three lines of the last save for this exercise.
     ''' The database file must already exist, and only the save handler creates it.
     ''' </summary>
     Public Sub autofill()
@@ -1416,25 +1416,22 @@ Partial Public Class Decline_Bench_Press_Sheet
 
         connection.Open()
         Dim querystring As String
-        ' DISTINCT drops rows that repeat the same date, set, weight and reps, such as the same
-        ' set saved twice in one day. The 0, 0, 0 rows saved for blank lines are left out.
-        querystring = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        querystring = querystring & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        querystring = querystring & ")  ORDER BY date DESC,set_number"
+        ' The 0, 0, 0 rows saved for blank lines are read too.
+        querystring = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        querystring = querystring & "(exercise = ?"
+        querystring = querystring & ")  ORDER BY date DESC,exercise_id DESC"
         command = New SqlCeCommand(querystring, connection)
         command.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         command.Parameters("exercise").Value = thisexercise
         datareader = command.ExecuteReader()
 
         ' Only the first three rows of the newest date are kept; a row of an earlier date ends the
-        ' loop. When the newest date has fewer than three rows, the rest stay empty. When it has
-        ' more, only the three lowest set numbers appear: after two saves of sets 1-3 and 4-6 on
-        ' one day, only sets 1, 2 and 3 are shown.
+        ' loop. They are the last save, newest row first: after two saves of sets 1-3 and 4-6 on
+        ' one day, only sets 4, 5 and 6 are shown, in lines 1, 2 and 3.
         Dim lastDate As Date
         Do While datareader.Read()
             If i > 1 AndAlso CDate(datareader("date")) <> lastDate Then Exit Do
-            If i = 1 Then
-                lastDate = CDate(datareader("date"))
+            If i = 3 Then
                 SET1 = CInt(datareader("set_number"))
                 WEIGHT1 = CInt(datareader("weight"))
                 REPS1 = CInt(datareader("reps"))
@@ -1442,7 +1439,8 @@ Partial Public Class Decline_Bench_Press_Sheet
                 SET2 = CInt(datareader("set_number"))
                 WEIGHT2 = CInt(datareader("weight"))
                 REPS2 = CInt(datareader("reps"))
-            ElseIf i = 3 Then
+            ElseIf i = 1 Then
+                lastDate = CDate(datareader("date"))
                 SET3 = CInt(datareader("set_number"))
                 WEIGHT3 = CInt(datareader("weight"))
                 REPS3 = CInt(datareader("reps"))
