@@ -1249,7 +1249,7 @@ Public Class Dumbbell_Bench_Press_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today has no time part, so all rows saved on one day share an identical date.
-            ' Within that day, autofill can only tell them apart by set_number.
+            ' Within that day, autofill tells saves apart by row order.
             workout_date = Date.Today
 
             '******************************************************
@@ -1475,7 +1475,7 @@ Public Class Dumbbell_Bench_Press_Sheet
     End Sub
 
     ''' <summary>
-    ''' Loads the first three rows of the newest date for this exercise into the three grid rows.
+    ''' Loads the three lines of the last save for this exercise into the three grid rows.
     ''' Zeros are shown as blank boxes.
     ''' </summary>
     Public Sub autofill()
@@ -1484,7 +1484,7 @@ Public Class Dumbbell_Bench_Press_Sheet
         Dim Cmd As SqlCeCommand
         Dim Con As SqlCeConnection
         Dim RS As SqlCeDataReader = Nothing
-        ' 1-based position of the current reader row. Rows 1 to 3 fill grid rows 1 to 3.
+        ' 1-based position of the current reader row. Rows 1 to 3 fill grid rows 3 to 1.
         Dim holder As Int32 = 1
         ' Must match the text written by the save handler, because rows are matched on it.
         thisexercise = "Dumbbell Bench Press"
@@ -1513,14 +1513,12 @@ Public Class Dumbbell_Bench_Press_Sheet
         Con.Open()
 
         Dim sqlds As String
-        ' DISTINCT drops rows that repeat the same date, set, weight and reps. Within one date,
-        ' rows come in ascending set_number. The 0, 0, 0 rows saved from blank lines are left out.
-        ' If the newest date has fewer than three rows, the remaining slots stay empty. For
-        ' example, sets 1 and 2 today plus sets 1-3 yesterday fill the grid with today's 1 and
-        ' today's 2.
-        sqlds = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sqlds = sqlds & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        sqlds = sqlds & ") " & " ORDER BY date DESC,set_number"
+        ' Within one date, rows come newest insert first, so the first three rows are the last
+        ' save, its third line first. The 0, 0, 0 rows saved from blank lines are read too, so
+        ' blank lines come back blank.
+        sqlds = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sqlds = sqlds & "(exercise = ?"
+        sqlds = sqlds & ") " & " ORDER BY date DESC,exercise_id DESC"
 
         Cmd = New SqlCeCommand(sqlds, Con)
         Cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1532,8 +1530,7 @@ Public Class Dumbbell_Bench_Press_Sheet
         RS = Cmd.ExecuteReader()
         While RS.Read
             If holder > 1 AndAlso CDate(RS("date")) <> lastDate Then Exit While
-            If holder = 1 Then
-                lastDate = CDate(RS("date"))
+            If holder = 3 Then
                 ' The save path always supplies set_number, weight and reps, so rows written by
                 ' this form never hold NULL in these columns.
                 SET1 = RS("set_number")
@@ -1545,7 +1542,8 @@ Public Class Dumbbell_Bench_Press_Sheet
                 WEIGHT2 = RS("weight")
                 REPS2 = RS("reps")
             End If
-            If holder = 3 Then
+            If holder = 1 Then
+                lastDate = CDate(RS("date"))
                 SET3 = RS("set_number")
                 WEIGHT3 = RS("weight")
                 REPS3 = RS("reps")

@@ -66,7 +66,7 @@ Public Class Dumbbell_Concentration_Curls_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Rows read by autofill, one group per row in query order. autofill sets them to 0 first, so
+    ''' The three lines of the last save, as autofill reads them. autofill sets them to 0 first, so
     ''' a call that reads fewer rows leaves 0 in the unread slots.
     ''' </summary>
     Dim SET1 As Integer
@@ -1162,8 +1162,8 @@ Public Class Dumbbell_Concentration_Curls_Sheet
             exWeight3 = textbox8Value
             exReps3 = textbox9Value
             ' Date.Today has no time part, so every save on the same day stores the same date
-            ' value. Autofill's ORDER BY date therefore cannot separate earlier and later saves
-            ' from one day.
+            ' value. Autofill therefore separates earlier and later saves from one day by row
+            ' order.
             workout_date = Date.Today
 
             Dim Answer As MsgBoxResult
@@ -1365,8 +1365,8 @@ Public Class Dumbbell_Concentration_Curls_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the grid from the first three rows of the newest date stored for this exercise, by
-    ''' set number. Rows after the third are read and ignored.
+    ''' Fills the grid from the three lines of the last save stored for this exercise. Rows
+    ''' after the third are read and ignored.
     ''' </summary>
     Public Sub autofill()
         Dim count As Integer = 1
@@ -1404,17 +1404,14 @@ Public Class Dumbbell_Concentration_Curls_Sheet
                    ("Data Source=\My Documents\pww_dbase.sdf")
         conn.Open()
 
-        'the SELECT DISTINCT portion of the expression below eliminates duplicate values in the dataset
         Dim SqlExpr As String = _
-         "SELECT DISTINCT date,set_number,weight,reps " + _
+         "SELECT date,set_number,weight,reps " + _
          "FROM workout_ppc WHERE "
-        SqlExpr += "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        ' DISTINCT covers date, set number, weight and reps together, so two identical saves on
-        ' one day come back as a single group of rows. The 0, 0, 0 rows saved for blank sets are
-        ' left out. The query does not filter on user_name.
-        ' Worked example: two different saves on the same day, each with set numbers 1, 2, 3, sort
-        ' as 1, 1, 2, 2, 3, 3. The three rows taken are then two set-1 rows and one set-2 row.
-        SqlExpr += ") " + " ORDER BY date DESC,set_number"
+        SqlExpr += "(exercise = ?"
+        ' Within one day, exercise_id DESC puts the rows of the last save first, its third line
+        ' first. The 0, 0, 0 rows saved for blank sets are read too, so they come back blank. The
+        ' query does not filter on user_name.
+        SqlExpr += ") " + " ORDER BY date DESC,exercise_id DESC"
 
         cmd = New System.Data.SqlServerCe.SqlCeCommand(SqlExpr, conn)
         ' NVarChar 35 matches the length given for the exercise when it is saved.
@@ -1427,8 +1424,7 @@ Public Class Dumbbell_Concentration_Curls_Sheet
 
             ' A row of an older date ends the loop.
             If count > 1 AndAlso CDate(mydr("date")) <> lastDate Then Exit While
-            If count = 1 Then
-                lastDate = CDate(mydr("date"))
+            If count = 3 Then
                 SET1 = CInt(mydr("set_number")) 'CInt is short for Convert Integer
                 WEIGHT1 = CInt(mydr("weight"))
                 REPS1 = CInt(mydr("reps"))
@@ -1436,7 +1432,8 @@ Public Class Dumbbell_Concentration_Curls_Sheet
                 SET2 = CInt(mydr("set_number"))
                 WEIGHT2 = CInt(mydr("weight"))
                 REPS2 = CInt(mydr("reps"))
-            ElseIf count = 3 Then
+            ElseIf count = 1 Then
+                lastDate = CDate(mydr("date"))
                 SET3 = CInt(mydr("set_number"))
                 WEIGHT3 = CInt(mydr("weight"))
                 REPS3 = CInt(mydr("reps"))

@@ -1177,7 +1177,7 @@ Public Class Dumbbell_Extensions_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today has no time part, so every save on the same day gets the same date. The
-            ' recall query then cannot tell those saves apart by date.
+            ' recall query then tells those saves apart by exercise_id, not by date.
             workout_date = Date.Today
 
             Dim response As MsgBoxResult
@@ -1350,7 +1350,7 @@ Public Class Dumbbell_Extensions_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the nine boxes from the rows of the most recent date saved for this exercise.
+    ''' Fills the nine boxes from the three lines of the last save for this exercise.
     ''' </summary>
     Sub autofill()
         Dim mycmd As SqlCeCommand
@@ -1384,29 +1384,27 @@ Public Class Dumbbell_Extensions_Sheet
         Try
         mycon.Open()
 
-        ' DISTINCT applies to the whole row, so identical rows on one day collapse into one. Blank
-        ' lines are saved with set, weight and reps of 0, and those rows are left out. Example:
-        ' one day saved (1,20,10), (2,20,8) and a blank line. They come back as (1,20,10),
-        ' (2,20,8), and the third row of boxes shows empty.
-        Dim strSQLcomdSTRING As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
+        ' Blank lines are saved with set, weight and reps of 0, and those rows are read too.
+        ' Example: one day saved (1,20,10), (2,20,8) and a blank line. They come back as
+        ' (1,20,10), (2,20,8), and the third row of boxes shows empty.
+        Dim strSQLcomdSTRING As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
         ' Only the exercise name is filtered, not user_name, so rows saved under any user are
         ' considered. The name must match the one written by the save handler exactly.
-        strSQLcomdSTRING = strSQLcomdSTRING & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        strSQLcomdSTRING = strSQLcomdSTRING & ")  ORDER BY date DESC,set_number"
+        strSQLcomdSTRING = strSQLcomdSTRING & "(exercise = ?"
+        strSQLcomdSTRING = strSQLcomdSTRING & ")  ORDER BY date DESC,exercise_id DESC"
         mycmd = New SqlCeCommand(strSQLcomdSTRING, mycon)
         mycmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         mycmd.Parameters("exercise").Value = thisexercise
         myread = mycmd.ExecuteReader()
         ' Only the first three rows are used; later rows are read and ignored. Rows are ordered
-        ' newest date first and then by set number, so "last session" means the first three rows
-        ' of the most recent date. If that date has fewer than three distinct rows, the remaining
-        ' slots stay empty, since a row of an earlier date ends the loop.
+        ' newest date first and then newest row first, so "last session" means the last save,
+        ' its third line first. If that date has fewer than three rows, the remaining slots stay
+        ' empty, since a row of an earlier date ends the loop.
         Dim lastDate As Date
         While myread.Read()
 
             If setcounter > 1 AndAlso CDate(myread("date")) <> lastDate Then Exit While
-            If setcounter = 1 Then
-                lastDate = CDate(myread("date"))
+            If setcounter = 3 Then
                 SET1 = CInt(myread("set_number"))
                 WEIGHT1 = CInt(myread("weight"))
                 REPS1 = CInt(myread("reps"))
@@ -1414,7 +1412,8 @@ Public Class Dumbbell_Extensions_Sheet
                 SET2 = CInt(myread("set_number"))
                 WEIGHT2 = CInt(myread("weight"))
                 REPS2 = CInt(myread("reps"))
-            ElseIf setcounter = 3 Then
+            ElseIf setcounter = 1 Then
+                lastDate = CDate(myread("date"))
                 SET3 = CInt(myread("set_number"))
                 WEIGHT3 = CInt(myread("weight"))
                 REPS3 = CInt(myread("reps"))

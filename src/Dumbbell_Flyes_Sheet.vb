@@ -930,7 +930,7 @@ Public Class Dumbbell_Flyes_Sheet
         If savecounter = 0 Then
             savecounter = 1
             ' Blank boxes become "0" so CInt below does not throw on empty text. An unused set is
-            ' therefore still inserted, with set_number 0, and autofill skips such rows.
+            ' therefore still inserted, with set_number 0, and autofill shows it blank.
             If TextBox1.Text = "" Then TextBox1.Text = 0
             If TextBox2.Text = "" Then TextBox2.Text = 0
             If TextBox3.Text = "" Then TextBox3.Text = 0
@@ -978,7 +978,7 @@ Public Class Dumbbell_Flyes_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today has no time part, so every set saved on the same day carries the same
-            ' date. The recall query cannot tell two same-day sessions apart.
+            ' date. The recall query tells two same-day sessions apart by row order.
             workout_date = Date.Today
 
 
@@ -1173,13 +1173,12 @@ Public Class Dumbbell_Flyes_Sheet
         sqlconnection.Open()
 
         'EXTRACT FROM DATABASE
-        sqlcmdText = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sqlcmdText = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
         sqlcmdText = sqlcmdText & "(exercise = ?"
-        ' Rows with set_number 0 come from sets saved with a blank Set box, and they are excluded
-        ' here. DISTINCT drops identical rows, such as the same set saved twice on one day. ORDER
-        ' BY date DESC, set_number puts the latest day's sets first, in set order. Only that day's
-        ' sets fill the slots; a slot it leaves over stays blank.
-        sqlcmdText = sqlcmdText & ") AND set_number!=0 ORDER BY date DESC,set_number"
+        ' Rows with set_number 0 come from sets saved with a blank Set box, and they are read
+        ' too. ORDER BY date DESC, exercise_id DESC puts the latest day's last save first, its
+        ' third set first. Only that day's sets fill the slots; a slot it leaves over stays blank.
+        sqlcmdText = sqlcmdText & ") ORDER BY date DESC,exercise_id DESC"
 
         sqlcmd = New SqlCeCommand(sqlcmdText, sqlconnection)
         ' Declared as NChar(35) like the exercise column. The value must match the exercise name
@@ -1196,7 +1195,7 @@ Public Class Dumbbell_Flyes_Sheet
             ' read and counted, but their values are not kept.
             If counter = 1 Then lastdate = CDate(sqldr("date"))
             If CDate(sqldr("date")) <> lastdate Then Exit While
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = CInt(sqldr("set_number"))
                 WEIGHT1 = CInt(sqldr("weight"))
                 REPS1 = CInt(sqldr("reps"))
@@ -1204,7 +1203,7 @@ Public Class Dumbbell_Flyes_Sheet
                 SET2 = CInt(sqldr("set_number"))
                 WEIGHT2 = CInt(sqldr("weight"))
                 REPS2 = CInt(sqldr("reps"))
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = CInt(sqldr("set_number"))
                 WEIGHT3 = CInt(sqldr("weight"))
                 REPS3 = CInt(sqldr("reps"))
@@ -1218,9 +1217,8 @@ Public Class Dumbbell_Flyes_Sheet
         sqlconnection.Close()
         End Try
 
-        ' Every row read has a non-zero set_number. SET1, SET2 and SET3 all being zero therefore
-        ' means no row has been read into any slot.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' counter still being 1 means no row has been read into any slot.
+        If counter = 1 Then
             MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
 

@@ -52,8 +52,8 @@ Public Class Dumbbell_Leg_Curls_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Filled by autofill from the first three rows read. They are class fields and are not reset
-    ''' between calls.
+    ''' Filled by autofill with the three lines of the last save. They are class fields and are
+    ''' not reset between calls.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1168,7 +1168,7 @@ Public Class Dumbbell_Leg_Curls_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today has no time part. Every save made on the same day gets the same date
-            ' value, and autofill can only order rows by that date.
+            ' value, and autofill orders rows by that date, then by exercise_id.
             workout_date = Date.Today
 
             Dim savemsg As MsgBoxResult
@@ -1352,7 +1352,7 @@ Public Class Dumbbell_Leg_Curls_Sheet
         End If
     End Sub
     ''' <summary>
-    ''' Fills the grid with the first three rows stored for this exercise on its latest date.
+    ''' Fills the grid with the three lines of the last save stored for this exercise.
     ''' </summary>
     Public Sub autofill()
         Dim counter As Integer = 1
@@ -1379,15 +1379,12 @@ Public Class Dumbbell_Leg_Curls_Sheet
         cnprimary = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         cnprimary.Open()
         Dim sqlcmnd As String
-        ' DISTINCT merges identical rows. For example, saving the same three sets twice on one day
-        ' gives three rows here, not six.
-        sqlcmnd = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        ' Rows saved from blank grid rows, all zeros, are left out.
-        sqlcmnd = sqlcmnd & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        ' Rows with the same date are ordered by set_number only. Two different saves on one day
-        ' therefore interleave. For example, sets 1,2,3 saved twice come back as 1,1,2,2,3,3, so
-        ' the grid shows two set-1 rows and one set-2 row.
-        sqlcmnd = sqlcmnd & ")  ORDER BY date DESC,set_number"
+        sqlcmnd = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        ' Rows saved from blank grid rows, all zeros, are read too and come back blank.
+        sqlcmnd = sqlcmnd & "(exercise = ?"
+        ' Rows with the same date come newest first, so the last save's three rows come first,
+        ' its third line first.
+        sqlcmnd = sqlcmnd & ")  ORDER BY date DESC,exercise_id DESC"
 
         Dim SqlCmd As New SqlCeCommand(sqlcmnd, cnprimary)
         SqlCmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1396,12 +1393,12 @@ Public Class Dumbbell_Leg_Curls_Sheet
 
 
         ' Only the first three rows of the latest date are used. If it has fewer than three
-        ' distinct rows, the remaining grid rows stay blank.
+        ' rows, the remaining grid rows stay blank.
         While reader.Read
             If counter = 1 Then lastdate = CDate(reader.Item("date"))
             If CDate(reader.Item("date")) <> lastdate Then Exit While
 
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = reader.Item("set_number")
                 WEIGHT1 = reader.Item("weight")
                 REPS1 = reader.Item("reps")
@@ -1409,7 +1406,7 @@ Public Class Dumbbell_Leg_Curls_Sheet
                 SET2 = reader.Item("set_number")
                 WEIGHT2 = reader.Item("weight")
                 REPS2 = reader.Item("reps")
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = reader.Item("set_number")
                 WEIGHT3 = reader.Item("weight")
                 REPS3 = reader.Item("reps")

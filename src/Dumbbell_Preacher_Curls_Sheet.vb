@@ -66,7 +66,7 @@ Public Class Dumbbell_Preacher_Curls_Sheet
     Private SET1 As Integer
     ''' <summary>
     ''' These fields hold the last-session rows read by autofill. Rows 1 to 3 of the query result go
-    ''' into the 1, 2 and 3 fields, and they keep their values between calls.
+    ''' into the 3, 2 and 1 fields, and they keep their values between calls.
     ''' </summary>
     Private WEIGHT1 As Integer
     Private REPS1 As Integer
@@ -1299,8 +1299,8 @@ Public Class Dumbbell_Preacher_Curls_Sheet
 
     End Sub
     ''' <summary>
-    ''' autofill loads the figures for this exercise into the nine boxes. It takes the first three
-    ''' rows of the query result from the newest day and shows them as sets 1 to 3.
+    ''' autofill loads the figures for this exercise into the nine boxes. It takes the three lines
+    ''' of the last save and shows them in their own rows.
     ''' </summary>
     Sub autofill()
         Dim thissql As String
@@ -1331,12 +1331,12 @@ Public Class Dumbbell_Preacher_Curls_Sheet
         Try
         myconnection.Open()
 
-        ' DISTINCT merges rows that share date, set number, weight and reps. Sorting by date
-        ' descending and then by set number puts the newest day's sets first, lowest set number
-        ' first. Rows saved from blank boxes, all zeros, are left out.
-        thissql = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        thissql = thissql & "(exercise = @exercise AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        thissql = thissql & ")  ORDER BY date DESC,set_number"
+        ' Sorting by date descending and then by exercise_id descending puts the newest day's
+        ' last save first, its third line first. Rows saved from blank boxes, all zeros, are read
+        ' too.
+        thissql = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        thissql = thissql & "(exercise = @exercise"
+        thissql = thissql & ")  ORDER BY date DESC,exercise_id DESC"
 
         mycommand = New SqlCeCommand(thissql, myconnection)
         ' The exercise is matched through the same NChar(35) parameter type used when the rows
@@ -1345,14 +1345,14 @@ Public Class Dumbbell_Preacher_Curls_Sheet
         mycommand.Parameters("@exercise").Value = thisexercise
         datareader = mycommand.ExecuteReader
 
-        ' Rows after the third are read but ignored. For example, rows (day 2, 1, 20, 10), (day 2,
-        ' 2, 20, 8), (day 2, 3, 22, 6), (day 1, 1, 18, 10) fill the three rows with the day 2
+        ' Rows after the third are read but ignored. For example, rows (day 2, 3, 22, 6), (day 2,
+        ' 2, 20, 8), (day 2, 1, 20, 10), (day 1, 1, 18, 10) fill the three rows with the day 2
         ' sets, and the day 1 row is skipped. If the newest day has fewer than three rows, the
         ' rest stay blank.
         Do While datareader.Read
             If Counter = 1 Then lastdate = CDate(datareader.Item("date"))
             If CDate(datareader.Item("date")) <> lastdate Then Exit Do
-            If Counter = 1 Then
+            If Counter = 3 Then
                 SET1 = CInt(datareader.Item("set_number"))
                 WEIGHT1 = CInt(datareader.Item("weight"))
                 REPS1 = CInt(datareader.Item("reps"))
@@ -1362,7 +1362,7 @@ Public Class Dumbbell_Preacher_Curls_Sheet
                 WEIGHT2 = CInt(datareader.Item("weight"))
                 REPS2 = CInt(datareader.Item("reps"))
             End If
-            If Counter = 3 Then
+            If Counter = 1 Then
                 SET3 = CInt(datareader.Item("set_number"))
                 WEIGHT3 = CInt(datareader.Item("weight"))
                 REPS3 = CInt(datareader.Item("reps"))

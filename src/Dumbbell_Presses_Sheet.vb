@@ -53,7 +53,8 @@ Partial Public Class Dumbbell_Presses_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' The first three rows read by autofill, in the same set, weight and reps layout as the boxes.
+    ''' The three lines of the last save read by autofill, in the same set, weight and reps layout
+    ''' as the boxes.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1068,8 +1069,8 @@ Partial Public Class Dumbbell_Presses_Sheet
             exSet3 = textbox7bValue    'save set
             exWeight3 = textbox8Value   ' save weight
             exReps3 = textbox9Value    'save reps
-            ' Date.Today has no time part, so every save on one day gets the same date. Autofill's
-            ' DISTINCT then folds rows saved twice that day with the same numbers into one.
+            ' Date.Today has no time part, so every save on one day gets the same date. Autofill
+            ' then tells saves of that day apart by row order.
             workout_date = Date.Today 'save workout date
 
             Dim result As MsgBoxResult
@@ -1307,13 +1308,13 @@ Partial Public Class Dumbbell_Presses_Sheet
         Try
         myConnection.Open()
 
-        ' Rows come newest date first, with set numbers ascending within a date. The first three
-        ' rows of the newest date fill rows 1 to 3 on screen, and any further rows are ignored. If
-        ' it has fewer than three distinct rows, the rest stay blank. Rows saved from untouched
-        ' rows, all zeros, are left out.
-        commandText = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        commandText = commandText & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        commandText = commandText & ")  ORDER BY date DESC,set_number"
+        ' Rows come newest date first, newest row first within a date. The first three rows are
+        ' the last save and fill rows 3 to 1 on screen, and any further rows are ignored. If the
+        ' newest date has fewer than three rows, the rest stay blank. Rows saved from untouched
+        ' rows, all zeros, are read too and show blank.
+        commandText = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        commandText = commandText & "(exercise = ?"
+        commandText = commandText & ")  ORDER BY date DESC,exercise_id DESC"
 
         Dim myCommand As New System.Data.SqlServerCe.SqlCeCommand(commandText, myConnection)
         myCommand.Parameters.Add(New SqlServerCe.SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1327,7 +1328,7 @@ Partial Public Class Dumbbell_Presses_Sheet
             If counter = 1 Then lastdate = CDate(myReader.Item("date"))
             If CDate(myReader.Item("date")) <> lastdate Then Exit While
 
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = CInt(myReader.Item("set_number"))
                 WEIGHT1 = CInt(myReader.Item("weight"))
                 REPS1 = CInt(myReader.Item("reps"))
@@ -1336,7 +1337,7 @@ Partial Public Class Dumbbell_Presses_Sheet
                 SET2 = CInt(myReader.Item("set_number"))
                 WEIGHT2 = CInt(myReader.Item("weight"))
                 REPS2 = CInt(myReader.Item("reps"))
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = CInt(myReader.Item("set_number"))
                 WEIGHT3 = CInt(myReader.Item("weight"))
                 REPS3 = CInt(myReader.Item("reps"))

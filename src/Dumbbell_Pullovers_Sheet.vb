@@ -1037,7 +1037,7 @@ Public Class Dumbbell_Pullovers_Sheet
             exWeight3 = textbox8Value
             exReps3 = textbox9Value
             ' Today carries no time of day, so every save on one day gets the same date value.
-            ' autofill cannot tell apart two sessions saved on the same day.
+            ' autofill tells apart two sessions saved on the same day by row order.
             workout_date = Today
             user_name = "xxx"
             thisexercise = "Dumbbell Pullovers"
@@ -1221,7 +1221,7 @@ Public Class Dumbbell_Pullovers_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the grid with the first three stored rows for this exercise on its newest date. Boxes
+    ''' Fills the grid with the three lines of the last save for this exercise. Boxes
     ''' are cleared before the read, so the grid never mixes typed and recalled values.
     ''' </summary>
     Sub autofill()
@@ -1250,14 +1250,13 @@ Public Class Dumbbell_Pullovers_Sheet
         connection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         Try
         connection.Open()
-        ' DISTINCT with ORDER BY date DESC, set_number puts the most recent date's sets first, in
-        ' set order, and shows identical rows saved twice on one day only once. If the latest date
-        ' has fewer than three rows, the rest stay blank. Rows saved from empty boxes, all zeros,
-        ' are left out.
-        Dim sql As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sql = sql & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        ' ORDER BY date DESC, exercise_id DESC puts the most recent date's last save first, its
+        ' third line first. If the latest date has fewer than three rows, the rest stay blank.
+        ' Rows saved from empty boxes, all zeros, are read too and show blank.
+        Dim sql As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sql = sql & "(exercise = ?"
 
-        sql = sql & ")  ORDER BY date DESC,set_number"
+        sql = sql & ")  ORDER BY date DESC,exercise_id DESC"
 
         command = New SqlCeCommand(sql, connection)
         ' Declared with the same type and length as the exercise parameter used when saving.
@@ -1268,7 +1267,7 @@ Public Class Dumbbell_Pullovers_Sheet
         While rc.Read()
             If counter = 1 Then lastdate = CDate(rc.Item("date"))
             If CDate(rc.Item("date")) <> lastdate Then Exit While
-            If (counter = 1) Then
+            If (counter = 3) Then
                 SET1 = CInt(rc.Item("set_number"))
                 WEIGHT1 = CInt(rc.Item("weight"))
                 REPS1 = CInt(rc.Item("reps"))
@@ -1276,7 +1275,7 @@ Public Class Dumbbell_Pullovers_Sheet
                 SET2 = CInt(rc.Item("set_number"))
                 WEIGHT2 = CInt(rc.Item("weight"))
                 REPS2 = CInt(rc.Item("reps"))
-            ElseIf (counter = 3) Then
+            ElseIf (counter = 1) Then
                 SET3 = CInt(rc.Item("set_number"))
                 WEIGHT3 = CInt(rc.Item("weight"))
                 REPS3 = CInt(rc.Item("reps"))

@@ -1024,8 +1024,8 @@ Public Class Dumbbell_Shrugs_Sheet
 
                 cmd1.Parameters.Item("user_name").Value = user_name
                 ' workout_date is Date.Today, with no time part. Every set saved on one day
-                ' therefore carries the same date, and autofill cannot tell two sessions of that
-                ' day apart.
+                ' therefore carries the same date, and autofill tells two sessions of that day
+                ' apart by row order.
                 cmd1.Parameters.Item("date").Value = workout_date
                 cmd1.Parameters.Item("exercise").Value = thisexercise
 
@@ -1098,8 +1098,8 @@ Public Class Dumbbell_Shrugs_Sheet
 
             customquestion = MsgBox("Your " & thisexercise & " sets have been saved. Will you be adding more sets for this exercise?", MsgBoxStyle.YesNo, "Workout Wizard")
 
-            ' Yes keeps the form for another batch. Those rows get today's date again, so on
-            ' recall they mix with the earlier batch by set number.
+            ' Yes keeps the form for another batch. Those rows get today's date again, and on
+            ' recall the later batch is the one shown.
             If customquestion = MsgBoxResult.Yes Then
 
                 TextBox1.Text = ""
@@ -1244,14 +1244,12 @@ Public Class Dumbbell_Shrugs_Sheet
         ' This connection is opened and closed within this method. A failure to open or query is
         ' not caught here and passes up to the CheckStateChanged handler.
         strSQLconnect.Open()
-        ' Rows sort newest date first, then by set_number within a date, and only the first three
-        ' rows of the newest date are used. If the newest date holds sets 1 and 2 and the date
-        ' before holds sets 1, 2 and 3, the slots get newest set 1, newest set 2, then a blank
-        ' row. DISTINCT folds rows that agree in date, set, weight and reps into one. Rows saved
-        ' from blank boxes, all zeros, are left out.
-        strSQL = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        strSQL = strSQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        strSQL = strSQL & ")  ORDER BY date DESC,set_number"
+        ' Rows sort newest date first, then newest row first within a date, and only the first
+        ' three rows of the newest date are used: the last save, its third line first. Rows saved
+        ' from blank boxes, all zeros, are read too, so a blank line comes back blank.
+        strSQL = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        strSQL = strSQL & "(exercise = ?"
+        strSQL = strSQL & ")  ORDER BY date DESC,exercise_id DESC"
         strSQLcmnd = New System.Data.SqlServerCe.SqlCeCommand(strSQL, strSQLconnect)
         strSQLcmnd.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("exercise", System.Data.SqlDbType.NChar, 35))
         ' The value must match the exercise text stored by the save handler. The NChar size of 35
@@ -1265,7 +1263,7 @@ Public Class Dumbbell_Shrugs_Sheet
             If CDate(strSQLdatareader("date")) <> lastdate Then Exit While
 
             ' exdifcounter picks the slot for each row; rows after the third are read and skipped.
-            If exdifcounter = 1 Then
+            If exdifcounter = 3 Then
 
                 SET1 = CInt(strSQLdatareader("set_number"))
                 WEIGHT1 = CInt(strSQLdatareader("weight"))
@@ -1277,7 +1275,7 @@ Public Class Dumbbell_Shrugs_Sheet
                 WEIGHT2 = CInt(strSQLdatareader("weight"))
                 REPS2 = CInt(strSQLdatareader("reps"))
 
-            ElseIf exdifcounter = 3 Then
+            ElseIf exdifcounter = 1 Then
 
                 SET3 = CInt(strSQLdatareader("set_number"))
                 WEIGHT3 = CInt(strSQLdatareader("weight"))

@@ -1222,8 +1222,8 @@ Partial Public Class Dumbbell_Squats_Sheet
             exReps3 = textbox9Value
 
             ' Today carries no time of day, so every save on one day gets the same date value.
-            ' autofill selects DISTINCT over this date, so the same set, weight and reps saved
-            ' twice on one day come back as one row.
+            ' autofill orders the rows of this date by exercise_id, so the last save of the day
+            ' comes back.
             workout_date = System.DateTime.Today
             Dim sessionDate As Date = workout_date
             user_name = "xxx"
@@ -1399,10 +1399,10 @@ Partial Public Class Dumbbell_Squats_Sheet
 
 #Region " AutoFill Sub "
     ''' <summary>
-    ''' Loads up to three rows for this exercise into the boxes, newest date first and by set number
-    ''' within a date. Only the newest date's rows are used, and after the third they are read and
-    ''' ignored. If the newest date has fewer than three distinct rows, the remaining slots stay
-    ''' blank.
+    ''' Loads up to three rows for this exercise into the boxes, newest date first and newest row
+    ''' first within a date, so the last save's three lines fill their own rows. Only the newest
+    ''' date's rows are used, and after the third they are read and ignored. If the newest date has
+    ''' fewer than three rows, the remaining slots stay blank.
     ''' </summary>
     Sub autofill()
         Dim mCmd As SqlCeCommand
@@ -1430,12 +1430,12 @@ Partial Public Class Dumbbell_Squats_Sheet
         mConn = New SqlCeConnection("Data Source=" & "\My Documents\pww_dbase.sdf")
         mConn.Open()
         Dim strSQL As String
-        ' DISTINCT drops exact repeats saved on the same day. ORDER BY date DESC puts the latest
-        ' day first, and set_number orders the rows within it. Rows saved from blank boxes, all
-        ' zeros, are left out.
-        strSQL = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        strSQL = strSQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        strSQL = strSQL & ")  ORDER BY date DESC,set_number"
+        ' ORDER BY date DESC puts the latest day first, and exercise_id DESC puts the last save's
+        ' rows first within it, its third line first. Rows saved from blank boxes, all zeros, are
+        ' read too.
+        strSQL = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        strSQL = strSQL & "(exercise = ?"
+        strSQL = strSQL & ")  ORDER BY date DESC,exercise_id DESC"
         mCmd = New SqlCeCommand(strSQL, mConn)
         mCmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         mCmd.Parameters.Item("exercise").Value = thisexercise
@@ -1446,7 +1446,7 @@ Partial Public Class Dumbbell_Squats_Sheet
             If counter = 1 Then lastdate = CDate(mDr("date"))
             If CDate(mDr("date")) <> lastdate Then Exit While
             'Pull data from the data reader here
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = mDr("set_number")
                 WEIGHT1 = mDr("weight")
                 REPS1 = mDr("reps")
@@ -1455,7 +1455,7 @@ Partial Public Class Dumbbell_Squats_Sheet
                 SET2 = mDr("set_number")
                 WEIGHT2 = mDr("weight")
                 REPS2 = mDr("reps")
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = mDr("set_number")
                 WEIGHT3 = mDr("weight")
                 REPS3 = mDr("reps")

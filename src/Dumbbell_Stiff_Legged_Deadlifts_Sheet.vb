@@ -1125,7 +1125,7 @@ Public Class Dumbbell_Stiff_Legged_Deadlifts_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today has no time part, so every save on the same day carries the same date
-            ' value. Within a day, recall can order sets only by set_number.
+            ' value. Within a day, recall orders sets by exercise_id, newest save first.
             workout_date = Date.Today
 
 
@@ -1293,7 +1293,7 @@ Public Class Dumbbell_Stiff_Legged_Deadlifts_Sheet
         End If
     End Sub
     ''' <summary>
-    ''' Fills the nine boxes from the first three rows stored for this exercise on its newest date.
+    ''' Fills the nine boxes from the three lines of the last save stored for this exercise.
     ''' Only exercise is filtered, so rows under every user name are matched.
     ''' </summary>
     Public Sub autofill()
@@ -1314,14 +1314,13 @@ Public Class Dumbbell_Stiff_Legged_Deadlifts_Sheet
         SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         Dim db As SqlCeConnection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         db.Open()
-        ' DISTINCT drops rows that repeat date, set number, weight and reps, so two identical sets
-        ' on one day come back once. Rows come newest date first, then by ascending set_number,
-        ' and only the first three of the newest day are used. If it has fewer than three distinct
-        ' rows, the rest stay blank. A row saved blank, (0, 0, 0), is left out, so a day saved as
+        ' Rows come newest date first, then newest row first, and only the first three of the
+        ' newest day are used: the last save, its third line first. If it has fewer than three
+        ' rows, the rest stay blank. A row saved blank, (0, 0, 0), is read too, so a day saved as
         ' (1, 20, 10) plus two blank rows reads back as (1, 20, 10) in slot one.
-        Dim sqlSTRING As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sqlSTRING = sqlSTRING & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        sqlSTRING = sqlSTRING & ")  ORDER BY date DESC,set_number"
+        Dim sqlSTRING As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sqlSTRING = sqlSTRING & "(exercise = ?"
+        sqlSTRING = sqlSTRING & ")  ORDER BY date DESC,exercise_id DESC"
         Dim sqlCOMMAND As New SqlCeCommand(sqlSTRING, db)
         sqlCOMMAND.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35)).Value = thisexercise
         Dim sqlREADER As SqlCeDataReader = sqlCOMMAND.ExecuteReader
@@ -1330,7 +1329,7 @@ Public Class Dumbbell_Stiff_Legged_Deadlifts_Sheet
             ' slot that gets no row this time is blank.
             If setcount = 1 Then lastdate = CDate(sqlREADER("date"))
             If CDate(sqlREADER("date")) <> lastdate Then Exit While
-            If setcount = 1 Then
+            If setcount = 3 Then
                 SET1 = sqlREADER("set_number")
                 WEIGHT1 = sqlREADER("weight")
                 REPS1 = sqlREADER("reps")
@@ -1338,7 +1337,7 @@ Public Class Dumbbell_Stiff_Legged_Deadlifts_Sheet
                 SET2 = sqlREADER("set_number")
                 WEIGHT2 = sqlREADER("weight")
                 REPS2 = sqlREADER("reps")
-            ElseIf setcount = 3 Then
+            ElseIf setcount = 1 Then
                 SET3 = sqlREADER("set_number")
                 WEIGHT3 = sqlREADER("weight")
                 REPS3 = sqlREADER("reps")

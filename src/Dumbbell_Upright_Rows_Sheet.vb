@@ -1120,7 +1120,7 @@ Partial Public Class Dumbbell_Upright_Rows_Sheet
 
 
             ' Date.Today carries no time of day, so every save made on one day has the same date
-            ' value. autofill orders by that date alone.
+            ' value. autofill orders by that date, then by exercise_id.
             workout_date = Date.Today
 
             ' Every row gets this fixed user name; autofill does not filter on user name.
@@ -1329,7 +1329,7 @@ Partial Public Class Dumbbell_Upright_Rows_Sheet
     End Sub
 
     ''' <summary>
-    ''' Loads up to three sets from the newest date's rows for this exercise into the nine fields.
+    ''' Loads the three sets of the last save for this exercise into the nine fields.
     ''' Zero values are shown as empty.
     ''' </summary>
     Sub autofill()
@@ -1359,13 +1359,12 @@ Partial Public Class Dumbbell_Upright_Rows_Sheet
                                       "Data Source=\My Documents\pww_dbase.sdf")
         myconnection.Open()
         Dim queryString As String
-        ' DISTINCT merges rows that match on date, set, weight and reps, so identical sets saved
-        ' on the same day load only once. Rows for every user name are read for this exercise.
-        ' Rows come newest date first, then by set_number ascending. When one day holds several
-        ' saves, their rows mix by set number. Zero rows from empty fields are left out.
-        queryString = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        queryString = queryString & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        queryString = queryString & ") " & " ORDER BY date DESC,set_number"
+        ' Rows for every user name are read for this exercise. Rows come newest date first, then
+        ' newest row first. When one day holds several saves, the last save's rows come first,
+        ' its third set first. Zero rows from empty fields are read too.
+        queryString = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        queryString = queryString & "(exercise = ?"
+        queryString = queryString & ") " & " ORDER BY date DESC,exercise_id DESC"
         Dim mycommand As _
                       New System.Data.SqlServerCe.SqlCeCommand(queryString, _
                                                      myconnection)
@@ -1376,13 +1375,13 @@ Partial Public Class Dumbbell_Upright_Rows_Sheet
         mycommand.Parameters("exercise").Value = thisexercise
         Dim reader As System.Data.SqlServerCe.SqlCeDataReader = _
         mycommand.ExecuteReader()
-        ' Only the first three rows of the newest date are used. Example: rows (1,20,10),
-        ' (2,20,8), (3,15,8) and an older (1,20,10) fill the three sets, and the fourth row is
+        ' Only the first three rows of the newest date are used. Example: rows (3,15,8),
+        ' (2,20,8), (1,20,10) and an older (1,20,10) fill the three sets, and the fourth row is
         ' dropped. When the newest date has fewer than three rows, the remaining sets stay 0.
         While reader.Read()
             If countset = 1 Then lastdate = CDate(reader.Item("date"))
             If CDate(reader.Item("date")) <> lastdate Then Exit While
-            If countset = 1 Then
+            If countset = 3 Then
                 SET1 = reader.Item("set_number")
                 WEIGHT1 = reader.Item("weight")
                 REPS1 = reader.Item("reps")
@@ -1390,7 +1389,7 @@ Partial Public Class Dumbbell_Upright_Rows_Sheet
                 SET2 = reader.Item("set_number")
                 WEIGHT2 = reader.Item("weight")
                 REPS2 = reader.Item("reps")
-            ElseIf countset = 3 Then
+            ElseIf countset = 1 Then
                 SET3 = reader.Item("set_number")
                 WEIGHT3 = reader.Item("weight")
                 REPS3 = reader.Item("reps")

@@ -1219,7 +1219,7 @@ Public Class Dumbbell_Wrist_Curls_Sheet
 
 
     ''' <summary>
-    ''' Fills the 3x3 grid from the newest date's rows stored for this exercise. It opens its own
+    ''' Fills the 3x3 grid from the last save's rows stored for this exercise. It opens its own
     ''' connection, and a database error here is not caught and leaves this method.
     ''' </summary>
     Public Sub autofill()
@@ -1257,19 +1257,17 @@ Public Class Dumbbell_Wrist_Curls_Sheet
         'this code will build the exercise history screen to display data for the specific exercise
         sqlCon = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         sqlCon.Open()
-        Dim strSQL As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
+        Dim strSQL As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
 
         ' The exercise name is passed as a parameter, so its text never becomes part of the SQL
         ' string.
-        ' Rows saved from blank boxes, all zeros, are left out.
-        strSQL = strSQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        ' Rows come newest date first, then by set_number, and only the first three are kept. Save
-        ' stores Date.Today, so all saves on one day share one date. After two saves that day with
-        ' different weights, the first three rows can be set 1, set 1, set 2, drawn from both
-        ' saves. Rows with the same date and set_number come in no fixed order. DISTINCT merges
-        ' only rows identical in all four columns. Only the newest date's rows are kept; if it has
-        ' fewer than three, the remaining slots stay blank.
-        strSQL = strSQL & ")  ORDER BY date DESC,set_number"
+        ' Rows saved from blank boxes, all zeros, are read too.
+        strSQL = strSQL & "(exercise = ?"
+        ' Rows come newest date first, then newest row first, and only the first three are kept.
+        ' Save stores Date.Today, so all saves on one day share one date; the first three rows are
+        ' the last save that day, its third line first. Only the newest date's rows are kept; if
+        ' it has fewer than three, the remaining slots stay blank.
+        strSQL = strSQL & ")  ORDER BY date DESC,exercise_id DESC"
 
         'Execute an SqlCommand to retrieve exercise history from the database
         cmdRetrieveAllExerciseData = New SqlCeCommand(strSQL, sqlCon)
@@ -1281,7 +1279,7 @@ Public Class Dumbbell_Wrist_Curls_Sheet
             If i = 1 Then lastdate = CDate(myReader.Item("date"))
             If CDate(myReader.Item("date")) <> lastdate Then Exit Do
 
-            If i = 1 Then
+            If i = 3 Then
                 SET1 = CInt(myReader.Item("set_number"))
                 WEIGHT1 = CInt(myReader.Item("weight"))
                 REPS1 = CInt(myReader.Item("reps"))
@@ -1289,7 +1287,7 @@ Public Class Dumbbell_Wrist_Curls_Sheet
                 SET2 = CInt(myReader.Item("set_number"))
                 WEIGHT2 = CInt(myReader.Item("weight"))
                 REPS2 = CInt(myReader.Item("reps"))
-            ElseIf i = 3 Then
+            ElseIf i = 1 Then
                 SET3 = CInt(myReader.Item("set_number"))
                 WEIGHT3 = CInt(myReader.Item("weight"))
                 REPS3 = CInt(myReader.Item("reps"))

@@ -1064,10 +1064,8 @@ Public Class Floor_Crunches_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today carries no time of day, so every save made on one day stores the same
-            ' date value. Recall sorts by date first, so rows from two saves on the same day are
-            ' ordered only by set_number. For example, saving sets 1, 2, 3 at weight 20 and later
-            ' 1, 2, 3 at weight 25 on the same day recalls as the two set-1 rows followed by one
-            ' set-2 row.
+            ' date value. Recall sorts by date first, then by exercise_id, so of two saves on the
+            ' same day the later one is recalled.
             workout_date = Date.Today()
 
             Dim mbresult As MsgBoxResult
@@ -1268,8 +1266,8 @@ Public Class Floor_Crunches_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the nine boxes from the first three rows stored for this exercise on the newest date.
-    ''' When the newest date has fewer than three distinct rows, the rest stay blank.
+    ''' Fills the nine boxes from the three lines of the last save stored for this exercise.
+    ''' When the newest date has fewer than three rows, the rest stay blank.
     ''' </summary>
     Public Sub autofill()
 
@@ -1301,13 +1299,12 @@ Public Class Floor_Crunches_Sheet
         connection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         connection.Open()
 
-        ' DISTINCT drops rows whose date, set number, weight and reps all match. For example, the
-        ' same three sets saved twice on one day come back once each. Rows saved from a blank set
-        ' line, all zeros, are left out.
-        Dim sql As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sql &= "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        ' Rows come newest date first, and within a date, lowest set number first.
-        sql &= ")  ORDER BY date DESC,set_number"
+        ' Rows saved from a blank set line, all zeros, are read too.
+        Dim sql As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sql &= "(exercise = ?"
+        ' Rows come newest date first, and within a date, newest row first: the last save, its
+        ' third line first.
+        sql &= ")  ORDER BY date DESC,exercise_id DESC"
         command = New SqlCeCommand(sql, connection)
         command.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         command.Parameters("exercise").Value = thisexercise
@@ -1318,7 +1315,7 @@ Public Class Floor_Crunches_Sheet
             If chkCounter = 1 Then lastdate = CDate(reader("date"))
             If CDate(reader("date")) <> lastdate Then Exit Do
             ' chkCounter starts at 1 and counts the rows read.
-            If chkCounter = 1 Then
+            If chkCounter = 3 Then
                 ' The columns come back as objects and are converted to Integer on assignment, so
                 ' a NULL in any of them would fail the conversion.
                 SET1 = reader("set_number")
@@ -1330,7 +1327,7 @@ Public Class Floor_Crunches_Sheet
                 WEIGHT2 = reader("weight")
                 REPS2 = reader("reps")
 
-            ElseIf chkCounter = 3 Then
+            ElseIf chkCounter = 1 Then
                 SET3 = reader("set_number")
                 WEIGHT3 = reader("weight")
                 REPS3 = reader("reps")

@@ -56,7 +56,8 @@ Public Class Front_Dumbbell_Raises_Sheet
     'for auto filling
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Holds the first three rows read by autofill. These fields are not cleared between calls.
+    ''' Holds the three lines of the last save read by autofill. These fields are not cleared
+    ''' between calls.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1303,7 +1304,7 @@ Public Class Front_Dumbbell_Raises_Sheet
                 ' Set the parameter values.
                 myCommand.Parameters("user_name").Value = user_name
                 ' Date.Today carries no time of day, so every save on the same day writes the same
-                ' date. Autofill then reads all of that day's saves as one session.
+                ' date. Autofill then tells that day's saves apart by row order.
                 myCommand.Parameters("date").Value = workout_date
                 myCommand.Parameters("exercise").Value = thisexercise
                 ' Row one always comes from TextBox1/2/3, even if it was left blank and became 0.
@@ -1470,8 +1471,8 @@ Public Class Front_Dumbbell_Raises_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the sheet from the most recent date's rows for this exercise. It uses only the first
-    ''' three.
+    ''' Fills the sheet from the last save's rows for this exercise. It uses only the first three
+    ''' rows read.
     ''' </summary>
     Sub autofill()
         'fills in the sheet with the last set for this exercise
@@ -1501,15 +1502,14 @@ Public Class Front_Dumbbell_Raises_Sheet
         myConnection.Open()
 
         Dim sql As String
-        ' DISTINCT works on date, set_number, weight and reps. Identical sets logged on the same
-        ' day collapse into one row. Newest date comes first; within a date, rows sort by set
-        ' number. Rows saved from blank lines, (0,0,0), are left out. Example: one save with only
-        ' set 1 filled puts (1,w,r) in row one of the sheet.
-        sql = "SELECT DISTINCT date,set_number,weight,reps " & _
+        ' Newest date comes first; within a date, the newest row comes first, so the last save
+        ' is read third line first. Rows saved from blank lines, (0,0,0), are read too. Example:
+        ' one save with only set 1 filled puts (1,w,r) in row one of the sheet.
+        sql = "SELECT date,set_number,weight,reps " & _
           "FROM workout_ppc " & _
           "WHERE "
-        sql = sql & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        sql = sql & ") " & " ORDER BY date DESC,set_number"
+        sql = sql & "(exercise = ?"
+        sql = sql & ") " & " ORDER BY date DESC,exercise_id DESC"
         myCommand = New SqlCeCommand(sql, myConnection)
         ' Length 35 matches the exercise parameter used by the inserts.
         myCommand.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1517,12 +1517,12 @@ Public Class Front_Dumbbell_Raises_Sheet
 
         myReader = myCommand.ExecuteReader()
 
-        ' If the newest date has fewer than three distinct rows, the remaining sheet rows stay
+        ' If the newest date has fewer than three rows, the remaining sheet rows stay
         ' blank.
         Do While myReader.Read()       'some rows in database are returned between 1 and 3
             If counter = 1 Then lastdate = CDate(myReader("date"))
             If CDate(myReader("date")) <> lastdate Then Exit Do
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = myReader("set_number")       'set 1
                 WEIGHT1 = myReader("weight")        'w 1
                 REPS1 = myReader("reps")            'r 1
@@ -1530,7 +1530,7 @@ Public Class Front_Dumbbell_Raises_Sheet
                 SET2 = myReader("set_number")       'set 2
                 WEIGHT2 = myReader("weight")        'w 2
                 REPS2 = myReader("reps")            'r 2
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = myReader("set_number")       'set 3
                 WEIGHT3 = myReader("weight")        'w 3
                 REPS3 = myReader("reps")            'r 3
