@@ -1188,8 +1188,8 @@ Partial Public Class Front_Squats_Sheet
       End If
    End Sub
    ''' <summary>
-   ''' autofill fills the sheet from the first three rows stored for thisexercise on its newest
-   ''' date. A stored 0 is shown as an empty box.
+   ''' autofill fills the sheet with the three lines of the last save stored for thisexercise.
+   ''' A stored 0 is shown as an empty box.
    ''' </summary>
    Public Sub autofill()
 
@@ -1215,23 +1215,22 @@ Partial Public Class Front_Squats_Sheet
       SQLCEdbased = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
       SQLCEdbased.Open()
 
-      ' DISTINCT merges identical set rows saved more than once on one day. The rows are newest
-      ' date first, then by set number within a date. Fully blank sets, rows of zeros, are left
-      ' out.
-      Dim sqlstring As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-      sqlstring = sqlstring & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-      sqlstring = sqlstring & ")  ORDER BY date DESC,set_number"
+      ' The rows are newest date first, then newest row first within a date, so the last save
+      ' comes first, its third line first. Fully blank sets are stored as zeros and read too.
+      Dim sqlstring As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+      sqlstring = sqlstring & "(exercise = ?"
+      sqlstring = sqlstring & ")  ORDER BY date DESC,exercise_id DESC"
       Dim SQLCEcmd As SqlCeCommand = New SqlCeCommand(sqlstring, SQLCEdbased)
       SQLCEcmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
       SQLCEcmd.Parameters("exercise").Value = thisexercise
 
       Dim SQLCEreader As SqlCeDataReader = SQLCEcmd.ExecuteReader()
-      ' Only the first three rows of the newest date are used. If it holds fewer than three
-      ' distinct rows, the rest stay blank.
+      ' Only the first three rows of the newest date are used, the third line of the save first.
+      ' If it holds fewer than three rows, the rest stay blank.
       While SQLCEreader.Read()
          If SetNumber = 1 Then lastdate = CDate(SQLCEreader("date"))
          If CDate(SQLCEreader("date")) <> lastdate Then Exit While
-         If SetNumber = 1 Then
+         If SetNumber = 3 Then
             SET1 = SQLCEreader("set_number")
             WEIGHT1 = SQLCEreader("weight")
             REPS1 = SQLCEreader("reps")
@@ -1239,7 +1238,7 @@ Partial Public Class Front_Squats_Sheet
             SET2 = SQLCEreader("set_number")
             WEIGHT2 = SQLCEreader("weight")
             REPS2 = SQLCEreader("reps")
-         ElseIf SetNumber = 3 Then
+         ElseIf SetNumber = 1 Then
             SET3 = SQLCEreader("set_number")
             WEIGHT3 = SQLCEreader("weight")
             REPS3 = SQLCEreader("reps")

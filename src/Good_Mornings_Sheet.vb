@@ -1115,7 +1115,7 @@ Public Class Good_Mornings_Sheet
             exReps3 = textbox9Value
 
             ' Today's date has no time part. All saves made on one day carry the same date, and
-            ' autofill can order them only by set_number within that day.
+            ' autofill orders them by exercise_id within that day.
             workout_date = DateTime.Today
             ' Every row is written under this fixed user name. The read in autofill does not
             ' filter on user name.
@@ -1307,7 +1307,7 @@ Public Class Good_Mornings_Sheet
 
     ''' <summary>
     ''' Loads the newest rows saved for this exercise into the sheet. Rows come newest date first,
-    ''' then by set_number. Only the first three of the newest date are used.
+    ''' then newest row first. Only the first three, the last save's lines, are used.
     ''' </summary>
     Public Sub autofill()
 
@@ -1340,12 +1340,11 @@ Public Class Good_Mornings_Sheet
 
         cn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         cn.Open()
-        ' DISTINCT drops rows with the same date, set, weight and reps. Saving an identical sheet
-        ' twice in one day therefore shows it once. Rows saved from blank boxes, all zeros, are
-        ' left out.
-        Dim strSQL As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        strSQL = strSQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        strSQL = strSQL & ")  ORDER BY date DESC,set_number"
+        ' Each save writes three rows, blank boxes as zeros, so the three newest rows are the last
+        ' save, its third line first.
+        Dim strSQL As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        strSQL = strSQL & "(exercise = ?"
+        strSQL = strSQL & ")  ORDER BY date DESC,exercise_id DESC"
         cmd = New SqlCeCommand(strSQL, cn)
         ' Same type and length as the exercise parameter used by the inserts; keep the two in
         ' step.
@@ -1355,7 +1354,7 @@ Public Class Good_Mornings_Sheet
         While reader.Read()
             If cpccount = 1 Then lastdate = CDate(reader("date"))
             If CDate(reader("date")) <> lastdate Then Exit While
-            If cpccount = 1 Then
+            If cpccount = 3 Then
                 ' Columns are read by name and converted to Integer here.
                 SET1 = reader("set_number")
                 WEIGHT1 = reader("weight")
@@ -1366,7 +1365,7 @@ Public Class Good_Mornings_Sheet
                 WEIGHT2 = reader("weight")
                 REPS2 = reader("reps")
 
-            ElseIf cpccount = 3 Then
+            ElseIf cpccount = 1 Then
                 SET3 = reader("set_number")
                 WEIGHT3 = reader("weight")
                 REPS3 = reader("reps")

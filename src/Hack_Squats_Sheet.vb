@@ -1044,8 +1044,8 @@ Partial Public Class Hack_Squats_Sheet
 
 
     ''' <summary>
-    ''' Fills the nine boxes with the first three rows stored for this exercise, taken from the
-    ''' newest date only. Any user's rows can match.
+    ''' Fills the nine boxes with the three rows of the last save for this exercise, taken from
+    ''' the newest date only. Any user's rows can match.
     ''' </summary>
     Public Sub autofill()
         Dim counter As Integer = 1
@@ -1063,27 +1063,25 @@ Partial Public Class Hack_Squats_Sheet
         SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         CN.Open()
         Dim sSQL As String
-        ' DISTINCT drops identical rows, such as the same set saved twice on the same day. Rows
-        ' saved from blank boxes, all zeros, are left out.
-        sSQL = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sSQL += "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        ' Rows saved from blank boxes, all zeros, are read too, so each save is three rows.
+        sSQL = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sSQL += "(exercise = ?"
 
-        ' Newest date first, then ascending set_number within a date. If the newest date has more
-        ' than three distinct rows, only the three with the lowest set numbers are shown. If it
-        ' has fewer, the remaining slots stay blank. Example: today set 1 alone fills the first
-        ' slot, and yesterday's sets are not shown.
-        sSQL += ")  ORDER BY date DESC,set_number"
+        ' Newest date first, then descending exercise_id within a date, so the last save comes
+        ' first, its third line first. Example: two saves today show only the second one, and
+        ' yesterday's sets are not shown.
+        sSQL += ")  ORDER BY date DESC,exercise_id DESC"
 
         Dim CMD As New SqlCeCommand(sSQL, CN)
         CMD.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         CMD.Parameters("exercise").Value = thisexercise
         Dim DR As SqlCeDataReader = CMD.ExecuteReader
-        ' Only the first three rows of the newest date are kept.
+        ' Only the first three rows of the newest date are kept, the third line first.
         While DR.Read
             If counter = 1 Then lastdate = CDate(DR("date"))
             If CDate(DR("date")) <> lastdate Then Exit While
 
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = CType(DR("set_number"), Integer)
                 WEIGHT1 = CType(DR("weight"), Integer)
                 REPS1 = CType(DR("reps"), Integer)
@@ -1091,7 +1089,7 @@ Partial Public Class Hack_Squats_Sheet
                 SET2 = CType(DR("set_number"), Integer)
                 WEIGHT2 = CType(DR("weight"), Integer)
                 REPS2 = CType(DR("reps"), Integer)
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = CType(DR("set_number"), Integer)
                 WEIGHT3 = CType(DR("weight"), Integer)
                 REPS3 = CType(DR("reps"), Integer)

@@ -48,7 +48,7 @@ Public Class Hammer_Curls_Sheet
     ''' </summary>
     Private checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Rows read by autofill, in query order. A 0 stands for no value and shows as an empty box.
+    ''' Lines of the last save read by autofill. A 0 stands for no value and shows as an empty box.
     ''' </summary>
     Private SET1 As Integer
     Private WEIGHT1 As Integer
@@ -1082,7 +1082,7 @@ Public Class Hammer_Curls_Sheet
             exWeight3 = textbox8Value
             exReps3 = textbox9Value
             ' Date.Today has no time part, so every save made on one day carries the same date.
-            ' Autofill sorts on this column, so all saves from one day count as one session.
+            ' Autofill sorts on this column, then on exercise_id, so a day's last save is first.
             workout_date = Date.Today
             Dim response As MsgBoxResult
             user_name = "xxx"
@@ -1305,13 +1305,12 @@ Public Class Hammer_Curls_Sheet
         SSCconnection = New SqlServerCe.SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         SSCconnection.Open()
         Dim SelectQuery As String
-        ' DISTINCT drops rows that are equal in date, set, weight and reps, such as the same sets
-        ' saved twice on one day. Rows come newest date first, then by set number within a date.
-        ' Only the first three of the latest date are shown, and if it has fewer than three rows
-        ' the rest stay blank. Rows saved from empty boxes, all zeros, are left out.
-        SelectQuery = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        SelectQuery = SelectQuery & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        SelectQuery = SelectQuery & ")  ORDER BY date DESC,set_number"
+        ' Rows come newest date first, then newest row first within a date. Each save writes
+        ' three rows, empty boxes as zeros, so the first three are the last save, its third line
+        ' first.
+        SelectQuery = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        SelectQuery = SelectQuery & "(exercise = ?"
+        SelectQuery = SelectQuery & ")  ORDER BY date DESC,exercise_id DESC"
 
         'Command and Reader objects
         SSCcommand = New SqlServerCe.SqlCeCommand(SelectQuery, SSCconnection)
@@ -1325,7 +1324,7 @@ Public Class Hammer_Curls_Sheet
         Do While SSCreader.Read()
             If counter = 1 Then lastdate = CDate(SSCreader("date"))
             If CDate(SSCreader("date")) <> lastdate Then Exit Do
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = SSCreader("set_number")
                 WEIGHT1 = SSCreader("weight")
                 REPS1 = SSCreader("reps")
@@ -1333,7 +1332,7 @@ Public Class Hammer_Curls_Sheet
                 SET2 = SSCreader("set_number")
                 WEIGHT2 = SSCreader("weight")
                 REPS2 = SSCreader("reps")
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = SSCreader("set_number")
                 WEIGHT3 = SSCreader("weight")
                 REPS3 = SSCreader("reps")

@@ -1062,7 +1062,7 @@ Public Class Hyperextensions_Sheet
                 command1.Parameters.Add(New SqlCeParameter("reps", SqlDbType.Int))
                 command1.Parameters("user_name").Value = user_name
                 ' Date.Today has no time part. All sets saved on one day share one date value, and
-                ' autofill cannot tell two saves on the same day apart.
+                ' autofill tells two saves on the same day apart by exercise_id.
                 command1.Parameters("date").Value = workout_date
                 command1.Parameters("exercise").Value = thisexercise
                 command1.Parameters("set_number").Value = exSet1
@@ -1181,7 +1181,7 @@ Public Class Hyperextensions_Sheet
     ''' </summary>
     Private checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Rows read by autofill. Slot n holds the n-th row of the query result.
+    ''' Rows read by autofill. Slot n holds line n of the last save.
     ''' </summary>
     Private SET1 As Integer
     Private WEIGHT1 As Integer
@@ -1258,22 +1258,21 @@ Public Class Hyperextensions_Sheet
         ' Must name the same database file as the save in PictureBox13_Clicked.
         connection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         connection.Open()
-        ' DISTINCT over date, set, weight and reps merges identical rows, so the same sets saved
-        ' twice on one day come back once. Rows are ordered newest date first, then by set number
-        ' within a date. Blank set rows, saved as zeros, are left out.
-        ex_selected = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        ex_selected = ex_selected & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        ex_selected = ex_selected & ") " & " ORDER BY date DESC,set_number"
+        ' Rows are ordered newest date first, then newest row first within a date, so the last
+        ' save comes first, its third line first. Blank set rows, saved as zeros, are read too.
+        ex_selected = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        ex_selected = ex_selected & "(exercise = ?"
+        ex_selected = ex_selected & ") " & " ORDER BY date DESC,exercise_id DESC"
         selectCommand = New SqlCeCommand(ex_selected, connection)
         selectCommand.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         selectCommand.Parameters("exercise").Value = thisexercise
         reader = selectCommand.ExecuteReader()
-        ' Only the first three rows of the newest date are used. If it has fewer than three
-        ' distinct rows, the remaining slots stay blank.
+        ' Only the first three rows of the newest date are used, the last save's third line
+        ' first. If it has fewer than three rows, the remaining slots stay blank.
         While reader.Read()
             If counter = 1 Then lastdate = CDate(reader("date"))
             If CDate(reader("date")) <> lastdate Then Exit While
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = reader("set_number")
                 WEIGHT1 = reader("weight")
                 REPS1 = reader("reps")
@@ -1283,7 +1282,7 @@ Public Class Hyperextensions_Sheet
                 WEIGHT2 = reader("weight")
                 REPS2 = reader("reps")
 
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = reader("set_number")
                 WEIGHT3 = reader("weight")
                 REPS3 = reader("reps")

@@ -35,7 +35,7 @@ Partial Public Class Incline_Bench_Press_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' The first three rows read by autofill, in the same row order as the boxes.
+    ''' The last save's three rows read by autofill, in the same row order as the boxes.
     ''' </summary>
     Dim SET1, WEIGHT1, REPS1, SET2, WEIGHT2, REPS2, SET3, WEIGHT3, REPS3 As Integer
 
@@ -1522,14 +1522,13 @@ Partial Public Class Incline_Bench_Press_Sheet
         Try
         conn_local2.Open()
 
-        ' DISTINCT drops rows that repeat the same date, set, weight and reps. Saves store the day
-        ' with no time, so ORDER BY date DESC puts the newest day first, and set_number orders the
-        ' sets within it. Only the first three rows of the newest day are kept. If it has only
-        ' sets 1 and 2, the third row stays blank. If it has more than three, the rest are not
-        ' shown. Rows saved from blank boxes, all zeros, are left out.
-        sql = "SELECT DISTINCT date,set_number,weight,reps" + " FROM workout_ppc" + " WHERE "
-        sql = sql + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        sql = sql + ")  ORDER BY date DESC,set_number"
+        ' Saves store the day with no time, so ORDER BY date DESC puts the newest day first, and
+        ' exercise_id DESC puts the newest rows first within it. Each save writes three rows,
+        ' blank boxes as zeros, so the first three rows are the last save, its third line first.
+        ' If the day has more than three, the rest are not shown.
+        sql = "SELECT date,set_number,weight,reps" + " FROM workout_ppc" + " WHERE "
+        sql = sql + "(exercise = ?"
+        sql = sql + ")  ORDER BY date DESC,exercise_id DESC"
         cmd = New SqlCeCommand(sql, conn_local2)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
@@ -1543,7 +1542,7 @@ Partial Public Class Incline_Bench_Press_Sheet
             If NumRecords = 1 Then lastdate = CDate(reader("date"))
             If CDate(reader("date")) <> lastdate Then Exit While
 
-            If NumRecords = 1 Then
+            If NumRecords = 3 Then
 
                 SET1 = reader("set_number")
                 WEIGHT1 = reader("weight")
@@ -1555,7 +1554,7 @@ Partial Public Class Incline_Bench_Press_Sheet
                 WEIGHT2 = reader("weight")
                 REPS2 = reader("reps")
 
-            ElseIf NumRecords = 3 Then
+            ElseIf NumRecords = 1 Then
 
                 SET3 = reader("set_number")
                 WEIGHT3 = reader("weight")

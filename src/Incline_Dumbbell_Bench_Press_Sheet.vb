@@ -114,8 +114,8 @@ Partial Public Class Incline_Dumbbell_Bench_Press_Sheet
             'instantiate a sql ce command object to execute sql statements
             Dim metrics As String
             ' exercise_id starts at 0 and counts up by 1. There is no session column, so sessions
-            ' are told apart by date only. The text columns are nchar, so stored values are padded
-            ' with spaces to their width.
+            ' are told apart by date and exercise_id. The text columns are nchar, so stored values
+            ' are padded with spaces to their width.
             metrics = "CREATE TABLE Workout_ppc (exercise_id int IDENTITY(0,1) Primary Key NOT NULL,"
             metrics = metrics & "user_name nchar(30),date datetime,exercise nchar(35),set_number int,weight int,reps int,comment nchar(255))"
             Dim command As SqlCeCommand = New SqlCeCommand(metrics, connection)
@@ -1053,7 +1053,7 @@ Partial Public Class Incline_Dumbbell_Bench_Press_Sheet
             exWeight3 = textbox8Value
             exReps3 = textbox9Value
             ' Today carries no time of day, so every row saved on one day gets the same date
-            ' value. autofill tells sessions apart by this value alone.
+            ' value. autofill tells a day's saves apart by exercise_id.
             workout_date = System.DateTime.Today
             Dim session_date As Date
             session_date = workout_date
@@ -1254,14 +1254,13 @@ Partial Public Class Incline_Dumbbell_Bench_Press_Sheet
         SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         connection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         connection.Open()
-        ' DISTINCT drops identical rows. ORDER BY puts the newest date first and, within a date,
-        ' the lower set numbers first. Only the first three rows of the newest date are used.
-        ' Example: sets 1 and 2 saved today and sets 1 to 3 saved yesterday fill the grid with
-        ' today's set 1 and set 2, and the third row stays blank. Rows saved from an empty grid
-        ' row, all zeros, are left out.
-        Dim findBest_exercise As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        findBest_exercise = findBest_exercise & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        findBest_exercise = findBest_exercise & ") " & " ORDER BY date DESC,set_number"
+        ' ORDER BY puts the newest date first and, within a date, the newest rows first. Only the
+        ' first three rows, the last save with its third line first, are used. Example: sets 1
+        ' and 2 saved today and sets 1 to 3 saved yesterday fill the grid with today's set 1 and
+        ' set 2, and the third row, saved as all zeros, stays blank.
+        Dim findBest_exercise As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        findBest_exercise = findBest_exercise & "(exercise = ?"
+        findBest_exercise = findBest_exercise & ") " & " ORDER BY date DESC,exercise_id DESC"
         command = New SqlCeCommand(findBest_exercise, connection)
         command.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         command.Parameters.Item("exercise").Value = thisexercise
@@ -1270,7 +1269,7 @@ Partial Public Class Incline_Dumbbell_Bench_Press_Sheet
         While reader.Read()
             If p = 1 Then lastdate = CDate(reader("date"))
             If CDate(reader("date")) <> lastdate Then Exit While
-            If p = 1 Then
+            If p = 3 Then
                 SET1 = CInt(reader("set_number"))
                 WEIGHT1 = CInt(reader("weight"))
                 REPS1 = CInt(reader("reps"))
@@ -1278,7 +1277,7 @@ Partial Public Class Incline_Dumbbell_Bench_Press_Sheet
                 SET2 = CInt(reader("set_number"))
                 WEIGHT2 = CInt(reader("weight"))
                 REPS2 = CInt(reader("reps"))
-            ElseIf p = 3 Then
+            ElseIf p = 1 Then
                 SET3 = CInt(reader("set_number"))
                 WEIGHT3 = CInt(reader("weight"))
                 REPS3 = CInt(reader("reps"))

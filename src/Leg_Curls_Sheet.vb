@@ -53,7 +53,7 @@ Public Class Leg_Curls_Sheet
     Private checkboxcounter As Integer = 0
 
     ''' <summary>
-    ''' These hold the first three rows read by autofill. A value of 0 is shown as a blank field.
+    ''' These hold the last save's three rows read by autofill. A 0 is shown as a blank field.
     ''' </summary>
     Private SET1 As Integer
     Private WEIGHT1 As Integer
@@ -1687,15 +1687,14 @@ Public Class Leg_Curls_Sheet
         set_conn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         set_conn.Open()
 
-        ' DISTINCT collapses identical rows, so saving the same three sets twice in one day reads
-        ' back as a single session. Rows come newest date first, then by set_number within a date.
-        Dim set_query As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
+        ' Rows come newest date first, then newest row first within a date.
+        Dim set_query As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
 
-        ' Specifies the exercise for query; rows saved from blank fields, all zeros, are left out
-        set_query = set_query + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        ' Specifies the exercise for query; rows saved from blank fields, all zeros, are read too
+        set_query = set_query + "(exercise = ?"
 
         'Specifies the ORDER for the information to be queried
-        set_query = set_query + ")  ORDER BY date DESC,set_number"
+        set_query = set_query + ")  ORDER BY date DESC,exercise_id DESC"
 
         'Query Text string is passed to create sql command.
         set_cmd = New SqlCeCommand(set_query, set_conn)
@@ -1706,12 +1705,12 @@ Public Class Leg_Curls_Sheet
 
         'Read Query record set and fill in the text boxes
         While (set_reader.Read)
-            ' Only the first three rows of the newest date are used. If it has fewer than three
-            ' rows, the rest stay blank. If it has more, the three with the lowest set numbers are
-            ' taken: two saves today, each with sets 1, 2 and 3, give set 1, set 1 and set 2.
+            ' Only the first three rows of the newest date are used: the last save, its third line
+            ' first. If it has fewer than three rows, the rest stay blank. Two saves today, each
+            ' with sets 1, 2 and 3, give the second save's sets 1, 2 and 3.
             If (set_iterator = 1) Then lastdate = CDate(set_reader("date"))
             If CDate(set_reader("date")) <> lastdate Then Exit While
-            If (set_iterator = 1) Then
+            If (set_iterator = 3) Then
                 'SET
                 SET1 = CInt(set_reader("set_number"))
 
@@ -1731,7 +1730,7 @@ Public Class Leg_Curls_Sheet
                 'REPS
                 REPS2 = CInt(set_reader("reps"))
 
-            ElseIf (set_iterator = 3) Then
+            ElseIf (set_iterator = 1) Then
                 'SET
                 SET3 = CInt(set_reader("set_number"))
 

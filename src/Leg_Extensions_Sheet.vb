@@ -1355,16 +1355,15 @@ Public Class Leg_Extensions_Sheet
         cnn.Open()
 
         'we only need the three most recent sets, so we order by date DESC
-        Dim wstr As String = "SELECT DISTINCT date,set_number,weight,reps " & _
+        Dim wstr As String = "SELECT date,set_number,weight,reps " & _
             "FROM workout_ppc WHERE "
         ' The exercise name is the only filter, so rows saved under any user_name are included.
-        ' Rows saved from empty cells, all zeros, are left out.
-        wstr += "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        ' Rows saved from empty cells, all zeros, are included.
+        wstr += "(exercise = ?"
 
-        ' Rows come newest date first, then by set_number ascending. For the latest day, sets 1, 2
-        ' and 3 arrive in that order. Rows from older dates follow but never reach the three
-        ' slots.
-        wstr += ")  ORDER BY date DESC,set_number"
+        ' Rows come newest date first, then newest row first. The last save's sets 3, 2 and 1
+        ' arrive in that order. Rows from older saves follow but never reach the three slots.
+        wstr += ")  ORDER BY date DESC,exercise_id DESC"
 
         cmd = New SqlCeCommand(wstr, cnn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1376,8 +1375,8 @@ Public Class Leg_Extensions_Sheet
         While dr.Read()
             If setcounter = 1 Then lastdate = CDate(dr("date"))
             If CDate(dr("date")) <> lastdate Then Exit While
-            'The first three rows fill the three sets
-            If (setcounter = 1) Then
+            'The first three rows fill the three sets, the third set first
+            If (setcounter = 3) Then
                 ' Columns are read by name, and the values are converted to Integer on assignment.
                 SET1 = dr("set_number")
                 WEIGHT1 = dr("weight")
@@ -1386,7 +1385,7 @@ Public Class Leg_Extensions_Sheet
                 SET2 = dr("set_number")
                 WEIGHT2 = dr("weight")
                 REPS2 = dr("reps")
-            ElseIf (setcounter = 3) Then
+            ElseIf (setcounter = 1) Then
                 SET3 = dr("set_number")
                 WEIGHT3 = dr("weight")
                 REPS3 = dr("reps")

@@ -1036,7 +1036,7 @@ Partial Public Class Leg_Press_Sheet
             exWeight3 = textbox8Value
             exReps3 = textbox9Value
             ' Date.Today carries no time of day, so all three rows of one save share the same date
-            ' value. Recall groups the rows of a session by that value.
+            ' value. Recall finds the newest day by that value.
             workout_date = Date.Today
             user_name = "xxx"
 
@@ -1238,13 +1238,12 @@ Partial Public Class Leg_Press_Sheet
         SqlConnect.Open()
 
         Dim strtext As String
-        ' DISTINCT folds rows that match on date, set, weight and reps. A set saved twice on the
-        ' same day therefore fills only one slot. Rows saved from blank lines (all 0) are left out.
-        strtext = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
+        ' Rows saved from blank lines (all 0) are read too, so each save is three rows.
+        strtext = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
 
-        strtext += "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        strtext += "(exercise = ?"
 
-        strtext += ")  ORDER BY date DESC,set_number"
+        strtext += ")  ORDER BY date DESC,exercise_id DESC"
 
         SqlCmd = New SqlCeCommand(strtext, SqlConnect)
         ' The value must equal the exercise text written by the save routine, or no rows will
@@ -1252,12 +1251,12 @@ Partial Public Class Leg_Press_Sheet
         SqlCmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NVarChar, 35))
         SqlCmd.Parameters("exercise").Value = thisexercise
         SqlReader = SqlCmd.ExecuteReader()
-        ' Only the first three rows fill SET1..SET3. Rows come newest date first, then by set
-        ' number. Reading stops at the first row of an older date, so its slots stay 0.
+        ' Only the first three rows fill SET3..SET1. Rows come newest date first, then newest row
+        ' first. Reading stops at the first row of an older date, so its slots stay 0.
         Do While SqlReader.Read
             If cntr = 1 Then lastDate = SqlReader("date")
             If SqlReader("date") <> lastDate Then Exit Do
-            If cntr = 1 Then
+            If cntr = 3 Then
                 SET1 = SqlReader("set_number")
                 WEIGHT1 = SqlReader("weight")
                 REPS1 = SqlReader("reps")
@@ -1265,7 +1264,7 @@ Partial Public Class Leg_Press_Sheet
                 SET2 = SqlReader("set_number")
                 WEIGHT2 = SqlReader("weight")
                 REPS2 = SqlReader("reps")
-            ElseIf cntr = 3 Then
+            ElseIf cntr = 1 Then
                 SET3 = SqlReader("set_number")
                 WEIGHT3 = SqlReader("weight")
                 REPS3 = SqlReader("reps")

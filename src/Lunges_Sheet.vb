@@ -1152,7 +1152,7 @@ Public Class Lunges_Sheet
     ''' </summary>
     Private checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Last-session values that autofill fills from the first three rows its query returns.
+    ''' Last-session values that autofill fills from the first three rows, last one first.
     ''' </summary>
     Private SET1 As Integer
     Private WEIGHT1 As Integer
@@ -1223,11 +1223,10 @@ Public Class Lunges_Sheet
         Dim myConnection As SqlCeConnection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         'Now connect to the db and perform the select
         myConnection.Open()
-        ' DISTINCT drops exact repeats, so identical sets saved twice on one day come back once.
-        ' Within one date, rows come in set_number order.
-        Dim lastSetRecord As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        lastSetRecord = lastSetRecord & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        lastSetRecord = lastSetRecord & ") " & " ORDER BY date DESC,set_number"
+        ' Within one date, the newest rows come first, so the last save's rows lead, third first.
+        Dim lastSetRecord As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        lastSetRecord = lastSetRecord & "(exercise = ?"
+        lastSetRecord = lastSetRecord & ") " & " ORDER BY date DESC,exercise_id DESC"
         Dim command As SqlCeCommand = New SqlCeCommand(lastSetRecord, myConnection)
         command.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         command.Parameters("exercise").Value = thisexercise
@@ -1235,10 +1234,10 @@ Public Class Lunges_Sheet
         'Code to retrieve the last three sets for THIS EXERCISE
         Do While dataReader.Read
             ' Only the first three rows of the newest date are kept. A set saved blank is stored
-            ' as 0, 0, 0 and left out by the query, so it takes no grid row.
+            ' as 0, 0, 0 and read back into its own grid row, shown blank.
             If occur = 1 Then lastDate = dataReader("date")
             If dataReader("date") <> lastDate Then Exit Do
-            If occur = 1 Then
+            If occur = 3 Then
                 SET1 = dataReader("set_number")
                 WEIGHT1 = dataReader("weight")
                 REPS1 = dataReader("reps")
@@ -1246,7 +1245,7 @@ Public Class Lunges_Sheet
                 SET2 = dataReader("set_number")
                 WEIGHT2 = dataReader("weight")
                 REPS2 = dataReader("reps")
-            ElseIf occur = 3 Then
+            ElseIf occur = 1 Then
                 SET3 = dataReader("set_number")
                 WEIGHT3 = dataReader("weight")
                 REPS3 = dataReader("reps")

@@ -50,7 +50,7 @@ Partial Public Class Lying_Dumbbell_Curls_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' SET1 to REPS3 hold the first three rows read by autofill. autofill resets them to 0 first.
+    ''' SET1 to REPS3 hold the last save's three lines. autofill resets them to 0 first.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1112,7 +1112,7 @@ Partial Public Class Lying_Dumbbell_Curls_Sheet
             exWeight3 = textbox8Value
             exReps3 = textbox9Value
             ' Date.Today has no time part, so every save on the same day gets the same date value.
-            ' autofill cannot tell those saves apart and orders them only by set number.
+            ' autofill tells those saves apart by exercise_id.
             workout_date = Date.Today
             ' Every row is stored under this same fixed user name.
             user_name = "xxx"
@@ -1307,8 +1307,8 @@ Partial Public Class Lying_Dumbbell_Curls_Sheet
     End Sub
 
     ''' <summary>
-    ''' Loads the first rows of the most recent data saved for this exercise into the three rows of
-    ''' the sheet, showing zeros as empty boxes.
+    ''' Loads the three lines of the last save for this exercise into the three rows of the
+    ''' sheet, showing zeros as empty boxes.
     ''' </summary>
     Sub autofill()
 
@@ -1334,14 +1334,13 @@ Partial Public Class Lying_Dumbbell_Curls_Sheet
         MyConnection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         MyConnection.Open()
 
-        ' DISTINCT drops rows saved twice with identical date, set, weight and reps. Rows saved
-        ' blank (0, 0, 0) are left out. Sorting by newest date first, then by set number, puts the
-        ' latest day's lowest set numbers first.
-        Dim SelectSQL As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
+        ' Rows saved blank (0, 0, 0) are read too. Sorting by newest date first, then by newest
+        ' row, puts the latest save's rows first, its third line first.
+        Dim SelectSQL As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
 
-        SelectSQL = SelectSQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        SelectSQL = SelectSQL & "(exercise = ?"
         SelectSQL = SelectSQL & ")  " _
-                & "ORDER BY date DESC,set_number"
+                & "ORDER BY date DESC,exercise_id DESC"
 
 
         Dim MyCommand As New SqlCeCommand(SelectSQL, MyConnection)
@@ -1351,13 +1350,13 @@ Partial Public Class Lying_Dumbbell_Curls_Sheet
         Dim updateReader As SqlCeDataReader
         updateReader = MyCommand.ExecuteReader
 
-        ' Only the first three rows of the latest day fill slots; reading stops at an earlier
-        ' day, so a slot that gets no row stays zero. If the latest day has more, for example
-        ' from two saves that day, only its three lowest set numbers show.
+        ' Only the first three rows of the latest day fill slots, the third slot first; reading
+        ' stops at an earlier day, so a slot that gets no row stays zero. If the latest day has
+        ' more, for example from two saves that day, only the last save shows.
         While updateReader.Read
             If i = 1 Then lastDate = updateReader.Item("date")
             If updateReader.Item("date") <> lastDate Then Exit While
-            If i = 1 Then
+            If i = 3 Then
                 SET1 = updateReader.Item("set_number")
                 WEIGHT1 = updateReader.Item("weight")
                 REPS1 = updateReader.Item("reps")
@@ -1365,7 +1364,7 @@ Partial Public Class Lying_Dumbbell_Curls_Sheet
                 SET2 = updateReader.Item("set_number")
                 WEIGHT2 = updateReader.Item("weight")
                 REPS2 = updateReader.Item("reps")
-            ElseIf i = 3 Then
+            ElseIf i = 1 Then
                 SET3 = updateReader.Item("set_number")
                 WEIGHT3 = updateReader.Item("weight")
                 REPS3 = updateReader.Item("reps")

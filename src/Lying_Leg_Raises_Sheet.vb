@@ -1224,12 +1224,12 @@ Public Class Lying_Leg_Raises_Sheet
         myConnection.Open()
         Dim sqlstr As String
         'get all the entries for this exercise
-        sqlstr = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sqlstr = sqlstr & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        ' Newest date first, then set number ascending. The loop keeps only the first three rows
-        ' of the latest day, so recall shows its three lowest set numbers. Rows saved blank
-        ' (0, 0, 0) are left out. DISTINCT merges rows with equal date, set, weight and reps.
-        sqlstr = sqlstr & ")  ORDER BY date DESC,set_number"
+        sqlstr = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sqlstr = sqlstr & "(exercise = ?"
+        ' Newest date first, then newest row first. The loop keeps only the first three rows of
+        ' the latest day, so recall shows the last save, its third line read first. Rows saved
+        ' blank (0, 0, 0) are read too.
+        sqlstr = sqlstr & ")  ORDER BY date DESC,exercise_id DESC"
         cmd = New SqlCeCommand(sqlstr, myConnection)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
@@ -1238,7 +1238,7 @@ Public Class Lying_Leg_Raises_Sheet
             ' Rows after the third are still read but ignored; reading stops at an earlier day.
             If setcounter = 1 Then lastDate = reader("date")
             If reader("date") <> lastDate Then Exit While
-            If setcounter = 1 Then
+            If setcounter = 3 Then
                 SET1 = reader("set_number")
                 WEIGHT1 = reader("weight")
                 REPS1 = reader("reps")
@@ -1246,7 +1246,7 @@ Public Class Lying_Leg_Raises_Sheet
                 SET2 = reader("set_number")
                 WEIGHT2 = reader("weight")
                 REPS2 = reader("reps")
-            ElseIf setcounter = 3 Then
+            ElseIf setcounter = 1 Then
                 SET3 = reader("set_number")
                 WEIGHT3 = reader("weight")
                 REPS3 = reader("reps")

@@ -1012,7 +1012,7 @@ Partial Public Class Lying_Side_Lateral_Raises_Sheet
             exReps3 = textbox9Value
 
             ' Today has no time part, so every save on the same day carries the same date value,
-            ' and autofill cannot order those rows by time.
+            ' and autofill orders those rows by exercise_id instead of time.
             workout_date = System.DateTime.Today()
 
             user_name = "xxx"
@@ -1226,8 +1226,9 @@ Partial Public Class Lying_Side_Lateral_Raises_Sheet
 
     End Sub
     Public Sub autofill()
-        ' counter picks the line. Rows after the third are read and ignored; reading stops at the
-        ' first row of an older date. Lines saved blank (0, 0, 0) are left out by the query.
+        ' counter picks the line, the last save's third line first. Rows after the third are read
+        ' and ignored; reading stops at the first row of an older date. Lines saved blank
+        ' (0, 0, 0) are read too.
         Dim counter As Integer = 1
         Dim lastDate As Date
         ' Must match the name the save key stores.
@@ -1250,9 +1251,9 @@ Partial Public Class Lying_Side_Lateral_Raises_Sheet
         Dim conn As SqlCeConnection = _
                            New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         conn.Open()
-        Dim strSQL As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        strSQL &= "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        strSQL &= ")  ORDER BY date DESC,set_number"
+        Dim strSQL As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        strSQL &= "(exercise = ?"
+        strSQL &= ")  ORDER BY date DESC,exercise_id DESC"
         Dim cmd As New SqlCeCommand(strSQL, conn)
         ' The same type and size as the exercise parameter on insert.
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1261,7 +1262,7 @@ Partial Public Class Lying_Side_Lateral_Raises_Sheet
         While rdr.Read()
             If counter = 1 Then lastDate = rdr("date")
             If rdr("date") <> lastDate Then Exit While
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = rdr("set_number")
                 WEIGHT1 = rdr("weight")
                 REPS1 = rdr("reps")
@@ -1269,7 +1270,7 @@ Partial Public Class Lying_Side_Lateral_Raises_Sheet
                 SET2 = rdr("set_number")
                 WEIGHT2 = rdr("weight")
                 REPS2 = rdr("reps")
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = rdr("set_number")
                 WEIGHT3 = rdr("weight")
                 REPS3 = rdr("reps")

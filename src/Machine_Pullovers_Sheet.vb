@@ -1277,7 +1277,7 @@ Partial Public Class Machine_Pullovers_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the nine boxes from the first three rows of the newest date stored for this exercise,
+    ''' Fills the nine boxes from the last three rows of the newest date stored for this exercise,
     ''' showing zeros as blanks.
     ''' </summary>
     Sub autofill()
@@ -1307,13 +1307,13 @@ Partial Public Class Machine_Pullovers_Sheet
         myConn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         myConn.Open()
 
-        ' DISTINCT folds identical rows together. Rows come newest date first and by set_number
-        ' within a date. Only the newest date fills slots; if it has fewer than three distinct
-        ' rows, the remaining slots stay 0. Zero rows saved for blank sets are left out.
-        db_command = "SELECT DISTINCT" + " " + "date,set_number,weight,reps" + " " + "FROM workout_ppc WHERE "
+        ' Rows come newest date first and newest row first within a date, so the last save leads,
+        ' its third line first. Only the newest date fills slots; if it has fewer than three
+        ' rows, the remaining slots stay 0. Zero rows saved for blank sets are read too.
+        db_command = "SELECT" + " " + "date,set_number,weight,reps" + " " + "FROM workout_ppc WHERE "
         'exercise
-        db_command &= "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        db_command &= ")" + " " + " ORDER BY date DESC,set_number"
+        db_command &= "(exercise = ?"
+        db_command &= ")" + " " + " ORDER BY date DESC,exercise_id DESC"
 
 
         myCommand = New SqlCeCommand(db_command, myConn)
@@ -1328,7 +1328,7 @@ Partial Public Class Machine_Pullovers_Sheet
             ' Only the first three rows are kept; later rows are read and skipped.
             If ecounter = 1 Then lastDate = myReader("date")
             If myReader("date") <> lastDate Then Exit While
-            If ecounter = 1 Then
+            If ecounter = 3 Then
                 SET1 = CInt(myReader("set_number"))
                 WEIGHT1 = CInt(myReader("weight"))
                 REPS1 = CInt(myReader("reps"))
@@ -1338,7 +1338,7 @@ Partial Public Class Machine_Pullovers_Sheet
                 WEIGHT2 = CInt(myReader("weight"))
                 REPS2 = CInt(myReader("reps"))
 
-            ElseIf ecounter = 3 Then
+            ElseIf ecounter = 1 Then
                 SET3 = CInt(myReader("set_number"))
                 WEIGHT3 = CInt(myReader("weight"))
                 REPS3 = CInt(myReader("reps"))

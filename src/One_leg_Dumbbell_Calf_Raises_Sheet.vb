@@ -1001,7 +1001,7 @@ Partial Public Class One_leg_Dumbbell_Calf_Raises_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today carries no time of day. Every save on the same day stores the same
-            ' date value, so the recall cannot order two saves from one day by time.
+            ' date value, so the recall orders two saves from one day by exercise_id.
             workout_date = Date.Today
 
             Dim result As MsgBoxResult
@@ -1226,13 +1226,11 @@ Partial Public Class One_leg_Dumbbell_Calf_Raises_Sheet
         connSqlCe = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         connSqlCe.Open()
         Dim strSQL As String
-        ' DISTINCT merges rows that are identical in all four columns. A set saved twice on
-        ' one day with the same figures therefore comes back once. The latest date comes
-        ' first, and within that date rows are ordered by set_number across every save made
-        ' that day. For example, two saves on one day holding sets 1 to 3 and 4 to 6 return
-        ' sets 1, 2 and 3 first. Blank sets are saved as 0, 0, 0 and are left out.
-        strSQL = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        strSQL = strSQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)) " & " ORDER BY date DESC,set_number"
+        ' The latest date comes first, and within that date the newest rows first. For example,
+        ' two saves on one day holding sets 1 to 3 and 4 to 6 return sets 6, 5 and 4 first.
+        ' Blank sets are saved as 0, 0, 0 and are read too.
+        strSQL = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        strSQL = strSQL & "(exercise = ?) " & " ORDER BY date DESC,exercise_id DESC"
         comndSqlCe = New SqlCeCommand(strSQL, connSqlCe)
         comndSqlCe.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         comndSqlCe.Parameters("exercise").Value = thisexercise
@@ -1241,11 +1239,12 @@ Partial Public Class One_leg_Dumbbell_Calf_Raises_Sheet
         'set = set, weight = weight, reps = repititions
         While rdrSqlCe.Read
             ' Only the first three rows of the latest date fill the slots; later rows are read
-            ' and discarded. Slots are filled by row position, not by the set_number value read.
+            ' and discarded. Slots are filled by row position, the third slot first, not by the
+            ' set_number value read.
             ' A slot the query does not reach stays 0.
             If flg = 1 Then lastDate = rdrSqlCe("date")
             If rdrSqlCe("date") <> lastDate Then Exit While
-            If flg = 1 Then
+            If flg = 3 Then
                 SET1 = rdrSqlCe("set_number")
                 WEIGHT1 = rdrSqlCe("weight")
                 REPS1 = rdrSqlCe("reps")
@@ -1253,7 +1252,7 @@ Partial Public Class One_leg_Dumbbell_Calf_Raises_Sheet
                 SET2 = rdrSqlCe("set_number")
                 WEIGHT2 = rdrSqlCe("weight")
                 REPS2 = rdrSqlCe("reps")
-            ElseIf flg = 3 Then
+            ElseIf flg = 1 Then
                 SET3 = rdrSqlCe("set_number")
                 WEIGHT3 = rdrSqlCe("weight")
                 REPS3 = rdrSqlCe("reps")

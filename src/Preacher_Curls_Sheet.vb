@@ -992,7 +992,7 @@ Public Class Preacher_Curls_Sheet
             exWeight3 = textbox8Value
             exReps3 = textbox9Value
             ' Date.Today has no time part, so every save made on one day carries the same date.
-            ' autofill cannot tell those saves apart and orders them only by set_number.
+            ' autofill tells those saves apart by exercise_id.
             workout_date = Date.Today
             user_name = "xxx"
             Dim cnn As SqlCeConnection
@@ -1187,7 +1187,7 @@ Public Class Preacher_Curls_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the nine boxes from the first three distinct rows of the newest date for this
+    ''' Fills the nine boxes from the last save's three rows of the newest date for this
     ''' exercise. Unlike the save, database errors here are not caught and reach the caller.
     ''' </summary>
     Sub autofill()
@@ -1214,14 +1214,14 @@ Public Class Preacher_Curls_Sheet
         cn1.Open()
 
         Dim sql1 As String
-        ' DISTINCT merges rows that repeat date, set, weight and reps. The order puts the newest
-        ' date first, with set numbers rising within that date. Only the first three rows are
-        ' used. Two saves on one day with sets 1, 2, 3 and 4, 5, 6 show sets 1, 2, 3. Rows saved
-        ' with all three fields blank (0, 0, 0) are left out. If the newest date has fewer than
-        ' three rows, the rest stay blank; earlier days are not used.
-        sql1 = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sql1 = sql1 + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        sql1 = sql1 + ")  ORDER BY date DESC,set_number"
+        ' The order puts the newest date first, with the newest rows first within that date. Only
+        ' the first three rows are used, the third line first. Two saves on one day with sets
+        ' 1, 2, 3 and 4, 5, 6 show sets 4, 5, 6. Rows saved with all three fields blank (0, 0, 0)
+        ' are read too. If the newest date has fewer than three rows, the rest stay blank;
+        ' earlier days are not used.
+        sql1 = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sql1 = sql1 + "(exercise = ?"
+        sql1 = sql1 + ")  ORDER BY date DESC,exercise_id DESC"
 
         cmd1 = New Global.System.Data.SqlServerCe.SqlCeCommand(sql1, cn1)
         cmd1.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1232,7 +1232,7 @@ Public Class Preacher_Curls_Sheet
         Do While (da.Read())
             If thisset = 1 Then lastDate = da.Item("date")
             If da.Item("date") <> lastDate Then Exit Do
-            If thisset = 1 Then
+            If thisset = 3 Then
                 ' Each item converts to Integer implicitly, so a NULL in set_number, weight or
                 ' reps throws here.
                 SET1 = da.Item("set_number")
@@ -1242,7 +1242,7 @@ Public Class Preacher_Curls_Sheet
                 SET2 = da.Item("set_number")
                 WEIGHT2 = da.Item("weight")
                 REPS2 = da.Item("reps")
-            ElseIf thisset = 3 Then
+            ElseIf thisset = 1 Then
                 SET3 = da.Item("set_number")
                 WEIGHT3 = da.Item("weight")
                 REPS3 = da.Item("reps")
