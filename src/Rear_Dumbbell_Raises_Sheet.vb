@@ -44,7 +44,7 @@ Public Class Rear_Dumbbell_Raises_Sheet
 
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Filled by autofill from the rows read, in the same row order as the boxes.
+    ''' Filled by autofill with the three lines of the last save, in the same row order as the boxes.
     ''' </summary>
     Dim SET1, WEIGHT1, REPS1, SET2, WEIGHT2, REPS2, SET3, WEIGHT3, REPS3 As Integer
 
@@ -1425,14 +1425,12 @@ Public Class Rear_Dumbbell_Raises_Sheet
         Dim sqlcmd As SqlCeCommand
         Dim results As SqlCeDataReader
         Dim traceToday As String
-        ' Rows come newest date first, and by set_number within a date; only the first three are
-        ' used. Blank sets were saved as 0, 0, 0 and are left out. If the newest date has fewer
-        ' than three distinct rows, the rest stay empty; older dates are not used. If it has more,
-        ' the three lowest set numbers are taken. DISTINCT folds rows that repeat the same date,
-        ' set, weight and reps into one.
-        traceToday = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        traceToday = traceToday & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        traceToday = traceToday & ")  ORDER BY date DESC,set_number"
+        ' Rows come newest date first, and within a date newest row first; only the first three are
+        ' used. Each save writes its three lines, blank sets as 0, 0, 0, so these are the last
+        ' save's lines, third line first. Older dates are not used.
+        traceToday = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        traceToday = traceToday & "(exercise = ?"
+        traceToday = traceToday & ")  ORDER BY date DESC,exercise_id DESC"
         sqlcmd = New SqlCeCommand(traceToday, myconn)
         sqlcmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         sqlcmd.Parameters("exercise").Value = thisexercise
@@ -1443,7 +1441,7 @@ Public Class Rear_Dumbbell_Raises_Sheet
 
             If counter = 1 Then lastDate = results("date")
             If results("date") <> lastDate Then Exit While
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = CInt(results("set_number"))
                 WEIGHT1 = CInt(results("weight"))
                 REPS1 = CInt(results("reps"))
@@ -1451,7 +1449,7 @@ Public Class Rear_Dumbbell_Raises_Sheet
                 SET2 = CInt(results("set_number"))
                 WEIGHT2 = CInt(results("weight"))
                 REPS2 = CInt(results("reps"))
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = CInt(results("set_number"))
                 WEIGHT3 = CInt(results("weight"))
                 REPS3 = CInt(results("reps"))

@@ -48,8 +48,8 @@ Public Class Rear_Leg_Scissors_Sheet
     ''' </summary>
     Private checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Filled by autofill: the first row read goes to SET1, WEIGHT1 and REPS1, the second to the 2
-    ''' fields, and the third to the 3 fields.
+    ''' Filled by autofill: the first row read goes to SET3, WEIGHT3 and REPS3, the second to the 2
+    ''' fields, and the third to the 1 fields.
     ''' </summary>
     Private SET1 As Integer
     Private WEIGHT1 As Integer
@@ -1086,7 +1086,7 @@ Public Class Rear_Leg_Scissors_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today has no time part, so every save made on one day carries the same date
-            ' value. In autofill's ordering, rows from one day therefore sort by set number alone.
+            ' value. In autofill's ordering, rows from one day therefore sort by exercise_id alone.
             workout_date = Date.Today()
             user_name = "xxx"
             thisexercise = "Rear Leg Scissors"
@@ -1284,7 +1284,7 @@ Public Class Rear_Leg_Scissors_Sheet
 
     End Sub
     ''' <summary>
-    ''' Fills the nine boxes from the first three rows of the newest date for this exercise. It
+    ''' Fills the nine boxes from the three lines of the last save for this exercise. It
     ''' opens and closes its own connection.
     ''' </summary>
     Public Sub autofill()
@@ -1310,15 +1310,12 @@ Public Class Rear_Leg_Scissors_Sheet
         TextBox9.Text = ""
         sqlConn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         sqlConn.Open()
-        ' DISTINCT drops rows that match on all four columns, so identical sets saved twice on one
-        ' day come back once. Rows are ordered newest date first, then by set number upward, and
-        ' the loop keeps only the first three of the newest date. For example, today's rows for
-        ' sets 1, 2 and 3 fill the rows in that order. Rows saved wholly blank (0, 0 and 0) are
-        ' skipped.
-        Dim strSQL As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
+        ' Rows are ordered newest date first, then newest row first, and the loop keeps only the
+        ' first three of the newest date. Each save writes its three lines, wholly blank ones as 0,
+        ' 0 and 0, so these are the last save's lines, third line first.
+        Dim strSQL As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
         strSQL = strSQL & "(exercise = ?"
-        strSQL += " AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        strSQL += ")  ORDER BY date DESC,set_number"
+        strSQL += ")  ORDER BY date DESC,exercise_id DESC"
         sqlComm = New SqlCeCommand(strSQL, sqlConn)
         ' The filter is an exact match, so the exercise name must be the same text the save
         ' stores.
@@ -1329,7 +1326,7 @@ Public Class Rear_Leg_Scissors_Sheet
 
             If intcount = 1 Then lastDate = sqlRead("date")
             If sqlRead("date") <> lastDate Then Exit While
-            If intcount = 1 Then
+            If intcount = 3 Then
                 SET1 = sqlRead("set_number")
                 WEIGHT1 = sqlRead("weight")
                 REPS1 = sqlRead("reps")
@@ -1337,7 +1334,7 @@ Public Class Rear_Leg_Scissors_Sheet
                 SET2 = sqlRead("set_number")
                 WEIGHT2 = sqlRead("weight")
                 REPS2 = sqlRead("reps")
-            ElseIf intcount = 3 Then
+            ElseIf intcount = 1 Then
                 SET3 = sqlRead("set_number")
                 WEIGHT3 = sqlRead("weight")
                 REPS3 = sqlRead("reps")

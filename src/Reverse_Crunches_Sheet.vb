@@ -49,7 +49,7 @@ Public Class Reverse_Crunches_Sheet
     ''' </summary>
     Private checkboxcounter As Integer = 0
     ''' <summary>
-    ''' The last rows read by autofill, which resets them to 0 first.
+    ''' The last save's lines as read by autofill, which resets them to 0 first.
     ''' </summary>
     Private SET1 As Integer
     Private WEIGHT1 As Integer
@@ -959,7 +959,7 @@ Public Class Reverse_Crunches_Sheet
             exWeight3 = textbox8Value
             exReps3 = textbox9Value
             ' Date.Today carries no time of day, so all saves on one day share the same date value
-            ' and autofill cannot order them by time.
+            ' and autofill orders them by exercise_id, the order they were saved in.
             workout_date = Date.Today()
             Dim returnVal As Integer
 
@@ -1128,8 +1128,8 @@ Public Class Reverse_Crunches_Sheet
 
     End Sub
     ''' <summary>
-    ''' Fills the nine boxes from the first three rows of the newest date for this exercise, set
-    ''' numbers in ascending order. Rows for every user name are included.
+    ''' Fills the nine boxes from the three lines of the last save for this exercise, each in its
+    ''' own line. Rows for every user name are included.
     ''' </summary>
     Public Sub autofill()
         Dim x As Integer
@@ -1158,23 +1158,22 @@ Public Class Reverse_Crunches_Sheet
         conn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         conn.Open()
         ' Get row from workout table
-        sql = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sql = sql + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        sql += ")  ORDER BY date DESC,set_number"
-        ' DISTINCT drops identical rows, so a set saved twice with the same values on one day is
-        ' listed once. Two saves in one day, each with sets 1, 2 and 3 but different weights, give
-        ' six rows ordered 1, 1, 2, 2, 3, 3; the boxes get both set-1 rows and one set-2 row.
+        sql = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sql = sql + "(exercise = ?"
+        sql += ")  ORDER BY date DESC,exercise_id DESC"
+        ' Newest date first, then newest row first. Each save writes three rows, so the first three
+        ' are the last save, its third line first.
         cmd = New SqlCeCommand(sql, conn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
         reader = cmd.ExecuteReader()
         ' Only the first three rows of the newest date are kept; later rows of that date are read
-        ' but ignored. Saving only set 1 writes (1, w, r) plus two (0, 0, 0) rows; the query leaves
-        ' the zero rows out, so set 1 lands in the first row of boxes.
+        ' but ignored. Saving only set 1 writes (1, w, r) plus two (0, 0, 0) rows; the zero rows
+        ' are read too, so set 1 lands in the first row of boxes.
         While reader.Read()
             If x = 1 Then lastDate = reader("date")
             If reader("date") <> lastDate Then Exit While
-            If (x = 1) Then
+            If (x = 3) Then
                 SET1 = reader("set_number")
                 WEIGHT1 = reader("weight")
                 REPS1 = reader("reps")
@@ -1182,7 +1181,7 @@ Public Class Reverse_Crunches_Sheet
                 SET2 = reader("set_number")
                 WEIGHT2 = reader("weight")
                 REPS2 = reader("reps")
-            ElseIf (x = 3) Then
+            ElseIf (x = 1) Then
                 SET3 = reader("set_number")
                 WEIGHT3 = reader("weight")
                 REPS3 = reader("reps")

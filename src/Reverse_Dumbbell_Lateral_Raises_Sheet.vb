@@ -1004,7 +1004,7 @@ Public Class Reverse_Dumbbell_Lateral_Raises_Sheet
             exReps3 = textbox9Value
 
             ' Today carries no time part, so every save on one day gets the same date. The lookup
-            ' in autofill cannot tell two sessions of the same day apart.
+            ' in autofill tells two sessions of the same day apart by exercise_id.
             workout_date = System.DateTime.Today
 
             user_name = "xxx"
@@ -1194,7 +1194,7 @@ Public Class Reverse_Dumbbell_Lateral_Raises_Sheet
     End Sub
 
     ''' <summary>
-    ''' Loads the sets of the most recent date saved for this exercise into the grid. Only Text is
+    ''' Loads the three lines of the last save for this exercise into the grid. Only Text is
     ''' set; the textboxNValue mirrors are left as they were.
     ''' </summary>
     Public Sub autofill()
@@ -1217,12 +1217,12 @@ Public Class Reverse_Dumbbell_Lateral_Raises_Sheet
         Dim cxn As SqlCeConnection
         cxn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         cxn.Open()
-        ' DISTINCT merges identical rows from one date. Blank sets (0, 0, 0) are left out.
-        ' Rows come newest date first, then by set number. There is no user_name filter, so
+        ' Rows come newest date first, then newest row first, so the first three are the last
+        ' save, third line first; blank sets come as (0, 0, 0). There is no user_name filter, so
         ' rows of every user are considered.
-        Dim strSQL As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        strSQL = strSQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        strSQL = strSQL & ")  ORDER BY date DESC,set_number"
+        Dim strSQL As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        strSQL = strSQL & "(exercise = ?"
+        strSQL = strSQL & ")  ORDER BY date DESC,exercise_id DESC"
         Dim cxnINFO As New SqlCeCommand(strSQL, cxn)
         cxnINFO.Parameters.Add(New SqlCeParameter("exercise", thisexercise))
         Dim dataread As SqlCeDataReader = cxnINFO.ExecuteReader()
@@ -1234,7 +1234,7 @@ Public Class Reverse_Dumbbell_Lateral_Raises_Sheet
                 Exit While
             End If
             newest_date = CDate(dataread.Item("date"))
-            If exercise_set = 1 Then
+            If exercise_set = 3 Then
                 SET1 = CInt(dataread.Item("set_number"))
                 WEIGHT1 = CInt(dataread.Item("weight"))
                 REPS1 = CInt(dataread.Item("reps"))
@@ -1242,7 +1242,7 @@ Public Class Reverse_Dumbbell_Lateral_Raises_Sheet
                 SET2 = CInt(dataread.Item("set_number"))
                 WEIGHT2 = CInt(dataread.Item("weight"))
                 REPS2 = CInt(dataread.Item("reps"))
-            ElseIf exercise_set = 3 Then
+            ElseIf exercise_set = 1 Then
                 SET3 = CInt(dataread.Item("set_number"))
                 WEIGHT3 = CInt(dataread.Item("weight"))
                 REPS3 = CInt(dataread.Item("reps"))

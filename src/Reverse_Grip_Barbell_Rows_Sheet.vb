@@ -1265,7 +1265,7 @@ Public Class Reverse_Grip_Barbell_Rows_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the nine boxes from the rows of the newest date for this exercise, three rows at most.
+    ''' Fills the nine boxes from the three lines of the last save for this exercise.
     ''' Zero values show as blanks.
     ''' </summary>
     Public Sub autofill()
@@ -1302,12 +1302,12 @@ Public Class Reverse_Grip_Barbell_Rows_Sheet
         ' goes to the caller.
         myConn.Open()
         '2. set up query
-        Dim myquery As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
+        Dim myquery As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
 
-        myquery &= "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        ' The exercise text must match what Save writes exactly, or no rows come back. Rows saved
-        ' blank (0, 0, 0) are left out.
-        myquery &= ")  ORDER BY date DESC,set_number"
+        myquery &= "(exercise = ?"
+        ' The exercise text must match what Save writes exactly, or no rows come back. Rows come
+        ' newest first, so the first three are the last save, its third line first.
+        myquery &= ")  ORDER BY date DESC,exercise_id DESC"
 
         '3. create query and reader
         myCmd = New SqlCeCommand(myquery, myConn)
@@ -1322,7 +1322,7 @@ Public Class Reverse_Grip_Barbell_Rows_Sheet
             ' affecting anything. Reading stops at the first row of an older date.
             If indexSet = 1 Then lastDate = myReader.Item("date")
             If myReader.Item("date") <> lastDate Then Exit Do
-            If indexSet = 1 Then
+            If indexSet = 3 Then
                 SET1 = myReader.Item("set_number")
                 WEIGHT1 = myReader.Item("weight")
                 REPS1 = myReader.Item("reps")
@@ -1330,7 +1330,7 @@ Public Class Reverse_Grip_Barbell_Rows_Sheet
                 SET2 = myReader.Item("set_number")
                 WEIGHT2 = myReader.Item("weight")
                 REPS2 = myReader.Item("reps")
-            ElseIf indexSet = 3 Then
+            ElseIf indexSet = 1 Then
                 SET3 = myReader.Item("set_number")
                 WEIGHT3 = myReader.Item("weight")
                 REPS3 = myReader.Item("reps")

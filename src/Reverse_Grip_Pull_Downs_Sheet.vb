@@ -1174,7 +1174,7 @@ Public Class Reverse_Grip_Pull_Downs_Sheet
 
             ' Today carries no time of day, so every set saved on one day gets the same date
             ' value. Autofill orders by this column, so it orders two sessions on the same day
-            ' only by set_number.
+            ' only by exercise_id.
             workout_date = System.DateTime.Today
             ' Every row is saved with this same user_name. The autofill query does not filter on
             ' it.
@@ -1349,8 +1349,8 @@ Public Class Reverse_Grip_Pull_Downs_Sheet
         checkboxcounter = 0
     End Sub
     ''' <summary>
-    ''' Loads the first three rows of the newest date for this exercise into the nine boxes, one
-    ''' row per set line, and shows zero values as blanks.
+    ''' Loads the three lines of the last save for this exercise into the nine boxes, each in its
+    ''' own line, and shows zero values as blanks.
     ''' </summary>
     Sub autofill()
 
@@ -1380,15 +1380,15 @@ Public Class Reverse_Grip_Pull_Downs_Sheet
         myConn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
 
         myConn.Open()               'opens up database with necessary parameters 
-        ' DISTINCT drops identical rows, so the same sets saved twice on one day appear once. Rows
-        ' come newest date first, then by set_number. The rows taken below all come from the
-        ' latest day; rows saved blank (0, 0, 0) are left out. No user_name filter is applied.
-        Dim Select_statement As String = "SELECT DISTINCT date,set_number,weight,reps " & _
+        ' Rows come newest date first, then newest row first, so the first three are the last
+        ' save, its third line first; rows saved blank (0, 0, 0) are read too. No user_name filter
+        ' is applied.
+        Dim Select_statement As String = "SELECT date,set_number,weight,reps " & _
                                          "FROM workout_ppc WHERE "
 
-        Select_statement = Select_statement & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        Select_statement = Select_statement & "(exercise = ?"
         Select_statement = Select_statement & ") " & _
-                                           " ORDER BY date DESC,set_number"
+                                           " ORDER BY date DESC,exercise_id DESC"
         myCmd = New SqlCeCommand(Select_statement, myConn)
         ' This is NChar of 35, as in the save.
         myCmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1403,7 +1403,7 @@ Public Class Reverse_Grip_Pull_Downs_Sheet
             ' are ignored. Reading stops at the first row of an older date.
             If fillCheck = 1 Then lastDate = myReader.Item("date")
             If myReader.Item("date") <> lastDate Then Exit While
-            If fillCheck = 1 Then
+            If fillCheck = 3 Then
                 SET1 = CInt(myReader.Item("set_number"))
                 WEIGHT1 = CInt(myReader.Item("weight"))
                 REPS1 = CInt(myReader.Item("reps"))
@@ -1411,7 +1411,7 @@ Public Class Reverse_Grip_Pull_Downs_Sheet
                 SET2 = CInt(myReader.Item("set_number"))
                 WEIGHT2 = CInt(myReader.Item("weight"))
                 REPS2 = CInt(myReader.Item("reps"))
-            ElseIf fillCheck = 3 Then
+            ElseIf fillCheck = 1 Then
                 SET3 = CInt(myReader.Item("set_number"))
                 WEIGHT3 = CInt(myReader.Item("weight"))
                 REPS3 = CInt(myReader.Item("reps"))

@@ -51,7 +51,7 @@ Public Class Reverse_Preacher_Curls_Sheet
     Dim checkboxcounter As Integer = 0
 
     ''' <summary>
-    ''' The last-session rows read by autofill, in slot order.
+    ''' The last save's rows as read by autofill, in slot order.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1016,7 +1016,7 @@ Public Class Reverse_Preacher_Curls_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today has no time part, so every save made on one day carries the same date,
-            ' and autofill orders those rows only by set number.
+            ' and autofill orders those rows only by exercise_id.
             workout_date = Date.Today
             user_name = "xxx"
             thisexercise = "Reverse Preacher Curls"
@@ -1204,7 +1204,7 @@ Public Class Reverse_Preacher_Curls_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the grid with the first three rows of the newest date found for this exercise. Only
+    ''' Fills the grid with the three lines of the last save found for this exercise. Only
     ''' the box text is set; the textboxNValue fields keep their old values.
     ''' </summary>
     Sub autofill()
@@ -1235,24 +1235,24 @@ Public Class Reverse_Preacher_Curls_Sheet
         cn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         cn.Open()
 
-        ' DISTINCT drops rows that match in date, set, weight and reps. Rows saved as zeros for
-        ' empty lines are left out. Example: saving only the first row stores (1,w,r), (0,0,0) and
-        ' (0,0,0); the lookup returns set 1 only. user_name is not part of the filter.
-        sql = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sql = sql & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        sql = sql & ")  ORDER BY date DESC,set_number"
+        ' Newest date first, then newest row first. Rows saved as zeros for empty lines are read
+        ' too. Example: saving only the first row stores (1,w,r), (0,0,0) and (0,0,0); the lookup
+        ' returns them last first. user_name is not part of the filter.
+        sql = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sql = sql & "(exercise = ?"
+        sql = sql & ")  ORDER BY date DESC,exercise_id DESC"
         cmd = New SqlCeCommand(sql, cn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
         dtr = cmd.ExecuteReader()
 
-        ' Only the first three rows are kept, in slot order. Reading stops at the first row of an
-        ' older date, so a newest date with fewer than three distinct rows leaves the remaining
-        ' slots at zero.
+        ' Only the first three rows are kept, the first in the third slot. Reading stops at the
+        ' first row of an older date, so a newest date with fewer than three rows leaves the
+        ' remaining slots at zero.
         While dtr.Read()
             If counter = 1 Then lastDate = dtr("date")
             If dtr("date") <> lastDate Then Exit While
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = dtr("set_number")
                 WEIGHT1 = dtr("weight")
                 REPS1 = dtr("reps")
@@ -1260,7 +1260,7 @@ Public Class Reverse_Preacher_Curls_Sheet
                 SET2 = dtr("set_number")
                 WEIGHT2 = dtr("weight")
                 REPS2 = dtr("reps")
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = dtr("set_number")
                 WEIGHT3 = dtr("weight")
                 REPS3 = dtr("reps")

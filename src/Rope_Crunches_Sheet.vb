@@ -1361,8 +1361,8 @@ Public Class Rope_Crunches_Sheet
 
     End Sub
     ''' <summary>
-    ''' Fills the nine boxes from the newest saved Rope Crunches rows. Row 1 goes to 1/2/3, row 2 to
-    ''' 4b/5/6 and row 3 to 7b/8/9.
+    ''' Fills the nine boxes from the last saved Rope Crunches rows. Row 1 read goes to 7b/8/9, row
+    ''' 2 to 4b/5/6 and row 3 to 1/2/3.
     ''' </summary>
     Public Sub autofill()
         Dim counter As Int32 = 1
@@ -1392,15 +1392,14 @@ Public Class Rope_Crunches_Sheet
         cnn.Open()
 
         Dim sql As String
-        ' DISTINCT collapses rows with the same date, set number, weight and reps. A session saved
-        ' twice with the same figures on one day comes back once.
-        sql = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sql = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
 
-        sql = sql + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        sql = sql + "(exercise = ?"
 
-        ' Newest date first, then set number ascending within a date. Date.Today is stored without
-        ' a time, so every save on one day shares a date. Saved all-zero rows are left out.
-        sql = sql + ")  ORDER BY date DESC,set_number"
+        ' Newest date first, then newest row first within a date. Date.Today is stored without
+        ' a time, so every save on one day shares a date. Each save writes three rows, all-zero
+        ' ones included, so the first three are the last save, its third line first.
+        sql = sql + ")  ORDER BY date DESC,exercise_id DESC"
         Dim cmd As SqlCeCommand = New SqlCeCommand(sql, cnn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
@@ -1415,7 +1414,7 @@ Public Class Rope_Crunches_Sheet
             ElseIf CDate(dr("date")) <> lastDate Then
                 Exit While
             End If
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = CInt(dr("set_number"))
                 WEIGHT1 = CInt(dr("weight"))
                 REPS1 = CInt(dr("reps"))
@@ -1423,7 +1422,7 @@ Public Class Rope_Crunches_Sheet
                 SET2 = CInt(dr("set_number"))
                 WEIGHT2 = CInt(dr("weight"))
                 REPS2 = CInt(dr("reps"))
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = CInt(dr("set_number"))
                 WEIGHT3 = CInt(dr("weight"))
                 REPS3 = CInt(dr("reps"))

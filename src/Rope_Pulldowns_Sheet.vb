@@ -104,7 +104,7 @@ Partial Public Class Rope_Pulldowns_Sheet
 
 #Region " Populate worksheet"
     ''' <summary>
-    ''' Clears the nine boxes, then fills them from the newest date's stored rows for this exercise.
+    ''' Clears the nine boxes, then fills them from the last save's stored rows for this exercise.
     ''' </summary>
     Public Sub autofill()
         Dim cmd As SqlCeCommand
@@ -135,12 +135,12 @@ Partial Public Class Rope_Pulldowns_Sheet
 
         Dim sqlstr As String
 
-        ' DISTINCT folds rows with identical date, set number, weight and reps into one. The
-        ' ordering puts the newest date first and, within a date, the lowest set number first.
-        ' Rows saved from blank lines (0, 0, 0) are left out.
-        sqlstr = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sqlstr &= "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        sqlstr &= ")  ORDER BY date DESC,set_number"
+        ' The ordering puts the newest date first and, within a date, the newest row first, so
+        ' the first three rows are the last save, its third line first. Rows saved from blank
+        ' lines (0, 0, 0) are read too.
+        sqlstr = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sqlstr &= "(exercise = ?"
+        sqlstr &= ")  ORDER BY date DESC,exercise_id DESC"
 
         cmd = New SqlCeCommand(sqlstr, conn)
         ' The ? placeholder is positional; this single parameter fills it.
@@ -148,13 +148,13 @@ Partial Public Class Rope_Pulldowns_Sheet
         cmd.Parameters("exercise").Value = thisexercise
         rdr = cmd.ExecuteReader
 
-        ' Only the first three rows of the newest date are kept, one per slot; reading stops at
-        ' the first row of an older date.
+        ' Only the first three rows of the newest date are kept, one per slot, the first in the
+        ' third; reading stops at the first row of an older date.
         While rdr.Read
 
             If index = 1 Then lastDate = rdr("date")
             If rdr("date") <> lastDate Then Exit While
-            If index = 1 Then
+            If index = 3 Then
                 SET1 = CInt(rdr("set_number"))
                 WEIGHT1 = CInt(rdr("weight"))
                 REPS1 = CInt(rdr("reps"))
@@ -163,7 +163,7 @@ Partial Public Class Rope_Pulldowns_Sheet
                 SET2 = CInt(rdr("set_number"))
                 WEIGHT2 = CInt(rdr("weight"))
                 REPS2 = CInt(rdr("reps"))
-            ElseIf index = 3 Then
+            ElseIf index = 1 Then
                 SET3 = CInt(rdr("set_number"))
                 WEIGHT3 = CInt(rdr("weight"))
                 REPS3 = CInt(rdr("reps"))
@@ -1252,10 +1252,8 @@ Partial Public Class Rope_Pulldowns_Sheet
             exReps3 = textbox9Value
 
             ' Today carries no time of day, so all three rows of one save, and every save on the
-            ' same day, share one date value. autofill sorts on this date, so same-day rows come
-            ' back ordered by set_number alone. Two saves that both number their sets 1 to 3
-            ' return as 1,1,2,2,3,3, and recall shows set 1 twice unless weight and reps also
-            ' match, in which case DISTINCT merges them.
+            ' same day, share one date value. autofill sorts on this date, then on exercise_id,
+            ' so same-day rows come back newest save first.
             workout_date = System.DateTime.Today()
 
             Dim Response As MsgBoxResult

@@ -924,7 +924,7 @@ Public Class Seated_Cable_Rows_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today carries no time of day, so every set saved on one day has the same date
-            ' value. The date-then-set_number ordering in autofill depends on that to keep a day's
+            ' value. The date-then-exercise_id ordering in autofill depends on that to keep a day's
             ' sets together.
             workout_date = Date.Today
 
@@ -1126,7 +1126,7 @@ Public Class Seated_Cable_Rows_Sheet
 
     End Sub
     ''' <summary>
-    ''' Fills the nine boxes from the first three rows of the newest date for this exercise, and
+    ''' Fills the nine boxes from the three lines of the last save for this exercise, and
     ''' warns when there are none.
     ''' </summary>
     Public Sub autofill()
@@ -1169,14 +1169,14 @@ Public Class Seated_Cable_Rows_Sheet
                    "Data Source=\My Documents\pww_dbase.sdf")
         conn.Open()
 
-        ' DISTINCT over date, set, weight and reps means a set saved twice on the same day with
-        ' the same numbers comes back once. Rows come back newest date first, then by set number
-        ' within a date. Rows saved from blank lines (0, 0, 0) are left out.
-        Dim cmd_string As String = "SELECT DISTINCT date,set_number,weight,reps" + _
+        ' Rows come back newest date first, then newest row first within a date, so the first
+        ' three are the last save, its third line first. Rows saved from blank lines (0, 0, 0)
+        ' are read too.
+        Dim cmd_string As String = "SELECT date,set_number,weight,reps" + _
                             " FROM workout_ppc WHERE "
-        cmd_string = cmd_string + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        cmd_string = cmd_string + "(exercise = ?"
         cmd_string = cmd_string + ") " + _
-                            " ORDER BY date DESC,set_number"
+                            " ORDER BY date DESC,exercise_id DESC"
         cmd = New SqlCeCommand( _
                                 cmd_string, _
           conn)
@@ -1195,9 +1195,9 @@ Public Class Seated_Cable_Rows_Sheet
             ' Only rows from the newest date are loaded.
             If CDate(reader("date")) <> lastdate Then Exit While
 
-            If setcounter = 1 Then
-                ' Only the first three rows are kept, in query order. setcounter keeps counting
-                ' past 3, so later rows are read but ignored.
+            If setcounter = 3 Then
+                ' Only the first three rows are kept, the third filling this line. setcounter keeps
+                ' counting past 3, so later rows are read but ignored.
                 SET1 = reader("set_number")
                 WEIGHT1 = reader("weight")
                 REPS1 = reader("reps")
@@ -1205,7 +1205,7 @@ Public Class Seated_Cable_Rows_Sheet
                 SET2 = reader("set_number")
                 WEIGHT2 = reader("weight")
                 REPS2 = reader("reps")
-            ElseIf setcounter = 3 Then
+            ElseIf setcounter = 1 Then
                 SET3 = reader("set_number")
                 WEIGHT3 = reader("weight")
                 REPS3 = reader("reps")

@@ -861,7 +861,7 @@ Public Class Seated_Calf_Raises_Sheet
       exWeight3 = textbox8Value
       exReps3 = textbox9Value
       ' Date.Today carries no time of day, so every save made on one day has the same date.
-      ' Autofill cannot tell those saves apart by date and orders them only by set number.
+      ' Autofill cannot tell those saves apart by date and orders them only by exercise_id.
       workout_date = Date.Today
 
       ' Every row carries this same user name, and autofill does not filter on it.
@@ -1006,7 +1006,7 @@ Public Class Seated_Calf_Raises_Sheet
    End Sub
 
    ''' <summary>
-   ''' Loads the sets of the newest stored date for this exercise into the nine boxes, in row order.
+   ''' Loads the three lines of the last save for this exercise into the nine boxes, in row order.
    ''' </summary>
    Sub autofill()
       'retrieves the last-performed workout that contains this exercise and puts it in the textboxes
@@ -1030,14 +1030,13 @@ Public Class Seated_Calf_Raises_Sheet
 
       Dim sql As String
 
-      ' Only the first three rows are used. Rows come newest date first, then by set number. A
-      ' blank set saved as zeros is left out. For example, if sets 1 and 2 were saved with a blank
-      ' third row, the rows come back as (1,..), (2,..). If the newest date holds fewer than three
-      ' rows, the rest stay empty. DISTINCT drops only rows that match in all four columns, so the
-      ' same set saved twice on one day with the same numbers loads once.
-      sql = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-      sql = sql & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-      sql = sql & ")  ORDER BY date DESC,set_number"
+      ' Only the first three rows are used. Rows come newest date first, then newest row first. A
+      ' blank set saved as zeros is read too. For example, if sets 1 and 2 were saved with a blank
+      ' third row, the rows come back as (0,0,0), (2,..), (1,..), filling rows 3, 2 and 1. If
+      ' the newest date holds fewer than three rows, the rest stay empty.
+      sql = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+      sql = sql & "(exercise = ?"
+      sql = sql & ")  ORDER BY date DESC,exercise_id DESC"
       command = New SqlServerCe.SqlCeCommand(sql, connection)
       command.Parameters.Add(New SqlServerCe.SqlCeParameter("exercise", SqlDbType.NChar, 35))
       command.Parameters("exercise").Value = thisexercise
@@ -1047,7 +1046,7 @@ Public Class Seated_Calf_Raises_Sheet
       While dataReader.Read()
          If reccntr = 1 Then lastDate = dataReader("date")
          If dataReader("date") <> lastDate Then Exit While
-         If reccntr = 1 Then
+         If reccntr = 3 Then
             SET1 = dataReader("set_number")
             WEIGHT1 = dataReader("weight")
             REPS1 = dataReader("reps")
@@ -1055,7 +1054,7 @@ Public Class Seated_Calf_Raises_Sheet
             SET2 = dataReader("set_number")
             WEIGHT2 = dataReader("weight")
             REPS2 = dataReader("reps")
-         ElseIf reccntr = 3 Then
+         ElseIf reccntr = 1 Then
             SET3 = dataReader("set_number")
             WEIGHT3 = dataReader("weight")
             REPS3 = dataReader("reps")

@@ -786,7 +786,7 @@ Public Class Seated_Dumbbell_Curls_Sheet
             exReps3 = textbox9Value
 
             ' Today has no time of day, so every save on the same day carries the same date.
-            ' Autofill groups a session by that date.
+            ' Autofill groups a day's saves by that date.
             workout_date = Today.Date
             user_name = "xxx"
             ' Must match the name autofill searches for, or the last session cannot be found.
@@ -957,7 +957,7 @@ Public Class Seated_Dumbbell_Curls_Sheet
     End Sub
 
     ''' <summary>
-    ''' Loads the most recent rows for this exercise into the three set rows. Only the Text
+    ''' Loads the last save's rows for this exercise into the three set rows. Only the Text
     ''' properties are filled; Save reads the values back from Text.
     ''' </summary>
     Public Sub autofill()
@@ -982,14 +982,13 @@ Public Class Seated_Dumbbell_Curls_Sheet
         Dim cn As SqlCeConnection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         cn.Open()
         Dim pocketWorkout2, strSearch As String
-        ' Rows come newest date first, with set numbers ascending within a date, and only the
-        ' first three of the latest date are used. The all-zero rows that Save writes for blank
-        ' rows are left out.
-        pocketWorkout2 = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        strSearch = "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        ' DISTINCT folds identical rows saved twice on one day into one. When one day holds more
-        ' than three rows, only the three lowest set numbers are shown.
-        pocketWorkout2 += strSearch + ")  ORDER BY date DESC,set_number"
+        ' Rows come newest date first, newest row first within a date, and only the first three
+        ' of the latest date are used. The all-zero rows that Save writes for blank rows are read
+        ' too.
+        pocketWorkout2 = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        strSearch = "(exercise = ?"
+        ' Each save writes three rows, so the first three are the last save, its third line first.
+        pocketWorkout2 += strSearch + ")  ORDER BY date DESC,exercise_id DESC"
         Dim cm As SqlCeCommand = New SqlCeCommand(pocketWorkout2, cn)
         cm.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cm.Parameters.Item("exercise").Value = thisexercise
@@ -1005,7 +1004,7 @@ Public Class Seated_Dumbbell_Curls_Sheet
             ElseIf CDate(dr.Item("date")) <> lastdate Then
                 Exit While
             End If
-            If exSet = 1 Then
+            If exSet = 3 Then
                 SET1 = dr.Item("set_number")
                 WEIGHT1 = dr.Item("weight")
                 REPS1 = dr.Item("reps")
@@ -1016,7 +1015,7 @@ Public Class Seated_Dumbbell_Curls_Sheet
                     WEIGHT2 = dr.Item("weight")
                     REPS2 = dr.Item("reps")
                 Else
-                    If exSet = 3 Then
+                    If exSet = 1 Then
                         SET3 = dr.Item("set_number")
                         WEIGHT3 = dr.Item("weight")
                         REPS3 = dr.Item("reps")

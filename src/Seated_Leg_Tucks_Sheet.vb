@@ -1198,11 +1198,11 @@ Public Class Seated_Leg_Tucks_Sheet
         ' This is the same file the save handler writes to.
         Dim myconn As New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         myconn.Open()
-        ' DISTINCT merges identical rows. If the same three sets are saved twice on one day, they
-        ' appear once. Rows come newest date first and in set order within a date.
-        Dim mytbl As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        mytbl += "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        mytbl += ")  ORDER BY date DESC,set_number"
+        ' Rows come newest date first and newest row first within a date, so the first three are
+        ' the last save, blank lines as zeros.
+        Dim mytbl As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        mytbl += "(exercise = ?"
+        mytbl += ")  ORDER BY date DESC,exercise_id DESC"
         mycmd = New SqlCeCommand(mytbl, myconn)
         mycmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         mycmd.Parameters("exercise").Value = thisexercise
@@ -1214,13 +1214,13 @@ Public Class Seated_Leg_Tucks_Sheet
 
         While myreader.Read()
             ' Only the first three rows of the newest date are used, in the order the query
-            ' returns them. They fill the first, second and third rows of boxes.
+            ' returns them. They fill the third, second and first rows of boxes.
             If c = 1 Then
                 lastdate = CDate(myreader.Item("date"))
             ElseIf CDate(myreader.Item("date")) <> lastdate Then
                 Exit While
             End If
-            If c = 1 Then
+            If c = 3 Then
 
                 ' variables for the first entry
 
@@ -1236,7 +1236,7 @@ Public Class Seated_Leg_Tucks_Sheet
                 WEIGHT2 = CType(myreader.Item("weight"), Integer)
                 REPS2 = CType(myreader.Item("reps"), Integer)
 
-            ElseIf c = 3 Then
+            ElseIf c = 1 Then
 
                 ' variables for the third entry
 

@@ -1417,13 +1417,13 @@ Partial Public Class Side_Dumbbell_Raises_Sheet
         conn.Open()
 
 
-        'build a SQLstring that will give you distinct the last session workout
-        sSQL = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sSQL = sSQL & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        ' Newest date first, and within a date by ascending set number. Rows saved from blank
-        ' boxes hold 0 in all three columns and are left out. Only rows of the newest date are
-        ' used; slots it does not fill stay empty.
-        sSQL = sSQL & ")  ORDER BY date DESC,set_number" 'uses workout_ppc data table
+        'build a SQLstring that will give you the last session workout
+        sSQL = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sSQL = sSQL & "(exercise = ?"
+        ' Newest date first, and within a date newest row first, so the first three rows are the
+        ' last save, its third line first. Rows saved from blank boxes hold 0 in all three columns.
+        ' Only rows of the newest date are used; slots it does not fill stay empty.
+        sSQL = sSQL & ")  ORDER BY date DESC,exercise_id DESC" 'uses workout_ppc data table
 
         'Build a Command Object
         cmd = New SqlCeCommand(sSQL, conn)
@@ -1441,7 +1441,7 @@ Partial Public Class Side_Dumbbell_Raises_Sheet
                 Exit Do
             End If
             ' Only the first three rows are used. Later rows are read and ignored.
-            If counter = 1 Then
+            If counter = 3 Then
 
                 ' The Object from the reader is converted to Integer on assignment.
                 SET1 = objrs.Item("set_number")
@@ -1452,7 +1452,7 @@ Partial Public Class Side_Dumbbell_Raises_Sheet
                 SET2 = objrs.Item("set_number")
                 WEIGHT2 = objrs.Item("weight")
                 REPS2 = objrs.Item("reps")
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
 
                 SET3 = objrs.Item("set_number")
                 WEIGHT3 = objrs.Item("weight")

@@ -52,7 +52,7 @@ Partial Public Class Side_Leg_Raises_Sheet
     ''' </summary>
     Private checkboxcounter As Integer = 0
     ''' <summary>
-    ''' These hold the first three rows read by autofill, as set, weight and reps.
+    ''' These hold the three lines of the last save, read by autofill, as set, weight and reps.
     ''' </summary>
     Private SET1 As Integer
     Private WEIGHT1 As Integer
@@ -1012,8 +1012,7 @@ Partial Public Class Side_Leg_Raises_Sheet
             exWeight3 = textbox8Value
             exReps3 = textbox9Value
             ' Date.Today has no time part, so every save on the same day carries the same date.
-            ' Autofill then orders that day's rows by set_number alone, and DISTINCT merges
-            ' identical rows saved twice.
+            ' Autofill then orders that day's rows by exercise_id alone, newest save first.
             workout_date = Date.Today()
             Dim saver As MsgBoxResult
             Dim SQLconn As SqlCeConnection
@@ -1172,7 +1171,7 @@ Partial Public Class Side_Leg_Raises_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the nine fields with the most recent rows stored for this exercise. It writes only
+    ''' Fills the nine fields with the last save's rows stored for this exercise. It writes only
     ''' Text and leaves the textboxNValue fields unchanged, which is why save rereads the text.
     ''' </summary>
     Sub autofill()
@@ -1196,13 +1195,13 @@ Partial Public Class Side_Leg_Raises_Sheet
        New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         SQLconn.Open()
         Dim cmdstring As String
-        ' Rows come newest date first, then by set_number within a date, and only the first three
-        ' of the latest date are used. For example, if the latest date holds sets 1 and 2, the
-        ' third line stays empty. The all-zero rows saved for empty lines are left out.
-        cmdstring = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
+        ' Rows come newest date first, then newest row first within a date, and only the first
+        ' three of the latest date are used: the last save, its third line first. The all-zero
+        ' rows saved for empty lines are read too, so an empty line stays empty.
+        cmdstring = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
         ' Only the exercise is filtered; rows for every user_name are read.
-        cmdstring = cmdstring & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        cmdstring = cmdstring & ")  ORDER BY date DESC,set_number"
+        cmdstring = cmdstring & "(exercise = ?"
+        cmdstring = cmdstring & ")  ORDER BY date DESC,exercise_id DESC"
         Dim command As SqlCeCommand = New SqlCeCommand(cmdstring, SQLconn)
         command.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         command.Parameters("exercise").Value = thisexercise
@@ -1215,7 +1214,7 @@ Partial Public Class Side_Leg_Raises_Sheet
             ElseIf CDate(reader.Item("date")) <> lastdate Then
                 Exit While
             End If
-            If rowcnt = 1 Then
+            If rowcnt = 3 Then
                 ' These columns must not be NULL, since converting DBNull to Integer throws.
                 SET1 = CType(reader.Item("set_number"), Integer)
                 WEIGHT1 = CType(reader.Item("weight"), Integer)
@@ -1224,7 +1223,7 @@ Partial Public Class Side_Leg_Raises_Sheet
                 SET2 = CType(reader.Item("set_number"), Integer)
                 WEIGHT2 = CType(reader.Item("weight"), Integer)
                 REPS2 = CType(reader.Item("reps"), Integer)
-            ElseIf rowcnt = 3 Then
+            ElseIf rowcnt = 1 Then
                 SET3 = CType(reader.Item("set_number"), Integer)
                 WEIGHT3 = CType(reader.Item("weight"), Integer)
                 REPS3 = CType(reader.Item("reps"), Integer)
