@@ -45,7 +45,7 @@ Partial Public Class Smith_Bench_Press_Sheet
     'values used with the auto-fill routine
     Private Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Set by autofill, the first query row into SET1, WEIGHT1 and REPS1.
+    ''' Set by autofill, the first line of the last save into SET1, WEIGHT1 and REPS1.
     ''' </summary>
     Private Dim SET1 As Integer
     Private Dim WEIGHT1 As Integer
@@ -1075,8 +1075,8 @@ Partial Public Class Smith_Bench_Press_Sheet
         'Prompt the user whether to continue with the worksheet or to quit and save data
         Dim response As MsgBoxResult
         ' workout_date is DateTime.Today, the date with time 00:00. Every save on the same day
-        ' therefore stores the same date. autofill's ORDER BY date DESC cannot tell two same-day
-        ' saves apart and orders their rows only by set_number.
+        ' therefore stores the same date. autofill orders by date DESC, then exercise_id DESC, so
+        ' the rows of the last save come first.
         Dim tempdate As Date = workout_date
         user_name = "xxx"
         thisexercise = "Smith Bench Press"
@@ -1299,13 +1299,12 @@ Partial Public Class Smith_Bench_Press_Sheet
         conn.Open()
 
         'Read from the database
-        Dim str_Query As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        ' DISTINCT drops rows whose date, set, weight and reps all match, for example the same set
-        ' saved twice on one day. Rows come newest date first, then by set_number within a date.
-        ' The all-zero rows saved for blank rows are left out. The first three rows of the newest
-        ' date become the three rows of the sheet.
-        str_Query = str_Query & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        str_Query = str_Query & ")  ORDER BY date DESC,set_number"
+        Dim str_Query As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        ' Rows come newest date first, then newest exercise_id first. Each save writes its three
+        ' rows, blank ones as zeros, so the first three rows are the last save, its third row
+        ' first.
+        str_Query = str_Query & "(exercise = ?"
+        str_Query = str_Query & ")  ORDER BY date DESC,exercise_id DESC"
         cmd = New SqlCeCommand(str_Query, conn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters.Item("exercise").Value = thisexercise
@@ -1313,8 +1312,9 @@ Partial Public Class Smith_Bench_Press_Sheet
 
         'Load the table with data
         reader = cmd.ExecuteReader()
-        ' Only the first three rows of the newest date are copied into fields; any later rows of
-        ' that date are read and counted but not used. Fields past the number of rows used stay 0.
+        ' Only the first three rows of the newest date are copied into fields, the third line
+        ' first; any later rows of that date are read and counted but not used. Fields no row
+        ' reaches stay 0.
         While reader.Read
 
             If exCount = 1 Then
@@ -1323,7 +1323,7 @@ Partial Public Class Smith_Bench_Press_Sheet
                 Exit While
             End If
 
-            If exCount = 1 Then
+            If exCount = 3 Then
                 ' reader.Item returns Object and is converted to Integer implicitly. The save
                 ' handler always supplies set_number, weight and reps; a NULL in these columns
                 ' would make the conversion throw.
@@ -1334,7 +1334,7 @@ Partial Public Class Smith_Bench_Press_Sheet
                 SET2 = reader.Item("set_number")
                 WEIGHT2 = reader.Item("weight")
                 REPS2 = reader.Item("reps")
-            ElseIf exCount = 3 Then
+            ElseIf exCount = 1 Then
                 SET3 = reader.Item("set_number")
                 WEIGHT3 = reader.Item("weight")
                 REPS3 = reader.Item("reps")

@@ -1039,7 +1039,7 @@ Public Class Smith_Incline_Bench_Press_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today has no time part, so every save on the same day gets the same date.
-            ' Autofill then treats all of that day's rows as one session.
+            ' Autofill then tells saves apart by exercise_id and recalls the last one.
             workout_date = Date.Today
             user_name = "xxx"
             ' Autofill filters on this exact string, so both places must use the same name for
@@ -1239,13 +1239,13 @@ Public Class Smith_Incline_Bench_Press_Sheet
 
         sqlConnection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         sqlConnection.Open()
-        ' Rows come back newest date first and, within a date, by ascending set_number, so the
-        ' first three rows fill the three entry rows. Example: saving 1/60/10 with the other two
-        ' rows empty stores 1/60/10, 0/0/0 and 0/0/0. The zero rows are skipped and only rows of
-        ' the newest date are used, so slot 1 gets 1/60/10 and slots 2 and 3 stay empty.
-        SelectSQL = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        SelectSQL = SelectSQL + "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        SelectSQL = SelectSQL + ")  ORDER BY date DESC,set_number"
+        ' Rows come back newest date first and, within a date, newest exercise_id first, so the
+        ' first three rows are the last save, its third row first. Example: saving 1/60/10 with
+        ' the other two rows empty stores 1/60/10, 0/0/0 and 0/0/0. Those three rows are read
+        ' back, so slot 1 gets 1/60/10 and slots 2 and 3 stay empty.
+        SelectSQL = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        SelectSQL = SelectSQL + "(exercise = ?"
+        SelectSQL = SelectSQL + ")  ORDER BY date DESC,exercise_id DESC"
 
         cmd = New SqlCeCommand(SelectSQL, sqlConnection)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1253,7 +1253,7 @@ Public Class Smith_Incline_Bench_Press_Sheet
         ' The exercise parameter is nchar(35) like the column it is compared with.
         dr = cmd.ExecuteReader()
         ' Only the first three rows of the newest date are used; any later rows are ignored. When
-        ' fewer than three such rows exist, the remaining SET/WEIGHT/REPS fields stay at 0.
+        ' fewer than three such rows exist, the SET/WEIGHT/REPS fields not reached stay at 0.
         SET1 = 0
         WEIGHT1 = 0
         REPS1 = 0
@@ -1269,7 +1269,7 @@ Public Class Smith_Incline_Bench_Press_Sheet
             ElseIf CDate(dr("date")) <> lastdate Then
                 Exit While
             End If
-            If setcounter = 1 Then
+            If setcounter = 3 Then
                 SET1 = CInt(dr("set_number"))
                 WEIGHT1 = CInt(dr("weight"))
                 REPS1 = CInt(dr("reps"))
@@ -1277,7 +1277,7 @@ Public Class Smith_Incline_Bench_Press_Sheet
                 SET2 = CInt(dr("set_number"))
                 WEIGHT2 = CInt(dr("weight"))
                 REPS2 = CInt(dr("reps"))
-            ElseIf setcounter = 3 Then
+            ElseIf setcounter = 1 Then
                 SET3 = CInt(dr("set_number"))
                 WEIGHT3 = CInt(dr("weight"))
                 REPS3 = CInt(dr("reps"))

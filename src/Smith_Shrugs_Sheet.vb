@@ -854,7 +854,7 @@ Public Class Smith_Shrugs_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today has no time part, so every set saved on one day carries the same date
-            ' value. The autofill query sorts on this and removes duplicates with DISTINCT.
+            ' value. The autofill query sorts on this, then on exercise_id for the last save.
             workout_date = Date.Today
 
             user_name = "xxx"
@@ -1004,7 +1004,7 @@ Public Class Smith_Shrugs_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the nine boxes from the first three rows of the newest entries for this exercise. Zero
+    ''' Fills the nine boxes from the three rows of the last save for this exercise. Zero
     ''' values are shown as blank.
     ''' </summary>
     Public Sub autofill()
@@ -1030,16 +1030,15 @@ Public Class Smith_Shrugs_Sheet
         Dim conn1 As New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         conn1.Open()
 
-        ' DISTINCT drops identical rows, such as the same set saved twice on one day. Rows come
-        ' newest date first and by set number within a date, and only the latest day's sets are
-        ' used. If that day has fewer than three rows, the rest stay blank. If it has more, only
-        ' the three lowest set numbers are used. Rows saved from blank lines hold 0 in set, weight
-        ' and reps and are left out.
-        Dim mySqlStr As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
+        ' Rows come newest date first and newest exercise_id first within a date, and only the
+        ' latest day's rows are used. Each save writes three rows, so the first three are the last
+        ' save, its third line first. Rows saved from blank lines hold 0 in set, weight and reps
+        ' and show blank.
+        Dim mySqlStr As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
 
-        mySqlStr = mySqlStr & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        mySqlStr = mySqlStr & "(exercise = ?"
 
-        mySqlStr = mySqlStr & ")  ORDER BY date DESC,set_number"
+        mySqlStr = mySqlStr & ")  ORDER BY date DESC,exercise_id DESC"
 
         Dim conn1cmd As New SqlCeCommand(mySqlStr, conn1)
         conn1cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1058,8 +1057,9 @@ Public Class Smith_Shrugs_Sheet
                 Exit While
             End If
 
-            ' Only the first three rows are kept; later rows are read and skipped.
-            If mycounter = 1 Then
+            ' Only the first three rows are kept, the third line first; later rows are read and
+            ' skipped.
+            If mycounter = 3 Then
                 SET1 = CInt(reader1("set_number"))
                 WEIGHT1 = CInt(reader1("weight"))
                 REPS1 = CInt(reader1("reps"))
@@ -1067,7 +1067,7 @@ Public Class Smith_Shrugs_Sheet
                 SET2 = CInt(reader1("set_number"))
                 WEIGHT2 = CInt(reader1("weight"))
                 REPS2 = CInt(reader1("reps"))
-            ElseIf mycounter = 3 Then
+            ElseIf mycounter = 1 Then
                 SET3 = CInt(reader1("set_number"))
                 WEIGHT3 = CInt(reader1("weight"))
                 REPS3 = CInt(reader1("reps"))

@@ -1024,7 +1024,7 @@ Partial Public Class Smith_Squats_Sheet
             exWeight3 = textbox8Value
             exReps3 = textbox9Value
             ' Date only, with no time part, so every save made on one day carries the same date
-            ' and autofill cannot order those saves against each other.
+            ' and autofill orders those saves by exercise_id.
             workout_date = Date.Today
             ' Every row is stored under this fixed user name, and autofill does not filter by
             ' user.
@@ -1190,9 +1190,9 @@ Partial Public Class Smith_Squats_Sheet
 
     ''' <summary>
     ''' Fills the grid from the newest rows stored for Smith Squats. Rows are sorted newest date
-    ''' first and by set number within a date. Only the first three are used, in order, for sets 1,
-    ''' 2 and 3, and later rows are read and ignored. If the newest date has fewer than three rows,
-    ''' the remaining slots stay empty.
+    ''' first and newest exercise_id first within a date. Only the first three, the last save, are
+    ''' used, in reverse order, for sets 3, 2 and 1, and later rows are read and ignored. If the
+    ''' newest date has fewer than three rows, the remaining slots stay empty.
     ''' </summary>
     Public Sub autofill()
         Dim cmd As System.Data.SqlServerCe.SqlCeCommand
@@ -1217,10 +1217,9 @@ Partial Public Class Smith_Squats_Sheet
         con = New System.Data.SqlServerCe.SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         con.Open()
         Dim query As String
-        ' DISTINCT drops rows identical in date, set, weight and reps. The all-zero rows written
-        ' for blank sets are skipped, so they never take a slot.
-        query = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        query += "(exercise = @exercise) AND NOT (set_number = 0 AND weight = 0 AND reps = 0) ORDER BY date DESC,set_number"
+        ' The all-zero rows written for blank sets are read too, so they keep their slot.
+        query = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        query += "(exercise = @exercise) ORDER BY date DESC,exercise_id DESC"
         cmd = New System.Data.SqlServerCe.SqlCeCommand(query, con)
         ' Declared with the same type and length as the exercise parameter in the save inserts.
         cmd.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("@exercise", System.Data.SqlDbType.NChar, 35))
@@ -1232,7 +1231,7 @@ Partial Public Class Smith_Squats_Sheet
             ElseIf CDate(reader("date")) <> lastdate Then
                 Exit While
             End If
-            If i = 1 Then
+            If i = 3 Then
                 SET1 = reader("set_number")
                 WEIGHT1 = reader("weight")
                 REPS1 = reader("reps")
@@ -1240,7 +1239,7 @@ Partial Public Class Smith_Squats_Sheet
                 SET2 = reader("set_number")
                 WEIGHT2 = reader("weight")
                 REPS2 = reader("reps")
-            ElseIf i = 3 Then
+            ElseIf i = 1 Then
                 SET3 = reader("set_number")
                 WEIGHT3 = reader("weight")
                 REPS3 = reader("reps")

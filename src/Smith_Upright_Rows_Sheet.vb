@@ -43,7 +43,7 @@ Public Class Smith_Upright_Rows_Sheet
     ''' </summary>
     Private checkboxcounter As Integer = 0
     ''' <summary>
-    ''' These hold the first three rows returned by autofill for this form instance.
+    ''' These hold the three rows of the last save returned by autofill for this form instance.
     ''' </summary>
     Private SET1, WEIGHT1, REPS1 As Integer
     Private SET2, WEIGHT2, REPS2 As Integer
@@ -1029,7 +1029,7 @@ Public Class Smith_Upright_Rows_Sheet
             exReps3 = textbox9Value
 
             ' Today carries no time of day, so every save made on the same day shares one date
-            ' value. The recall query groups by this value.
+            ' value. The recall query sorts by this value, then by exercise_id.
             workout_date = DateTime.Today
             '*************************************************************
             'connect to db
@@ -1240,15 +1240,12 @@ Public Class Smith_Upright_Rows_Sheet
         ' missing file raises from this call.
         Dim c1 As New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf") 'change per file
         c1.Open()
-        ' DISTINCT drops rows that repeat the same date, set, weight and reps, for example the
-        ' same sheet saved twice on one day.
-        selectString = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        selectString = selectString & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        ' The newest date comes first, and rows within a date are sorted by set number. Two saves
-        ' on one day with sets 1, 2, 3 each therefore return 1, 1, 2, 2, 3, 3, and the sheet takes
-        ' the first three of those. If the latest date has fewer than three rows, the remaining
-        ' lines stay empty. The all-zero rows saved from empty lines are left out.
-        selectString = selectString & ")  ORDER BY date DESC,set_number"
+        selectString = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        selectString = selectString & "(exercise = ?"
+        ' The newest date comes first, and rows within a date newest exercise_id first. Each save
+        ' writes three rows, all-zero for empty lines, so the first three are the last save, its
+        ' third line first.
+        selectString = selectString & ")  ORDER BY date DESC,exercise_id DESC"
         Dim c2 As New SqlCeCommand(selectString, c1)
         c2.Parameters.Add(New SqlCeParameter("exercise", thisexercise))
         Dim r1 As SqlCeDataReader = c2.ExecuteReader()
@@ -1260,7 +1257,7 @@ Public Class Smith_Upright_Rows_Sheet
             ElseIf CDate(r1("date")) <> lastdate Then
                 Exit While
             End If
-            If (counter = 1) Then
+            If (counter = 3) Then
                 SET1 = r1("set_number")
                 WEIGHT1 = r1("weight")
                 REPS1 = r1("reps")
@@ -1268,7 +1265,7 @@ Public Class Smith_Upright_Rows_Sheet
                 SET2 = r1("set_number")
                 WEIGHT2 = r1("weight")
                 REPS2 = r1("reps")
-            ElseIf (counter = 3) Then
+            ElseIf (counter = 1) Then
                 SET3 = r1("set_number")
                 WEIGHT3 = r1("weight")
                 REPS3 = r1("reps")

@@ -1566,12 +1566,12 @@ Public Class Standing_Barbell_Curls_Sheet
         cn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         cn.Open()
 
-        ' DISTINCT collapses identical rows. The ORDER BY puts the newest date first and, within a
-        ' date, the lower set numbers first. Rows are chosen by exercise only, not by user name.
-        Dim sqlCmd As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
+        ' The ORDER BY puts the newest date first and, within a date, the newest exercise_id
+        ' first. Rows are chosen by exercise only, not by user name.
+        Dim sqlCmd As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
 
-        sqlCmd = sqlCmd & ("(" & "exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)")
-        sqlCmd = sqlCmd & (") " & " ORDER BY date DESC,set_number")
+        sqlCmd = sqlCmd & ("(" & "exercise = ?")
+        sqlCmd = sqlCmd & (") " & " ORDER BY date DESC,exercise_id DESC")
 
         cmd = New SqlCeCommand(sqlCmd, cn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1579,11 +1579,11 @@ Public Class Standing_Barbell_Curls_Sheet
 
         rdr = cmd.ExecuteReader()
 
-        ' Only the first three rows of the newest date are kept; later rows are read and ignored.
-        ' If the newest date has fewer than three distinct rows, the rest stay empty. Rows saved
-        ' as (0,0,0) from empty boxes are left out by the query. For example, rows (1,50,10),
-        ' (2,50,8) and (0,0,0) on one date fill the sheet as (1,50,10), (2,50,8) and an empty
-        ' third row.
+        ' Only the first three rows of the newest date, the last save, are kept, its third line
+        ' first; later rows are read and ignored. Rows saved as (0,0,0) from empty boxes are read
+        ' too. For example, a save of (1,50,10), (2,50,8) and (0,0,0) comes back as (0,0,0),
+        ' (2,50,8), (1,50,10) and fills the sheet as (1,50,10), (2,50,8) and an empty third
+        ' row.
         While rdr.Read()
 
             ' count_entries starts at 1 and counts the rows read so far.
@@ -1592,7 +1592,7 @@ Public Class Standing_Barbell_Curls_Sheet
             ElseIf CDate(rdr("date")) <> lastdate Then
                 Exit While
             End If
-            If count_entries = 1 Then
+            If count_entries = 3 Then
                 SET1 = CInt(rdr("set_number"))
                 WEIGHT1 = CInt(rdr("weight"))
                 REPS1 = CInt(rdr("reps"))
@@ -1601,7 +1601,7 @@ Public Class Standing_Barbell_Curls_Sheet
                 SET2 = CInt(rdr("set_number"))
                 WEIGHT2 = CInt(rdr("weight"))
                 REPS2 = CInt(rdr("reps"))
-            ElseIf count_entries = 3 Then
+            ElseIf count_entries = 1 Then
                 SET3 = CInt(rdr("set_number"))
                 WEIGHT3 = CInt(rdr("weight"))
                 REPS3 = CInt(rdr("reps"))

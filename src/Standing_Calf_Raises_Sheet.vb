@@ -1036,7 +1036,7 @@ Public Class Standing_Calf_Raises_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today has no time part. Every save made on the same day shares this date value,
-            ' and autofill then orders those rows only by set_number.
+            ' and autofill then orders those rows by exercise_id, newest first.
             workout_date = Date.Today
             Dim date_number As Date = workout_date
             Dim answer As MsgBoxResult
@@ -1265,14 +1265,13 @@ Public Class Standing_Calf_Raises_Sheet
         Dim myCmd As SqlCeCommand
         Dim selectstr As String
 
-        ' Rows come out newest date first and by set number within a date. DISTINCT merges rows
-        ' that are identical in all four columns, such as the same sets saved twice in one day.
-        ' For example, if today has sets 1, 2 and 3 and an older day has 1, 2 and 3, the slots get
-        ' today's sets 1, 2 and 3. A row saved empty (0, 0, 0) is left out. If the newest date has
-        ' fewer than three rows, the remaining slots stay empty.
-        selectstr = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        selectstr = selectstr + "(exercise = @exercise AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        selectstr = selectstr + ")  ORDER BY date DESC,set_number"
+        ' Rows come out newest date first and newest exercise_id first within a date, so the first
+        ' three are the last save, its third line first. For example, if today has two saves, the
+        ' slots get the lines of the later one. A row saved empty (0, 0, 0) keeps its slot empty.
+        ' If the newest date has fewer than three rows, the remaining slots stay empty.
+        selectstr = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        selectstr = selectstr + "(exercise = @exercise"
+        selectstr = selectstr + ")  ORDER BY date DESC,exercise_id DESC"
 
         myCmd = New SqlCeCommand(selectstr, myConnection)
         ' A named parameter is used here, unlike the positional markers in the save.
@@ -1286,7 +1285,7 @@ Public Class Standing_Calf_Raises_Sheet
             ElseIf CDate(reader1.Item("date")) <> lastdate Then
                 Exit While
             End If
-            If countit = 1 Then
+            If countit = 3 Then
                 ' A NULL in any of these columns fails the conversion to Integer.
                 SET1 = reader1.Item("set_number")
                 WEIGHT1 = reader1.Item("weight")
@@ -1299,7 +1298,7 @@ Public Class Standing_Calf_Raises_Sheet
                 WEIGHT2 = reader1.Item("weight")
                 REPS2 = reader1.Item("reps")
 
-            ElseIf countit = 3 Then
+            ElseIf countit = 1 Then
 
 
                 SET3 = reader1.Item("set_number")

@@ -50,7 +50,8 @@ Public Class Standing_Leg_Curls_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' The first three rows read by autofill. autofill resets them to 0 before reading.
+    ''' The three lines of the last save, read by autofill. autofill resets them to 0 before
+    ''' reading.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1249,20 +1250,18 @@ Public Class Standing_Leg_Curls_Sheet
         Dim connection As New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         connection.Open()
         ' Dates are saved without a time of day, so all rows saved on one day sort together, and
-        ' rows within a day are ordered by set_number. DISTINCT folds rows with the same date,
-        ' set, weight and reps, so sets saved twice on the same day show once. The all-zero rows
-        ' saved for blank sets are left out.
-        Dim selectStr As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        selectStr = selectStr & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        selectStr = selectStr & ")  ORDER BY date DESC,set_number"
+        ' rows within a day are ordered newest exercise_id first, so the last save comes first.
+        ' The all-zero rows saved for blank sets are read too.
+        Dim selectStr As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        selectStr = selectStr & "(exercise = ?"
+        selectStr = selectStr & ")  ORDER BY date DESC,exercise_id DESC"
         Dim command As New SqlCeCommand(selectStr, connection)
         command.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         command.Parameters("exercise").Value = thisexercise
         Dim reader As SqlCeDataReader = command.ExecuteReader
 
-        ' Only the first three rows of the latest day are kept. If that day has fewer than three
-        ' distinct rows, the rest stay empty. If several saves were made that day, their rows are
-        ' mixed and ordered by set number.
+        ' Only the first three rows of the latest day are kept: the last save, its third line
+        ' first. If that day has fewer than three rows, the rest stay empty.
         Do While reader.Read
 
             If counter = 1 Then
@@ -1270,7 +1269,7 @@ Public Class Standing_Leg_Curls_Sheet
             ElseIf CDate(reader("date")) <> lastdate Then
                 Exit Do
             End If
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = CInt(reader("set_number"))
                 WEIGHT1 = CInt(reader("weight"))
                 REPS1 = CInt(reader("reps"))
@@ -1278,7 +1277,7 @@ Public Class Standing_Leg_Curls_Sheet
                 SET2 = CInt(reader("set_number"))
                 WEIGHT2 = CInt(reader("weight"))
                 REPS2 = CInt(reader("reps"))
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = CInt(reader("set_number"))
                 WEIGHT3 = CInt(reader("weight"))
                 REPS3 = CInt(reader("reps"))

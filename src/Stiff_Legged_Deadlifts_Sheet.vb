@@ -52,7 +52,7 @@ Public Class Stiff_Legged_Deadlifts_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' These hold the first three rows read by autofill; each call resets them to 0 first.
+    ''' These hold the three lines of the last save read by autofill; each call resets them to 0.
     ''' </summary>
     Dim SET1, WEIGHT1, REPS1 As Integer
     Dim SET2, WEIGHT2, REPS2 As Integer
@@ -1915,15 +1915,13 @@ Public Class Stiff_Legged_Deadlifts_Sheet
 
         ' Read the data for the selected exercise.
         Dim cmdstr As String
-        ' DISTINCT over date, set_number, weight and reps drops rows saved twice with the same
-        ' values on one day. Rows come newest date first, then by set number ascending.
-        ' workout_date holds only the day, so saves made on the same day are mixed together. For
-        ' example, two saves that day, both numbered 1, 2, 3, come back as 1, 1, 2, 2, 3, 3. The
-        ' sheet then shows two rows numbered 1 and one numbered 2. The all-zero rows saved for
-        ' empty set boxes are left out.
-        cmdstr = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE " & _
-         "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        cmdstr = cmdstr + ")  ORDER BY date DESC,set_number"
+        ' Rows come newest date first, then newest exercise_id first. workout_date holds only the
+        ' day, so exercise_id tells saves made on the same day apart. For example, two saves that
+        ' day, both numbered 1, 2, 3, come back as 3, 2, 1 of the second save, then of the first.
+        ' The all-zero rows saved for empty set boxes are read too.
+        cmdstr = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE " & _
+         "(exercise = ?"
+        cmdstr = cmdstr + ")  ORDER BY date DESC,exercise_id DESC"
 
         cmdSelect = New SqlCeCommand(cmdstr, conn)
         cmdSelect.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1938,9 +1936,9 @@ Public Class Stiff_Legged_Deadlifts_Sheet
                 Exit Do
             End If
 
-            ' Only the first three rows of the newest date are kept. Later rows of that date are
-            ' still read and then dropped.
-            If (INCNo = 1) Then
+            ' Only the first three rows of the newest date are kept, the third line first. Later
+            ' rows of that date are still read and then dropped.
+            If (INCNo = 3) Then
                 SET1 = (CType(reader("set_number"), Integer))
                 WEIGHT1 = (CType(reader("weight"), Integer))
                 REPS1 = (CType(reader("reps"), Integer))
@@ -1950,7 +1948,7 @@ Public Class Stiff_Legged_Deadlifts_Sheet
                 WEIGHT2 = (CType(reader("weight"), Integer))
                 REPS2 = (CType(reader("reps"), Integer))
 
-            ElseIf (INCNo = 3) Then
+            ElseIf (INCNo = 1) Then
                 SET3 = (CType(reader("set_number"), Integer))
                 WEIGHT3 = (CType(reader("weight"), Integer))
                 REPS3 = (CType(reader("reps"), Integer))

@@ -1012,7 +1012,7 @@ Public Class T_Bar_Rows_Sheet
             exReps3 = textbox9Value
 
             ' Date.Today has no time part, so every save on the same day carries the same date
-            ' value. autofill orders by this column, so a session for recall is one calendar day.
+            ' value. autofill orders by this column, then by exercise_id, to recall the last save.
             workout_date = Date.Today
 
             Dim response As MsgBoxResult
@@ -1186,9 +1186,9 @@ Public Class T_Bar_Rows_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the grid with the first three rows for this exercise, newest date first and then by
-    ''' set number within a date. Rows for every user_name match, because the query filters only on
-    ''' exercise.
+    ''' Fills the grid with the three rows of the last save for this exercise, newest date first
+    ''' and then newest exercise_id first. Rows for every user_name match, because the query
+    ''' filters only on exercise.
     ''' </summary>
     Sub autofill()
         Dim counter As Integer = 1
@@ -1208,26 +1208,25 @@ Public Class T_Bar_Rows_Sheet
         SET3 = 0 : WEIGHT3 = 0 : REPS3 = 0
         Dim conn As SqlCeConnection = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         conn.Open()
-        ' DISTINCT merges identical rows, so saving the same sets twice on one day recalls them
-        ' once. Example: a day saved as (1,100,10), (0,0,0), (0,0,0) gives only (1,100,10), since
-        ' the zero rows are left out, and the other slots stay empty.
-        Dim sql As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sql += "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        sql += ")  ORDER BY date DESC,set_number"
+        ' Example: a save of (1,100,10), (0,0,0), (0,0,0) comes back third row first and fills
+        ' slot 1 with (1,100,10); the zero rows leave the other slots empty.
+        Dim sql As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sql += "(exercise = ?"
+        sql += ")  ORDER BY date DESC,exercise_id DESC"
 
         Dim cmd As SqlCeCommand = New SqlCeCommand(sql, conn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = thisexercise
         Dim reader As SqlCeDataReader = cmd.ExecuteReader()
 
-        ' Only the first three rows of the newest date are kept.
+        ' Only the first three rows of the newest date are kept, the third line first.
         While reader.Read()
             If counter = 1 Then
                 lastdate = CDate(reader("date"))
             ElseIf CDate(reader("date")) <> lastdate Then
                 Exit While
             End If
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = reader("set_number")
                 WEIGHT1 = reader("weight")
                 REPS1 = reader("reps")
@@ -1235,7 +1234,7 @@ Public Class T_Bar_Rows_Sheet
                 SET2 = reader("set_number")
                 WEIGHT2 = reader("weight")
                 REPS2 = reader("reps")
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = reader("set_number")
                 WEIGHT3 = reader("weight")
                 REPS3 = reader("reps")

@@ -1375,7 +1375,7 @@ Public Class Tricep_bench_dips_Sheet
 
 
             ' Date.Today carries no time of day, so every save on one day has the same date value.
-            ' Autofill cannot tell separate saves on that day apart by date.
+            ' Autofill tells separate saves on that day apart by exercise_id.
             workout_date = Date.Today
             ' Every row is saved under this fixed user name. Autofill filters by exercise only.
             user_name = "xxx"
@@ -1579,8 +1579,8 @@ Public Class Tricep_bench_dips_Sheet
 
     End Sub
     ''' <summary>
-    ''' Fills the grid from the first three rows stored for this exercise, newest date first and by
-    ''' set number within a date. Only the Text properties are set here.
+    ''' Fills the grid from the three rows of the last save for this exercise, newest date first and
+    ''' newest exercise_id first within a date. Only the Text properties are set here.
     ''' </summary>
     Sub autofill()
 
@@ -1610,23 +1610,22 @@ Public Class Tricep_bench_dips_Sheet
         Try
         conn4.Open()
         Dim strsql As String
-        ' DISTINCT over date, set number, weight and reps folds identical rows into one, such as
-        ' the same sets saved twice on one day. Rows that differ all stay, so several saves on the
-        ' same day interleave by set number. Example: two saves today, each with sets 1, 2, 3 at
-        ' different weights, fill the three slots with set 1, set 1 and set 2.
-        strsql = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        strsql = strsql & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        ' Rows of several saves on the same day come newest exercise_id first, so the last save
+        ' comes first, its third row first. Example: two saves today, each with sets 1, 2, 3,
+        ' fill the three slots with sets 1, 2 and 3 of the second save.
+        strsql = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        strsql = strsql & "(exercise = ?"
         strsql = strsql & ")"
-        strsql = strsql & "  ORDER BY date DESC,set_number"
+        strsql = strsql & "  ORDER BY date DESC,exercise_id DESC"
 
         cmd4 = New SqlCeCommand(strsql, conn4)
         ' The value must equal the exercise string that the save path stores.
         cmd4.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35)).Value = thisexercise
         dr4 = cmd4.ExecuteReader()
-        ' Blank grid rows are saved as (0, 0, 0), and the query leaves them out. Example: a save
-        ' with only set 1 filled stores (1, w, r), (0, 0, 0) and (0, 0, 0), so slot 1 holds set 1
-        ' and slots 2 and 3 stay blank. Only rows of the newest date are used, and rows after the
-        ' third are read but not used.
+        ' Blank grid rows are saved as (0, 0, 0) and read back. Example: a save with only set 1
+        ' filled stores (1, w, r), (0, 0, 0) and (0, 0, 0), so slot 1 holds set 1 and slots 2 and
+        ' 3 stay blank. Only rows of the newest date are used, and rows after the third are read
+        ' but not used.
         While dr4.Read()
             ' SET1 to REPS3 are reset above. A slot the reader does not reach stays 0.
             If tempcounter = 1 Then
@@ -1634,7 +1633,7 @@ Public Class Tricep_bench_dips_Sheet
             ElseIf CDate(dr4("date")) <> lastdate Then
                 Exit While
             End If
-            If tempcounter = 1 Then
+            If tempcounter = 3 Then
                 SET1 = CType(dr4("set_number"), Integer)
                 WEIGHT1 = CType(dr4("weight"), Integer)
                 REPS1 = CType(dr4("reps"), Integer)
@@ -1642,7 +1641,7 @@ Public Class Tricep_bench_dips_Sheet
                 SET2 = CType(dr4("set_number"), Integer)
                 WEIGHT2 = CType(dr4("weight"), Integer)
                 REPS2 = CType(dr4("reps"), Integer)
-            ElseIf tempcounter = 3 Then
+            ElseIf tempcounter = 1 Then
                 SET3 = CType(dr4("set_number"), Integer)
                 WEIGHT3 = CType(dr4("weight"), Integer)
                 REPS3 = CType(dr4("reps"), Integer)

@@ -832,7 +832,7 @@ Public Class Twisting_Floor_Crunches_Sheet
             exReps3 = textbox9Value
 
             ' Today carries a time of midnight, so every save on the same day has the same date
-            ' value. Autofill cannot order those rows by time.
+            ' value. Autofill orders those rows by exercise_id instead.
             workout_date = System.DateTime.Today()
 
             user_name = "xxx"
@@ -1043,20 +1043,17 @@ Public Class Twisting_Floor_Crunches_Sheet
         conn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         conn.Open()
 
-        ' DISTINCT merges identical rows. For example, saving set 1 at weight 20 for 15 reps twice
-        ' on one day returns a single row.
         Dim sqlstr As String = _
-          "SELECT DISTINCT date,set_number,weight,reps " & _
+          "SELECT date,set_number,weight,reps " & _
           "FROM workout_ppc " & _
           "WHERE "
 
         sqlstr = sqlstr & "(exercise = ?"
-        sqlstr = sqlstr & " AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
         sqlstr = sqlstr & ") "
-        ' The newest date comes first; within a date, rows run by set_number. Rows saved from
-        ' blank sets are all zeros and are left out by the WHERE clause above. Only rows of the
-        ' newest date are used.
-        sqlstr = sqlstr & " ORDER BY date DESC,set_number"
+        ' The newest date comes first; within a date, newest exercise_id first, so the last save
+        ' comes first, its third line first. Rows saved from blank sets are all zeros and show
+        ' blank. Only rows of the newest date are used.
+        sqlstr = sqlstr & " ORDER BY date DESC,exercise_id DESC"
 
         objcmd = New SqlCeCommand(sqlstr, conn)
         objcmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
@@ -1069,7 +1066,7 @@ Public Class Twisting_Floor_Crunches_Sheet
             ElseIf CDate(objdreader("date")) <> lastdate Then
                 Exit Do
             End If
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = CInt(objdreader("set_number"))
                 WEIGHT1 = CInt(objdreader("weight"))
                 REPS1 = CInt(objdreader("reps"))
@@ -1077,7 +1074,7 @@ Public Class Twisting_Floor_Crunches_Sheet
                 SET2 = CInt(objdreader("set_number"))
                 WEIGHT2 = CInt(objdreader("weight"))
                 REPS2 = CInt(objdreader("reps"))
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = CInt(objdreader("set_number"))
                 WEIGHT3 = CInt(objdreader("weight"))
                 REPS3 = CInt(objdreader("reps"))

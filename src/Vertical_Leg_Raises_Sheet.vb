@@ -47,7 +47,7 @@ Public Class Vertical_Leg_Raises_Sheet
     Private checkboxcounter As Integer = 0
 
     ''' <summary>
-    ''' Values loaded by autofill from the first three result rows. autofill resets them to 0
+    ''' Values loaded by autofill from the three rows of the last save. autofill resets them to 0
     ''' first.
     ''' </summary>
     Private SET1 As Integer
@@ -1047,7 +1047,7 @@ Public Class Vertical_Leg_Raises_Sheet
             exReps3 = textbox9Value
 
             ' Only the day is stored, with no time. Every save made on one day shares this date,
-            ' and autofill cannot order those saves apart.
+            ' and autofill orders those saves apart by exercise_id.
             workout_date = Date.Today
             Dim result As MsgBoxResult
             Dim conn As SqlCeConnection
@@ -1295,17 +1295,15 @@ Public Class Vertical_Leg_Raises_Sheet
         conn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         conn.Open()
 
-        ' DISTINCT collapses rows that match in date, set, weight and reps, such as the same sets
-        ' saved twice on one day. Newest date comes first, and set numbers run upward within a
-        ' date. The all-zero rows saved for empty lines are left out.
-        Dim querystring As String = "SELECT DISTINCT date,set_number,weight,reps" & _
+        ' Newest date comes first, and newest exercise_id first within a date, so the last save
+        ' comes first. The all-zero rows saved for empty lines are read too.
+        Dim querystring As String = "SELECT date,set_number,weight,reps" & _
         " FROM workout_ppc WHERE "
 
         querystring = querystring & "(exercise = ?"
-        querystring = querystring & " AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
 
         querystring = querystring & ")" & " "
-        querystring = querystring & " ORDER BY date DESC,set_number"
+        querystring = querystring & " ORDER BY date DESC,exercise_id DESC"
 
         cmd = New SqlCeCommand(querystring, conn)
         cmd.Parameters.Add( _
@@ -1315,8 +1313,8 @@ Public Class Vertical_Leg_Raises_Sheet
         ' from the save path always carry all three values.
         reader = cmd.ExecuteReader
 
-        ' Example: today holds (1,50,10) and (2,50,8), and yesterday holds (1,45,10). The first
-        ' two rows fill sets 1 and 2, and the third line stays empty. Rows after the third are
+        ' Example: today's save holds (1,50,10), (2,50,8) and (0,0,0). They come back third line
+        ' first and fill sets 1 and 2, and the third line stays empty. Rows after the third are
         ' read and ignored.
         While reader.Read()
 
@@ -1325,7 +1323,7 @@ Public Class Vertical_Leg_Raises_Sheet
             ElseIf CDate(reader.Item("date")) <> lastdate Then
                 Exit While
             End If
-            If count = 1 Then
+            If count = 3 Then
                 SET1 = CType((reader.Item("set_number")), Integer)
                 WEIGHT1 = CType((reader.Item("weight")), Integer)
                 REPS1 = CType((reader.Item("reps")), Integer)
@@ -1335,7 +1333,7 @@ Public Class Vertical_Leg_Raises_Sheet
                 WEIGHT2 = CType((reader.Item("weight")), Integer)
                 REPS2 = CType((reader.Item("reps")), Integer)
 
-            ElseIf count = 3 Then
+            ElseIf count = 1 Then
                 SET3 = CType((reader.Item("set_number")), Integer)
                 WEIGHT3 = CType((reader.Item("weight")), Integer)
                 REPS3 = CType((reader.Item("reps")), Integer)

@@ -1049,7 +1049,7 @@ Public Class WeightTrainingSheet
             exReps3 = textbox9Value
 
             ' Date.Today carries no time of day, so every set saved on the same day shares one
-            ' date value. Autofill sorts by this value.
+            ' date value. Autofill sorts by this value, then by exercise_id.
             workout_date = Date.Today
 
             Dim thisdate As Date = workout_date
@@ -1234,9 +1234,9 @@ Public Class WeightTrainingSheet
     End Sub
 
     ''' <summary>
-    ''' Fills the three rows with the most recent stored sets for the current exercise. For example,
-    ''' rows dated today with sets 1, 2, 3 come back as rows one to three. If the latest day has
-    ''' only two sets, row three stays empty.
+    ''' Fills the three rows with the last save for the current exercise. For example, a save of
+    ''' sets 1, 2, 3 comes back as rows one to three. If that save has only two sets, row three
+    ''' stays empty.
     ''' </summary>
     Sub autofill()
         Dim counter As Integer = 1
@@ -1264,11 +1264,11 @@ Public Class WeightTrainingSheet
         Dim reader As SqlCeDataReader
         conn = New SqlCeConnection("Data Source=\My Documents\pww_dbase.sdf")
         conn.Open()
-        ' DISTINCT removes rows that are identical in date, set, weight and reps. This covers the
-        ' same sets saved twice on one day. The 0/0/0 rows stored for empty rows are left out.
-        Dim sqlCommand As String = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        sqlCommand = sqlCommand & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
-        sqlCommand = sqlCommand & ")  ORDER BY date DESC,set_number"
+        ' Newest exercise_id first puts the last save first, its third row first. The 0/0/0 rows
+        ' stored for empty rows are read too.
+        Dim sqlCommand As String = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        sqlCommand = sqlCommand & "(exercise = ?"
+        sqlCommand = sqlCommand & ")  ORDER BY date DESC,exercise_id DESC"
         cmd = New SqlCeCommand(sqlCommand, conn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NChar, 35))
         cmd.Parameters("exercise").Value = Me.thisexercise
@@ -1281,7 +1281,7 @@ Public Class WeightTrainingSheet
                 Exit Do
             End If
             lastDate = CDate(reader("date"))
-            If counter = 1 Then
+            If counter = 3 Then
                 SET1 = reader("set_number")
                 WEIGHT1 = reader("weight")
                 REPS1 = reader("reps")
@@ -1289,7 +1289,7 @@ Public Class WeightTrainingSheet
                 SET2 = reader("set_number")
                 WEIGHT2 = reader("weight")
                 REPS2 = reader("reps")
-            ElseIf counter = 3 Then
+            ElseIf counter = 1 Then
                 SET3 = reader("set_number")
                 WEIGHT3 = reader("weight")
                 REPS3 = reader("reps")

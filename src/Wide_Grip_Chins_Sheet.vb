@@ -1014,7 +1014,7 @@ Partial Public Class Wide_Grip_Chins_Sheet
 
 
             ' Date.Today has no time of day. Every save made on one day gets the same date value,
-            ' so autofill cannot tell apart sessions from the same day.
+            ' so autofill tells apart sessions from the same day by exercise_id.
             workout_date = Date.Today
             Dim savedate As Date = workout_date
             ' Every row gets this fixed user name. autofill filters on exercise only, not on
@@ -1223,7 +1223,7 @@ Partial Public Class Wide_Grip_Chins_Sheet
     End Sub
 
     ''' <summary>
-    ''' Fills the nine fields with the first three rows stored for this exercise, newest date first.
+    ''' Fills the nine fields with the three rows of the last save for this exercise.
     ''' </summary>
     Public Sub autofill()
 
@@ -1253,27 +1253,26 @@ Partial Public Class Wide_Grip_Chins_Sheet
         Dim cmd2 As SqlCeCommand
         Dim myReader2 As SqlCeDataReader = Nothing
         Dim SelectCommand2 As String
-        ' DISTINCT merges rows that match in date, set, weight and reps, such as a set saved twice
-        ' on one day. Within a date, rows sort by set_number ascending. All-zero rows, saved from
-        ' blank sets, are left out so that they do not sort before set 1 and show as blank rows.
-        SelectCommand2 = "SELECT DISTINCT date,set_number,weight,reps FROM workout_ppc WHERE "
-        SelectCommand2 = (SelectCommand2 & "(exercise = ?) AND NOT (set_number = 0 AND weight = 0 AND reps = 0) " & "ORDER BY date DESC,set_number")
+        ' Within a date, rows sort by exercise_id descending, so the last save comes first, its
+        ' third row first. All-zero rows, saved from blank sets, keep their place as blank rows.
+        SelectCommand2 = "SELECT date,set_number,weight,reps FROM workout_ppc WHERE "
+        SelectCommand2 = (SelectCommand2 & "(exercise = ?) " & "ORDER BY date DESC,exercise_id DESC")
         cmd2 = New SqlCeCommand(SelectCommand2, conn2)
         cmd2.Parameters.Add(New SqlCeParameter("exercise", SqlDbType.NVarChar, 35))
         cmd2.Parameters("exercise").Value = thisexercise
         Try
         myReader2 = cmd2.ExecuteReader()
 
-        ' Only the first three rows of the newest date are used, and the rest of that date are
-        ' read and ignored. If the newest date has fewer than three rows, the remaining places
-        ' stay empty.
+        ' Only the first three rows of the newest date are used, the third line first, and the
+        ' rest of that date are read and ignored. If the newest date has fewer than three rows,
+        ' the remaining places stay empty.
         While myReader2.Read()
             If rowcount = 1 Then
                 lastdate = CDate(myReader2("date"))
             ElseIf CDate(myReader2("date")) <> lastdate Then
                 Exit While
             End If
-            If rowcount = 1 Then
+            If rowcount = 3 Then
                 SET1 = CInt(myReader2("set_number"))
                 WEIGHT1 = CInt(myReader2("weight"))
                 REPS1 = CInt(myReader2("reps"))
@@ -1281,7 +1280,7 @@ Partial Public Class Wide_Grip_Chins_Sheet
                 SET2 = CInt(myReader2("set_number"))
                 WEIGHT2 = CInt(myReader2("weight"))
                 REPS2 = CInt(myReader2("reps"))
-            ElseIf rowcount = 3 Then
+            ElseIf rowcount = 1 Then
                 SET3 = CInt(myReader2("set_number"))
                 WEIGHT3 = CInt(myReader2("weight"))
                 REPS3 = CInt(myReader2("reps"))

@@ -52,8 +52,8 @@ Public Class One_Arm_Dumbbell_Rows_Sheet
     ''' </summary>
     Dim checkboxcounter As Integer = 0
     ''' <summary>
-    ''' Rows read back by autofill, in the order the query returns them. autofill resets them to 0
-    ''' before reading.
+    ''' The lines of the last save read back by autofill. autofill resets them to 0 before
+    ''' reading.
     ''' </summary>
     Dim SET1 As Integer
     Dim WEIGHT1 As Integer
@@ -1016,7 +1016,7 @@ Public Class One_Arm_Dumbbell_Rows_Sheet
             exWeight3 = textbox8Value
             exReps3 = textbox9Value
             ' Date.Today has no time part, so every set saved on one day carries the same date
-            ' value; autofill groups the latest session on that value.
+            ' value; autofill takes that day's last save by exercise_id.
             workout_date = Date.Today
             Dim connection As SqlCeConnection
             Dim command1 As SqlCeCommand
@@ -1233,17 +1233,15 @@ Public Class One_Arm_Dumbbell_Rows_Sheet
         Dim rdr As SqlCeDataReader = Nothing
         Try
 
-        ' DISTINCT collapses rows whose date, set, weight and reps all match. For example, saving
-        ' the same three sets twice on one day reads back as three rows, not six. The filter is on
-        ' exercise alone.
-        Dim sqlstring As String = "SELECT DISTINCT date,set_number,weight,reps"
+        ' The filter is on exercise alone.
+        Dim sqlstring As String = "SELECT date,set_number,weight,reps"
         sqlstring = sqlstring & " FROM workout_ppc"
         sqlstring = sqlstring & " WHERE "
-        sqlstring = sqlstring & "(exercise = ? AND NOT (set_number = 0 AND weight = 0 AND reps = 0)"
+        sqlstring = sqlstring & "(exercise = ?"
         sqlstring = sqlstring & ") "
-        ' Newest date first, then by set number within a date. The all-zero rows saved for empty
-        ' lines are left out. If the latest date has only two rows, the third slot stays empty.
-        sqlstring = sqlstring & " ORDER BY date DESC,set_number"
+        ' Newest date first, then newest exercise_id first, so the last save comes first, its
+        ' third line first. The all-zero rows saved for empty lines show as empty slots.
+        sqlstring = sqlstring & " ORDER BY date DESC,exercise_id DESC"
 
         cmd = New SqlCeCommand(sqlstring, cnn)
         cmd.Parameters.Add(New SqlCeParameter("exercise", System.Data.SqlDbType.NChar, 35))
@@ -1256,7 +1254,7 @@ Public Class One_Arm_Dumbbell_Rows_Sheet
             ElseIf CDate(rdr("date")) <> lastdate Then
                 Exit While
             End If
-            If initial_row = 1 Then
+            If initial_row = 3 Then
                 SET1 = CInt(rdr("set_number"))
                 WEIGHT1 = CInt(rdr("weight"))
                 REPS1 = CInt(rdr("reps"))
@@ -1265,7 +1263,7 @@ Public Class One_Arm_Dumbbell_Rows_Sheet
                 SET2 = CInt(rdr("set_number"))
                 WEIGHT2 = CInt(rdr("weight"))
                 REPS2 = CInt(rdr("reps"))
-            ElseIf initial_row = 3 Then
+            ElseIf initial_row = 1 Then
                 SET3 = CInt(rdr("set_number"))
                 WEIGHT3 = CInt(rdr("weight"))
                 REPS3 = CInt(rdr("reps"))
