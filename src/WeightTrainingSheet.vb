@@ -1298,8 +1298,8 @@ Public Class WeightTrainingSheet
         Loop
         reader.Close()
         conn.Close()
-        ' Absence is judged by set numbers alone. A stored set numbered 0 also counts as no entry.
-        If SET1 = 0 And SET2 = 0 And SET3 = 0 Then
+        ' The message shows only when no row was read.
+        If counter = 1 Then
             Dim noentriesselected As MsgBoxResult
             noentriesselected = MsgBox("Sorry, There are no entries to display for this exercise.", MsgBoxStyle.OkOnly, "Workout Wizard")
         End If
